@@ -1,0 +1,53 @@
+Partial Class LeadConverstionCtl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents UiGroupBoxNextPrev As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiButtonSaveScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonClearScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonLoadScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonPrev As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonNext As Janus.Windows.EditControls.UIButton
+    Friend WithEvents __uIGroupBoxStep1 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents __uIGroupBoxStep4 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents __uIGroupBoxStep2 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents __uIGroupBoxStep3 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBoxContAcctWhere As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uIGroupBoxLeadWhere As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uIGroupBoxLeadWhereContainer As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uIGroupBoxLeadWhereControl As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiRadioButtonLeadUseConditions As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents uIRadioButtonLeadUseAll As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents uITabContactAccountCompare As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents UiTabPage1 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiGroupBox1 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiRadioButtonContactUseConditions As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonContactDoNotUse As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonContactUseAll As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiTabPage2 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiGroupBox2 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiRadioButtonAccountUseConditions As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonAccountDoNotUse As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonAccountUseAll As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents uIGroupBoxBulkControl As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uICheckBoxUseBulk As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents splSplitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents uIGroupBoxLeadDisplayFields As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents FieldSelectionLead As DemandTools.FieldSelection
+    Friend WithEvents uITabDisplayFields As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents UiTabPage3 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents fieldSelectionContacts As DemandTools.FieldSelection
+    Friend WithEvents UiTabPage4 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents fieldSelectionAccounts As DemandTools.FieldSelection
+    Friend WithEvents UiGroupBox4 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiButtonReplaceListEdit As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonNickNameList As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonAddContactMatch As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiTabMatch As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents UiButtonAddAccountMatch As Janus.Windows.EditControls.UIButton
+    Friend WithEvents uIComboBoxLeadCampaignStatus As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents lblLabelCampaignName As System.Windows.Forms.Label
+    Friend WithEvents selectCampaignComboLead As DemandTools.SelectCampaignCombo
+    Friend WithEvents uITabSelectLeads As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents UiTabPage5 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabPage6 As Janus.Windows.UI.Tab.UITabPage
+End Class

@@ -1,0 +1,60 @@
+Partial Class LeadConverstionCtl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents uICheckBoxLimitByCampaignStatus As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents SaveFileScenario As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents splSplitter2 As System.Windows.Forms.Splitter
+    Friend WithEvents OpenFileScenario As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents StatusNewUIAccounts As StatusNewUI
+    Friend WithEvents StatusNewUIContacts As StatusNewUI
+    Friend WithEvents statusNewUILeadMain As StatusNewUI
+    Friend WithEvents tmrFindMatches As System.Windows.Forms.Timer
+    Friend WithEvents tmrRetrieveFields As System.Windows.Forms.Timer
+    Friend WithEvents gridEXLeadConvert As Janus.Windows.GridEX.GridEX
+    Friend WithEvents uIGroupBoxScreen4Control As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents MasterMenu As System.Windows.Forms.ContextMenu
+    Friend WithEvents UiGroupBoxExport As Janus.Windows.EditControls.UIGroupBox
+
+    Friend WithEvents pnlPanelSpacer As System.Windows.Forms.Panel
+    Friend WithEvents uIGroupBoxGridDisplay As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uICheckBoxRepeatHeaders As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents conversionStatus1 As ConversionStatus
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents uIGroupBoxStatus As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBoxInformation As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uIButtonReport As Janus.Windows.EditControls.UIButton
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents UiTabPage7 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents uIGroupBoxFileFields As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents dataFileLoader2008FromFile As ZenneNor.DataFileLoader2008
+    Friend WithEvents UiComboBoxMatchingField As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents UiComboBoxLeadIDField As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialogMissing As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents UiTabPage8 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiGroupBox15 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents TextBoxDupeBlocker As System.Windows.Forms.TextBox
+    Friend WithEvents UiGroupBox16 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiButtonCollapseAll As Janus.Windows.EditControls.UIButton
+    Friend WithEvents uIButtonExpandAll As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiCommandManager1 As Janus.Windows.UI.CommandBars.UICommandManager
+    Friend WithEvents BottomRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents TopRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents LeftRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents RightRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents SaveGrid As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents findGridEx1 As FindGridEx
+    Friend WithEvents uICheckBoxColourMatches As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents uICheckBoxColourUsers As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents TextBoxShortScenarioDescription As System.Windows.Forms.TextBox
+    Friend WithEvents label_STD_ShortDescription As System.Windows.Forms.Label
+    Friend WithEvents CommandContactMatches As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents CommandAccountMatches As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents CommandFinalMatches As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents CommandContactMatches1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents CommandAccountMatches1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents CommandFinalMatches1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents UiButtonCheckItems As Janus.Windows.EditControls.UIButton
+    Friend WithEvents CommandCheckAll As Janus.Windows.UI.CommandBars.UICommand
+End Class

@@ -1,0 +1,56 @@
+Partial Class SingleTableDedupe26
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents UiTabPage5 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButtonUseAllBulk As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonUseConditionsBulk As System.Windows.Forms.RadioButton
+    Friend WithEvents dupeTimerBulk As System.Windows.Forms.Timer
+    Friend WithEvents RetrieveTimerBulk As System.Windows.Forms.Timer
+    Friend WithEvents UiGroupBoxBulkWhere As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiCheckBoxCreateSummaryEmail As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents HelpIconUseFieldRules As HelpIcon
+    Friend WithEvents HelpIcon_GroupReassignToMasterOwner As HelpIcon
+    Friend WithEvents HelpIcon_GrouptOptions As HelpIcon
+    Friend WithEvents HelpIcon_GroupMasterRule As HelpIcon
+    Friend WithEvents HelpIcon_SelectRecords_179 As HelpIcon
+    Friend WithEvents HelpIconSaveClearScenario_178 As HelpIcon
+    Friend WithEvents HelpIconLimitBySubset_191 As HelpIcon
+    Friend WithEvents HelpIconSelectRecordsToSearchBulk_192 As HelpIcon
+    Friend WithEvents HelpIconSelectMasterFile_190 As HelpIcon
+    Friend WithEvents HelpIconMasterField_189 As HelpIcon
+    Friend WithEvents HelpIconSelectDupeBlockerInfo_187 As HelpIcon
+    Friend WithEvents HelpIconSelectDupeblockerScenario_188 As HelpIcon
+    Friend WithEvents HelpIconSelectDupeManagementScenario_185 As HelpIcon
+    Friend WithEvents HelpIconDupeManagmentInfo_186 As HelpIcon
+    Friend WithEvents HelpIconMergeChecked_96 As HelpIcon
+    Friend WithEvents helpIcon_180 As HelpIcon
+    Friend WithEvents uIButtonGridDisplay As Janus.Windows.EditControls.UIButton
+    Friend WithEvents gridall As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents gridchecked As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents gridunchecked As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents gridcontrol As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents gridall1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents gridchecked1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents gridunchecked1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents checked1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents unchecked1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents all1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents uIGroupBoxMatchCond As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBoxScore As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents uICheckBoxUseScoreBasedDeDuping As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents lblLabelScore As System.Windows.Forms.Label
+    Friend WithEvents integerUpDownScore As Janus.Windows.GridEX.EditControls.IntegerUpDown
+    Friend WithEvents lblLabelMaxScore As System.Windows.Forms.Label
+    Friend WithEvents dupeTimerScoreBased As System.Windows.Forms.Timer
+    Friend WithEvents whereCondObject3 As WhereCond3
+    Friend WithEvents WhereCondBulk As WhereCond3
+    Friend WithEvents VisualStyleManagerMain As Janus.Windows.Common.VisualStyleManager
+    Friend WithEvents checkListBoxDT_MergeObjects As DemandTools.CheckListBoxDT_Tree
+    Friend WithEvents checkListBoxDT_MergeFields As DemandTools.CheckListBoxDT_Tree
+    Friend WithEvents checkListBoxDT_UpdateFields As DemandTools.CheckListBoxDT_Tree
+    Friend WithEvents checkListBoxDT_MasterRules As DemandTools.CheckListBoxDT_Tree
+    Friend WithEvents checkListBoxDT_FieldRules As DemandTools.CheckListBoxDT_Tree
+    Friend WithEvents checkListBoxDT_DupeBlocker As DemandTools.CheckListBoxDT_Tree
+    Friend WithEvents checkListBoxDT_DupeMgmnt As DemandTools.CheckListBoxDT_Tree
+End Class

@@ -1,0 +1,56 @@
+Partial Class SingleTableDedupe26
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ButtonPrev As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ButtonNext As Janus.Windows.EditControls.UIButton
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents UiButtonUseObject As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiComboBoxDedupeObject As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents _GroupBoxStage_01 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBox2_Where As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents PanelObjectConditions As System.Windows.Forms.Panel
+    Friend WithEvents RadioButtonUseAll As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonUseConditions As System.Windows.Forms.RadioButton
+    Friend WithEvents WhereCondObject As WhereCond_newUI
+    Friend WithEvents UiButtonSaveScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonLoadScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonDeleteRule As Janus.Windows.EditControls.UIButton
+    Friend WithEvents PanelTop As System.Windows.Forms.Panel
+    Friend WithEvents UiButtonRunScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonDelete As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiGroupBoxReplaceLists As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiButtonReplaceListEdit As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonNickNameList As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ExplorerBarContainerControl6 As Janus.Windows.ExplorerBar.ExplorerBarContainerControl
+    Friend WithEvents StatusCtl As StatusNewUI
+    Friend WithEvents TimerRefreshStatus As Timer
+    Friend WithEvents UiRadioButtonDelete As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonRename As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiGroupBox2 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents TextBoxPrefix As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents UiComboBoxField As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents UiGroupBox3 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiCheckBoxExtraField As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents UiGroupBox4 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiCheckBoxReparentClone As Janus.Windows.EditControls.UICheckBox
+    Friend WithEvents GridEXReassignOwners As Janus.Windows.GridEX.GridEX
+    Friend WithEvents UiComboBoxLogField As Janus.Windows.EditControls.UIComboBox
+    Friend WithEvents UiGroupBox5 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiRadioButtonReassignToMaster As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonReassignToCurrentUser As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonKeepOwnership As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents LabelInactiveOwnershipWarning As Label
+    Friend WithEvents UiButtonExportData As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonClearScenario As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButtonFieldsClearAll As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiGroupBoxCampaign As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiRadioButtonRecent As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiRadioButtonMaster As Janus.Windows.EditControls.UIRadioButton
+    Friend WithEvents UiGroupBox6 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBox7 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBox8 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBox9 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiRadioButtonUseCRLF As Janus.Windows.EditControls.UIRadioButton
+End Class
