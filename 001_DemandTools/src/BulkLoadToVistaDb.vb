@@ -1701,13 +1701,13 @@ Public Class BulkLoadToVistaDb
     ''' </summary>
     Public Function VistaToSystemType(ByVal intype As salesforce.Sforce.soapType) As System.Type
         Select Case intype
-            Case salesforce.Sforce.soapType.xsd_boolean
+            Case salesforce.Sforce.soapType.xsdboolean
                 Return GetType(Boolean)
-            Case salesforce.Sforce.soapType.xsd_date, salesforce.Sforce.soapType.xsd_dateTime, salesforce.Sforce.soapType.xsd_time
+            Case salesforce.Sforce.soapType.xsddate, salesforce.Sforce.soapType.xsddateTime, salesforce.Sforce.soapType.xsdtime
                 Return GetType(Date)
-            Case salesforce.Sforce.soapType.xsd_double
+            Case salesforce.Sforce.soapType.xsddouble
                 Return GetType(Double)
-            Case salesforce.Sforce.soapType.xsd_int
+            Case salesforce.Sforce.soapType.xsdint
                 Return GetType(Long)
             Case Else
                 Return GetType(String)

@@ -2427,7 +2427,7 @@ Public Class DTdataStore
             'returns the length of the key based on the field sizes etc.
             Get
                 Dim lng As Integer = 0
-                Dim st As salesforce.Sforce.soapType
+                Dim st As salesforce.Sforce.fieldType
                 Dim lg As Integer
                 For Each r As DataRow In Me.MatchDataSet.Tables(Me.objectType).Rows
                     ' Length and soapType come from the metadata row for MatchField in this step's
@@ -2435,22 +2435,22 @@ Public Class DTdataStore
                     ' indexing (0) throws.
                     With StartupGlobals.DTGlobalMetaData.MetaDataTable(Me.objectType).Select("Field = '" & r("MatchField") & "'")(0)
                         lg = .Item("length")
-                        st = .Item("soapType")
+                        st = [Enum].Parse(GetType(salesforce.Sforce.fieldType), .Item("type"))
                     End With
                     Select Case st
-                        Case salesforce.Sforce.soapType.ID, salesforce.Sforce.soapType.[string]
+                        Case salesforce.Sforce.fieldType.id, salesforce.Sforce.fieldType.[string]
                             lng += lg 'add the field length
-                        Case salesforce.Sforce.soapType.MultiPicklist
+                        Case salesforce.Sforce.fieldType.multipicklist
                             lng = lng + 2 * lg 'add twice the field length to allow for multiple picklist values in the key
-                        Case salesforce.Sforce.soapType.[Boolean]
+                        Case salesforce.Sforce.fieldType.[boolean]
                             lng += 4 'add toobig false/true
-                        Case salesforce.Sforce.soapType.[date]
+                        Case salesforce.Sforce.fieldType.[date]
                             lng += 10 '2.4 added
-                        Case salesforce.Sforce.soapType.datetime
+                        Case salesforce.Sforce.fieldType.datetime
                             lng += 22 '2.4 match changer && fids
-                        Case salesforce.Sforce.soapType.[double], salesforce.Sforce.soapType.int
+                        Case salesforce.Sforce.fieldType.[double], salesforce.Sforce.fieldType.int
                             lng += 10
-                        Case salesforce.Sforce.soapType.currency
+                        Case salesforce.Sforce.fieldType.currency
                             lng += 20 '2.5.1 final (adjust from 60)
                         Case Else
                             'unknown field type - will add one phudge factor

@@ -343,39 +343,39 @@ Public Class ExportMDB
 
             For Each rf As salesforce.Sforce.Field In rsa.fields
                 Select Case rf.soapType
-                    Case Is = salesforce.Sforce.soapType.tns__ID
+                    Case Is = salesforce.Sforce.soapType.tnsID
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adVarWChar
                         ' Record IDs are stored as fixed 18-character text.
                         newColumn.DefinedSize = 18
                         newColumn.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                    Case Is = salesforce.Sforce.soapType.xsd__base64Binary
+                    Case Is = salesforce.Sforce.soapType.xsdbase64Binary
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adLongVarWChar
                         newColumn.DefinedSize = rf.length
                         newColumn.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                    Case Is = salesforce.Sforce.soapType.xsd__boolean
+                    Case Is = salesforce.Sforce.soapType.xsdboolean
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adBoolean
-                    Case Is = salesforce.Sforce.soapType.xsd__date
+                    Case Is = salesforce.Sforce.soapType.xsddate
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adDate
                         newColumn.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                    Case Is = salesforce.Sforce.soapType.xsd__dateTime
+                    Case Is = salesforce.Sforce.soapType.xsddateTime
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adDate
                         newColumn.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                    Case Is = salesforce.Sforce.soapType.xsd__double
+                    Case Is = salesforce.Sforce.soapType.xsddouble
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adDouble
                         newColumn.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                    Case Is = salesforce.Sforce.soapType.xsd__int
+                    Case Is = salesforce.Sforce.soapType.xsdint
                         newColumn = New ADOX.Column
                         newColumn.Name = rf.name
                         newColumn.Type = ADOX.DataTypeEnum.adInteger

@@ -748,12 +748,12 @@ Public Class FieldRules
         util.LoadSoapArray(inType, returnValue)
 
         Select Case inType
-            Case salesforce.Sforce.soapType.[string]
-                util.LoadSoapArray(salesforce.Sforce.soapType.ID, returnValue)
-            Case salesforce.Sforce.soapType.dateTime
-                util.LoadSoapArray(salesforce.Sforce.soapType.[date], returnValue)
-            Case salesforce.Sforce.soapType.[double]
-                util.LoadSoapArray(salesforce.Sforce.soapType.int, returnValue)
+            Case salesforce.Sforce.soapType.xsdstring
+                util.LoadSoapArray(salesforce.Sforce.soapType.tnsID, returnValue)
+            Case salesforce.Sforce.soapType.xsddateTime
+                util.LoadSoapArray(salesforce.Sforce.soapType.xsddate, returnValue)
+            Case salesforce.Sforce.soapType.xsddouble
+                util.LoadSoapArray(salesforce.Sforce.soapType.xsdint, returnValue)
         End Select
 
         Return returnValue

@@ -232,7 +232,7 @@ Public Class JunkFilter
                         If Not fc.EscapeCancel Then
                             GridEXJunk.CurrentRow.DataRow("field") = fc.SelectedField
                             GridEXJunk.CurrentRow.DataRow("Filter") = ""
-                            If fc.SelectedType = salesforce.Sforce.FieldType.date_ Or fc.SelectedType = salesforce.Sforce.FieldType.datetime_ Then
+                            If fc.SelectedType = salesforce.Sforce.soapType.xsddate Or fc.SelectedType = salesforce.Sforce.soapType.xsddateTime Then
                                 GridEXJunk.CurrentRow.DataRow("Value") = Now.ToString
                             Else
                                 GridEXJunk.CurrentRow.DataRow("Value") = ""

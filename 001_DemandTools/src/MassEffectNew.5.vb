@@ -42,7 +42,7 @@ Partial Public Class MassEffectNew
             End With
             For Each dOmb In doResult.fields
                 'look for the empty id field
-                If dOmb.type = fieldType.id Then
+                If dOmb.type = salesforce.Sforce.fieldType.id Then
                     ' Text and SortTag carry a leading space while Tag holds the bare name, so
                     ' code that needs the field name must read Tag, not Text.
                     myTreeNode = New TreeNode(" " & dOmb.name)
@@ -94,7 +94,7 @@ Partial Public Class MassEffectNew
                 .SortTag = doResult.name
             End With
             For Each dOmb In doResult.fields
-                If dOmb.type = fieldType.id Then
+                If dOmb.type = salesforce.Sforce.fieldType.id Then
                     myTreeNode = New TreeNode(" " & dOmb.name)
                     myTreeNode.Tag = dOmb.name
                     myTreeNode.SortTag = " " & dOmb.name
@@ -183,7 +183,7 @@ Partial Public Class MassEffectNew
                 .SortTag = doResult.name
             End With
             For Each dOmb In doResult.fields
-                If dOmb.type = fieldType.id Then
+                If dOmb.type = salesforce.Sforce.fieldType.id Then
                     myTreeNode = New TreeNode(dOmb.name)
                     myTreeNode.Tag = dOmb.name
                     upsertModNode.Tag = dOmb.name
@@ -203,7 +203,7 @@ Partial Public Class MassEffectNew
                 .SortTag = doResult.name
             End With
             For Each dOmb In doResult.fields
-                If dOmb.type = fieldType.id Then
+                If dOmb.type = salesforce.Sforce.fieldType.id Then
                     myTreeNode = New TreeNode(dOmb.name)
                     myTreeNode.Tag = dOmb.name
                     upsertModNode.Tag = dOmb.name

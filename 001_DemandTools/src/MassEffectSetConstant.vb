@@ -480,7 +480,7 @@ Public Class MassEffectSetConstant
                 m_SetValue = makePickOr(Me.checkListBoxDT_Value)
             Else
                 Select Case CType(drow(0).Item("soapType"), salesforce.Sforce.soapType)
-                    Case salesforce.Sforce.soapType.string
+                    Case salesforce.Sforce.soapType.xsdstring
                         ' Combobox and plain string fields come from the text box. Picklists come
                         ' from the checked items.
                         If Not util.inList(util.DbVarAsString(drow(0).Item("displayType")), "picklist,multipicklist") Then
@@ -497,22 +497,22 @@ Public Class MassEffectSetConstant
                         Else
                             m_SetValue = makePickOr(Me.checkListBoxDT_Value)
                         End If
-                    Case salesforce.Sforce.soapType.double
+                    Case salesforce.Sforce.soapType.xsddouble
                         m_SetValue = makeDouble(Me.TbValue.Text)
-                    Case salesforce.Sforce.soapType.int
+                    Case salesforce.Sforce.soapType.xsdint
                         m_SetValue = makeInteger(Me.TbValue.Text)
-                    Case salesforce.Sforce.soapType.boolean
+                    Case salesforce.Sforce.soapType.xsdboolean
                         m_SetValue = makePickOr(Me.checkListBoxDT_Value)
                     ' Date fields are formatted from the local value with no zone shift. Datetimes
                     ' are converted to UTC first, so 14:30 at UTC+2 becomes "...T12:30:00Z". The T
                     ' and Z are copied literally.
-                    Case salesforce.Sforce.soapType.datetime, salesforce.Sforce.soapType.date
+                    Case salesforce.Sforce.soapType.xsddateTime, salesforce.Sforce.soapType.xsddate
                         If CStr(drow(0).Item("displayType")).ToLower.Equals("date") Then
                             m_SetValue = Me.DtValue.Value.ToString("yyyy-MM-dd")
                         Else
                             m_SetValue = Me.DtValue.Value.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ")
                         End If
-                    Case salesforce.Sforce.soapType.ID
+                    Case salesforce.Sforce.soapType.tnsID
                         If util.InListArray(Me.m_Field, OwnerSubs, False) Or util.DbVarAsString(util.getMetaFieldValue(DTGlobalMetaData.MetaDataTable(m_ObjectType), m_Field, "reference")).ToLower.Equals("user") Then
                             m_SetValue = makePickOr(Me.checkListBoxDT_Value)
                         Else

@@ -42,7 +42,7 @@ Partial Public Class PowerGrid
             ' A ALVORIX_ marker means the expression is built here from the values. Otherwise the
             ' syntax is a template with #VALUE# substituted once per value.
             If limitRecordSyntax.IndexOf("ALVORIX_", StringComparison.Ordinal) >= 0 Then
-                If fieldDataType.Equals(Sforce.soapType.ID) Then
+                If fieldDataType.Equals(Sforce.soapType.tnsID) Then
                     ' Id:  IN list built from the pipe-separated values
                     tmpString.Append(fieldStr & " ")
                     If limitRecordSyntax.IndexOf("ALVORIX_NOT", StringComparison.Ordinal) >= 0 Then tmpString.Append("NOT ")

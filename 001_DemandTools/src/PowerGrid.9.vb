@@ -59,20 +59,20 @@ Partial Public Class PowerGrid
 					End If
 				Else
 					Select Case dr("SoapType")
-						Case Sforce.soapType.tboolean
+						Case Sforce.soapType.xsdboolean
 							gc.ColumnType = ColumnType.Text
 							gc.EditType = EditType.CheckBox
-						Case Sforce.soapType.tdate
+						Case Sforce.soapType.xsddate
 							gc.ColumnType = ColumnType.Text
 							gc.EditType = EditType.CalendarCombo
 							gc.FormatString = "d"
-						Case Sforce.soapType.tdateTime
+						Case Sforce.soapType.xsddateTime
 							gc.ColumnType = ColumnType.Text
 							gc.EditType = EditType.CalendarCombo
-						Case Sforce.soapType.tid
+						Case Sforce.soapType.tnsID
 							gc.ColumnType = ColumnType.Text
 							gc.EditType = EditType.TextBox
-						Case Sforce.soapType.Number
+						Case Sforce.soapType.xsddouble
 							' Shows up to 15 decimals with no trailing zeros, so 2.50 displays
 							' as 2.5 and 3.0 as 3.
 							gc.FormatString = "0.###############"

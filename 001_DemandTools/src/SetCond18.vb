@@ -467,17 +467,17 @@ Public Class SetCond18
                 ' will match.
                 If name.ToLower.Equals(field.Replace(".", "AlvoRix_dot").ToLower) Then
                     Select Case util.getSoapTypeExtended(DTGlobalMetaData.MetaDataTable(m_object), field)
-                        Case salesforce.Sforce.soapType.xsd_boolean
+                        Case salesforce.Sforce.soapType.xsdboolean
                             value = True
-                        Case salesforce.Sforce.soapType.xsd_double
+                        Case salesforce.Sforce.soapType.xsddouble
                             value = 123.456
-                        Case salesforce.Sforce.soapType.xsd_int
+                        Case salesforce.Sforce.soapType.xsdint
                             value = 123
-                        Case salesforce.Sforce.soapType.xsd_string
+                        Case salesforce.Sforce.soapType.xsdstring
                             value = "123 main st"
-                        Case salesforce.Sforce.soapType.xsd_date
+                        Case salesforce.Sforce.soapType.xsddate
                             value = Now
-                        Case salesforce.Sforce.soapType.xsd_dateTime
+                        Case salesforce.Sforce.soapType.xsddateTime
                             value = Now
                         Case Else
                             value = "123 main st"

@@ -385,7 +385,7 @@ Partial Public Class SingleTableDedupe26
             col.Width = 100
             col.Caption = CStr(sourceRow.Item("Label"))
             col.EditType = EditType.NoEdit
-            If sourceRow.Item("SoapType") = soapType.xsdouble Then
+            If sourceRow.Item("SoapType") = salesforce.Sforce.soapType.xsddouble Then
                 ' Doubles show up to 15 decimals without trailing zeros, so 2.50 displays as 2.5.
                 col.FormatString = "0.###############"
             End If

@@ -448,7 +448,7 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
                             If cField.FieldLength <= 255 AndAlso _
                                 util.getSoapTypeExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(objectName), _
                                                         cField.FieldName) _
-                                                        .Equals(salesforce.Sforce.soapType.string) Then
+                                                        .Equals(salesforce.Sforce.soapType.xsdstring) Then
                                 newTable.AddColumn(cField.FieldName, cField.FieldType, 255)
                             Else
                                 newTable.AddColumn(cField.FieldName, cField.FieldType, cField.FieldLength)
@@ -481,7 +481,7 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
                             If fieldSizeList(I) <= 255 AndAlso _
                                 util.getSoapTypeExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(objectName), _
                                                         fieldList(I)) _
-                                                        .Equals(salesforce.Sforce.soapType.string) Then
+                                                        .Equals(salesforce.Sforce.soapType.xsdstring) Then
                                 newTable.AddColumn(fieldList(I), [cType], 255)
                             Else
                                 newTable.AddColumn(fieldList(I), [cType], fieldSizeList(I))
@@ -536,13 +536,13 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
         ' Any type not listed, strings included, becomes NVarChar. The caller switches to NText by
         ' length.
         Select Case intype
-            Case soapType.boolean
+            Case salesforce.Sforce.soapType.xsdboolean
                 Return VistaDBType.Bit
-            Case soapType.date, soapType.datetime, soapType.time
+            Case salesforce.Sforce.soapType.xsddate, salesforce.Sforce.soapType.xsddateTime, salesforce.Sforce.soapType.xsdtime
                 Return VistaDBType.DateTime
-            Case soapType.double
+            Case salesforce.Sforce.soapType.xsddouble
                 Return VistaDBType.Float
-            Case soapType.int
+            Case salesforce.Sforce.soapType.xsdint
                 Return VistaDBType.Int
             Case Else
                 Return VistaDBType.NVarChar

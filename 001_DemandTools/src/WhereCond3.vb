@@ -515,7 +515,7 @@ Public Class WhereCond3
 			CbCompare.Items.Clear()
 			SetOperator(fieldTreeWhere.ft_WhereField)
 			Select Case CType(fieldTreeWhere.ft_WhereField.SoapType, soapType)
-				Case soapType.soapdate, soapType.soapdatetime
+				Case soapType.xsddate, soapType.xsddateTime
 					' For date fields, a stored date literal is itself an operator-list entry, so
 					' it is restored into the operator box instead of the value editor.
 					If IsStringDateLiteral(wherevalue) Then

@@ -82,7 +82,7 @@ Partial Public Class mc18
             Refresh()
             Try
                 UiComboBoxChangeObject.Items.Clear()
-                For Each sfObj As Sforce.DescribeGlobalSObjectResult In DTGlobalMetaData.SalesforceObjects.sobjects
+                For Each sfObj As salesforce.Sforce.DescribeGlobalSObjectResult In DTGlobalMetaData.SalesforceObjects.sobjects
                     ' Only objects the API reports as updateable are offered.
                     If sfObj.updateable Then UiComboBoxChangeObject.Items.Add(sfObj.name)
                 Next
@@ -215,7 +215,7 @@ Partial Public Class mc18
             col.EditType = EditType.NoEdit
             ' Doubles show up to 15 decimals with no trailing zeros or group separators, for
             ' example 1234.5 displays as "1234.5".
-            If row("SoapType") = Sforce.soapType.xsddouble Then
+            If row("SoapType") = salesforce.Sforce.soapType.xsddouble Then
                 col.FormatString = "0.###############"
             End If
 

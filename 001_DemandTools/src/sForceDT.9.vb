@@ -1,6 +1,6 @@
 Imports System.Collections.Specialized
 Imports DataStreams.Csv
-Imports Salesforce = salesforce.Sforce
+Imports Sforce = salesforce.Sforce
 Imports System.Xml
 
 Partial Public Class sForceDT
@@ -12,7 +12,7 @@ Partial Public Class sForceDT
         Private Sub writeCSVline(ByRef singleEnt As ListDictionary,
                                  ByRef csvWriter As CsvWriter,
                                  ByRef pullFields As String(),
-                                 ByRef pullTypes As Salesforce.soapType())
+                                 ByRef pullTypes As Sforce.soapType())
 
             ' pullTypes must run parallel to pullFields, and columns follow pullFields order.
             Dim newRecord(pullFields.Length - 1) As String

@@ -1508,17 +1508,17 @@ Public Class sfBulkDataJob
         ' needs both a CSV column and an Access field of that name.
         For Each thisField As salesforce.Sforce.Field In StartupGlobals.DTGlobalMetaData(_mCurrentJob.object).fields
             ' base64 and ID fields are never written to Access.
-            If Not (thisField.soapType.Equals(salesforce.Sforce.soapType.base64Binary) Or thisField.soapType.Equals(salesforce.Sforce.soapType.ID)) Then
+            If Not (thisField.soapType.Equals(salesforce.Sforce.soapType.xsdbase64Binary) Or thisField.soapType.Equals(salesforce.Sforce.soapType.tnsID)) Then
                 thisValue = reader(thisField.name)
                 If thisValue.Length > 0 Then
                     Select Case thisField.soapType
-                        Case salesforce.Sforce.soapType.datetime, salesforce.Sforce.soapType.time
+                        Case salesforce.Sforce.soapType.xsddateTime, salesforce.Sforce.soapType.xsdtime
                             ' DateTime.Parse uses the current culture and turns a UTC value ending
                             ' in Z into local time before it is reformatted.
                             thisValue = DateTime.Parse(thisValue).ToString("yyyy-MM-dd HH:mm:ss")
-                        Case salesforce.Sforce.soapType.date
+                        Case salesforce.Sforce.soapType.xsddate
                             thisValue = DateTime.Parse(thisValue).ToString("yyyy-MM-dd")
-                        Case salesforce.Sforce.soapType.double
+                        Case salesforce.Sforce.soapType.xsddouble
                             ' The number is parsed with DTCulture but turned back into text by
                             ' CStr, which uses the current culture.
                             thisValue = CStr(Double.Parse(thisValue, DTCulture.NumberFormat))

@@ -449,7 +449,7 @@ Public Class BulkLoadTable
     Private Function bulkGetFieldsForObject() As String
         Dim sb As New StringBuilder
         For Each f As Sforce.Field In DTGlobalMetaData(sfdcObject).fields
-            If Not (f.soapType.Equals(Sforce.soapType.address) Or f.soapType.Equals(Sforce.soapType.location)) Then
+            If Not (f.soapType.Equals(Sforce.soapType.tnsaddress) Or f.soapType.Equals(Sforce.soapType.tnslocation)) Then
                 sb.Append(f.name)
                 sb.Append(",")
             End If
@@ -509,42 +509,42 @@ Public Class BulkLoadTable
             End If
             For Each sfdcField In sfDesc.fields
 
-                If Not (sfdcField.soapType.Equals(Sforce.soapType.address) Or sfdcField.soapType.Equals(Sforce.soapType.location)) Then
+                If Not (sfdcField.soapType.Equals(Sforce.soapType.tnsaddress) Or sfdcField.soapType.Equals(Sforce.soapType.tnslocation)) Then
                     Select Case sfdcField.soapType
-                        Case Sforce.soapType.ID
+                        Case Sforce.soapType.tnsID
                             col = New ADOX.Column
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adVarWChar
                             ' Salesforce IDs are at most 18 characters long.
                             col.DefinedSize = 18
                             col.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                        Case Sforce.soapType.base64Binary
+                        Case Sforce.soapType.xsdbase64Binary
                             col = New ADOX.Column
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adLongVarWChar
                             col.DefinedSize = sfdcField.length
                             col.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                        Case Sforce.soapType.boolean
+                        Case Sforce.soapType.xsdboolean
                             col = New ADOX.Column
                             ' Boolean columns are the only ones not marked nullable.
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adBoolean
-                        Case Sforce.soapType.dateTime
+                        Case Sforce.soapType.xsddateTime
                             col = New ADOX.Column
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adDate
                             col.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                        Case Sforce.soapType.date
+                        Case Sforce.soapType.xsddate
                             col = New ADOX.Column
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adDate
                             col.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                        Case Sforce.soapType.double
+                        Case Sforce.soapType.xsddouble
                             col = New ADOX.Column
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adDouble
                             col.Attributes = ADOX.ColumnAttributesEnum.adColNullable
-                        Case Sforce.soapType.int
+                        Case Sforce.soapType.xsdint
                             col = New ADOX.Column
                             col.Name = sfdcField.name
                             col.Type = ADOX.DataTypeEnum.adInteger

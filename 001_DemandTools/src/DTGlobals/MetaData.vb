@@ -807,7 +807,7 @@ Public Class MetaData
             For Each dResult In doResults.fields
                 ' Address and location compound fields are left out of this table. The
                 ' l_getMetaData overloads keep them.
-                If Not (dResult.soapType.Equals(salesforce.Sforce.soapType.tns__address) Or dResult.soapType.Equals(salesforce.Sforce.soapType.tns__location)) Then
+                If Not (dResult.soapType.Equals(salesforce.Sforce.soapType.tnsaddress) Or dResult.soapType.Equals(salesforce.Sforce.soapType.tnslocation)) Then
                     dRow = dMetaDataDatatable.NewRow()
                     dPickEntry = ""
                     dRow("createable") = dResult.createable
