@@ -148,7 +148,7 @@ Public Class CheckListBoxDT_Tree : Inherits LidorSystems.IntegralUI.Lists.TreeVi
         End Get
     End Property
 
-    Public ReadOnly Property CheckedItemTagList(ByVal sepChar As String) As String
+    Public Default ReadOnly Property CheckedItemTagList(ByVal sepChar As String) As String
         Get
             Dim ReturnString As String = ""
             For Each c_lbi As CheckListBoxDT_Tree_Item In Nodes
@@ -311,7 +311,7 @@ Public Class CheckListBoxDT_Tree : Inherits LidorSystems.IntegralUI.Lists.TreeVi
         ScrollBarUseTheme = True
         ScrollBarVisualStyle = VisualStyle.Office2007
         ' Ascending sorting is what orders nodes by their SortTag.
-        Sorting = SortOrder.Ascending
+        Sorting = Windows.Forms.SortOrder.Ascending
         KeySearchMode = KeySearchMode.ByTextPartial
         FormatStyle.BorderCornerShape.BottomLeft = CornerShape.Square
         FormatStyle.BorderCornerShape.BottomRight = CornerShape.Square

@@ -207,7 +207,7 @@ Public Class ScenarioDirectory
             TreeListViewScenario.ResumeUpdate()
         End If
         ' This overrides the Descending order set in the designer and applies to every rebuild.
-        TreeListViewScenario.Sorting = SortOrder.Ascending
+        TreeListViewScenario.Sorting = Windows.Forms.SortOrder.Ascending
     End Sub
 
     Private Sub LoadDirectoryInTreeListView(ByVal parentNode As TreeListViewNode, ByVal di As DirectoryInfo)

@@ -50,7 +50,7 @@ Public Class StringChooser
                 Me.treeViewFunctions.Nodes.Add(nodeFunction)
             Next
             Me.treeViewFunctions.ResumeUpdate()
-            Me.treeViewFunctions.Sorting = SortOrder.Ascending
+            Me.treeViewFunctions.Sorting = Windows.Forms.SortOrder.Ascending
         End Set
     End Property
     ''' <summary>
