@@ -110,7 +110,7 @@ Module EntityHelpers
 
         Select Case fieldtype
             Case "boolean"
-                Return XrmDataType.TwoOptions
+                Return XrmDataType.Boolean
             Case "customer"
                 Return XrmDataType.Customer
             Case "date"
@@ -120,21 +120,21 @@ Module EntityHelpers
             Case "decimal"
                 Return XrmDataType.Decimal
             Case "money"
-                Return XrmDataType.Money
+                Return XrmDataType.Currency
             Case "double"
-                Return XrmDataType.FloatingPoint
+                Return XrmDataType.Float
             Case "integer", "state", "status", "bigint"
                 Return XrmDataType.WholeNumber
             Case "lookup", "uniqueidentifier", "entityname", "owner"
-                Return XrmDataType.Lookup
+                Return XrmDataType.EntityReference
             Case "memo", "string", "virtual", "managedproperty"
-                Return XrmDataType.String
+                Return XrmDataType.Text
             Case "picklist", "optionset"
-                Return XrmDataType.Picklist
+                Return XrmDataType.Optionset
             Case "multiselectpicklist", "multiselectoptionset"
-                Return XrmDataType.MultiSelectPicklist
+                Return XrmDataType.MultiselectOptionset
             Case Else
-                Return XrmDataType.String
+                Return XrmDataType.Text
         End Select
     End Function
 

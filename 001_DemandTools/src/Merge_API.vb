@@ -144,7 +144,7 @@ Public Class Merge_API
                     cUpdate.Success = False
                     cSlave.Success = False
                     cSlave.ErrorMsg = Resp.Fault.Message()
-                ElseIf Resp.OperationStatus = Helpers.OperationStaus.CompletedSuccessfully Then
+                ElseIf Resp.OperationStatus = Helpers.OperationStaus.Success Then
                     cSlave.Success = True
                 End If
             End If

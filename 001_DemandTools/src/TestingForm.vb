@@ -83,7 +83,7 @@ Public Class TestingForm
 
         Dim veq As New VesRequest
         Dim vea As New VesAuth
-        Dim vear As VesAuthResponse
+        Dim vear As VesResponse
         veq.accountName = "SampleAccount"
         veq.activeUserCount = StartupGlobals.DTGlobalMetaData.UserMetaInforation.UserCount
         veq.externalUserId = StartupGlobals.DTGlobalPrims.CrmApiWrapper.UserId
@@ -124,7 +124,7 @@ Public Class TestingForm
             If response.OperationStatus = OperationStaus.Faulted Then
                 Console.WriteLine(String.Format("Error Message: {0}", response.Fault.Message))
                 Console.WriteLine(String.Format("Subordinate Id: {0}", response.SubordinateId))
-            ElseIf response.OperationStatus = OperationStaus.RanToCompletion Then
+            ElseIf response.OperationStatus = OperationStaus.Success Then
             End If
         Next
     End Sub
