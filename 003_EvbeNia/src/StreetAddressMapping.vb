@@ -132,14 +132,14 @@ Public Class ParseStreetBuilder
     End Property
 
     ''' <summary>
-    ''' Returns the last used index of the run reached by stepping Direction from startIDX, not a
-    ''' free index. It returns startIDX itself when the neighbour is free. The walls end a forward
-    ''' walk at AddressArray.Length and a backward walk at -1.
+    ''' Returns the last free index of the run reached by stepping Direction from startIDX. It
+    ''' returns startIDX itself when the neighbour is used. The walls stop a forward walk at
+    ''' AddressArray.Length - 1 and a backward walk at 0.
     ''' </summary>
     Public ReadOnly Property NextAvailableIndex(ByVal startIDX As Integer, Optional ByVal Direction As Integer = 1) As Integer
         Get
             While True
-                If IndexUsed(startIDX + Direction) Then
+                If Not IndexUsed(startIDX + Direction) Then
                     startIDX = startIDX + Direction
                 Else
                     Return startIDX

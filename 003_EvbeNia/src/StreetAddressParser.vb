@@ -243,7 +243,7 @@ Public Class StreetAddressParser
 
                 'Found a suite type now what? First save position: 
                 addressStorage.fidx_SuiteType = idx
-                addressStorage.SuiteType = checkToken.SuiteTypeName
+                addressStorage.SuiteType = checkToken.SuiteType
 
                 'if this suitype is h/apt/unit4, then asume that the number is either before or after
                 'this entry. PreAndPost says whether the suite number may stand before the suite type.

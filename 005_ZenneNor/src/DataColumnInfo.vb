@@ -234,7 +234,8 @@ Public Class DataColumnInfo
                     odbcConnectionToCharlie = Nothing
 
                 Case Else
-                    Dim oleDbCmd As New OleDbCommand
+                    ' Made only where OLE DB is used: under Mono an OleDb object fails when it is finalized, used or not.
+                    Dim oleDbCmd As OleDbCommand = Nothing
 
                     Select Case Path.GetExtension(Me.InputFile).ToLower
                         Case ".csv", ".tab"
@@ -403,6 +404,7 @@ Public Class DataColumnInfo
                                         _outputColumns(iC) = L_ds.Tables(Me.InputTable).Columns(iC).ColumnName
                                     Next iC
 
+                                    oleDbCmd = New OleDbCommand
                                     oleDbCmd.CommandText = _
                                         "Select count(*) from [" & Replace(Me.InputTable, "]", "]]") & "]"
                                     oleDbCmd.Connection = _
@@ -441,6 +443,7 @@ Public Class DataColumnInfo
                                     _outputColumns(iC) = L_ds.Tables(Me.InputTable).Columns(iC).ColumnName
                                 Next iC
 
+                                oleDbCmd = New OleDbCommand
                                 oleDbCmd.CommandText = _
                                     "Select count(*) from [" & Replace(Me.InputTable, "]", "]]") & "]"
                                 oleDbCmd.Connection = _

@@ -18,7 +18,7 @@ Public Class CleanCompanyName
         m_CleanDataSet.Reset()
         ' A read failure here reaches the caller. Failures inside the Try are swallowed and leave
         ' the dictionaries as filled up to that point.
-        m_CleanDataSet.ReadXml(m_LoadDir + "ReplaceList.xml")
+        m_CleanDataSet.ReadXml(m_LoadDir + "replacelist.xml")
         Try
             Call checkFixReplaceList(m_CleanDataSet)
             ' Replacement Dictionary ---------------------------------------------------------------------------------------
@@ -53,7 +53,7 @@ Public Class CleanCompanyName
             ccnEdt.officeFormAdornerDT.VisualStyle = vsm.FormAdornerVisualStyle
             ccnEdt.officeFormAdornerDT.OfficeColorScheme = vsm.FormAdornerVisualStyleOfficeColorScheme
         End If
-        ccnEdt.replaceXMLfile = m_LoadDir + "Replacelist.xml"
+        ccnEdt.replaceXMLfile = m_LoadDir + "replacelist.xml"
         ccnEdt.ShowDialog()
         ' Reload only when the dialog reports a change, which rebuilds all three dictionaries from
         ' the file.

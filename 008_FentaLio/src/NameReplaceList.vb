@@ -14,7 +14,7 @@ Imports System.Data.OleDb
             m_CaseSensitive = CaseSensitiveIn
             m_LoadDirectory = loadDirectory
             Dictionary.Clear()
-            Load(loadDirectory & "NameReplaceList.xml", "ReplaceVal")
+            Load(loadDirectory & "namereplacelist.xml", "ReplaceVal")
         Catch ex As Exception
         End Try
     End Sub
@@ -32,7 +32,7 @@ Imports System.Data.OleDb
             ' Clearing first is required; otherwise reloaded keys would collide with the old ones
             ' and Add would throw.
             Dictionary.Clear()
-            Load(m_LoadDirectory & "NameReplaceList.xml", "ReplaceVal")
+            Load(m_LoadDirectory & "namereplacelist.xml", "ReplaceVal")
         Catch ex As Exception
         End Try
     End Sub
@@ -48,7 +48,7 @@ Imports System.Data.OleDb
             ReplaceForm.officeFormAdornerDT.OfficeColorScheme = vsm.FormAdornerVisualStyleOfficeColorScheme
         End If
 
-        ReplaceForm.replaceXMLfile = m_LoadDirectory & "Namereplacelist.xml"
+        ReplaceForm.replaceXMLfile = m_LoadDirectory & "namereplacelist.xml"
         ReplaceForm.ShowDialog()
         ' Reload so that changes saved in the dialog take effect at once.
         ReLoad()
