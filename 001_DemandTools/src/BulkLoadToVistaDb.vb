@@ -1264,14 +1264,14 @@ Public Class BulkLoadToVistaDb
         Dim currentRecord As Integer = 1
         Dim parArray(_mInputScenario.MatchesCount - 1) As String
         Dim iNumberOfSteps As Integer = getMaxSteps()
-        Dim parList(iNumberOfSteps - 1) As FentaLio.CRMfusion_keymatch
+        Dim parList(iNumberOfSteps - 1) As FentaLio.AlvoRix_keymatch
         Dim stepFound As Integer
         For i As Integer = 0 To iNumberOfSteps - 1
-            parList(i) = New CRMfusion_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList)
+            parList(i) = New AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList)
         Next
-        Dim tasks As New List(Of Task(Of CRMfusion_keymatch))
-        Dim objC As CRMfusion_keymatch
-        Dim newTask As Task(Of CRMfusion_keymatch)
+        Dim tasks As New List(Of Task(Of AlvoRix_keymatch))
+        Dim objC As AlvoRix_keymatch
+        Dim newTask As Task(Of AlvoRix_keymatch)
 
         ' This value is used only in the progress text.
         Dim totalSfdcRecords As Integer = BulkJob.JobDetails.numberRecordsProcessed
@@ -1320,7 +1320,7 @@ Public Class BulkLoadToVistaDb
                                 objC.par_RegExText = CStr(row.Item("RegEx"))
                                 objC.par_ResultValue = ""
 
-                                newTask = Task(Of CRMfusion_keymatch).Factory.StartNew(AddressOf objC.GenerateMapValueExtended)
+                                newTask = Task(Of AlvoRix_keymatch).Factory.StartNew(AddressOf objC.GenerateMapValueExtended)
                                 tasks.Add(newTask)
                                 stepFound += 1
                             Next
@@ -1481,13 +1481,13 @@ Public Class BulkLoadToVistaDb
         Dim parArray(_mInputScenario.MatchesCount - 1) As String
         ' There is one worker per mapping row across all steps, not one per step.
         Dim iNumberOfSteps As Integer = getMaxSteps()
-        Dim parList(iNumberOfSteps - 1) As FentaLio.CRMfusion_keymatch
+        Dim parList(iNumberOfSteps - 1) As FentaLio.AlvoRix_keymatch
         For i As Integer = 0 To iNumberOfSteps - 1
-            parList(i) = New CRMfusion_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList)
+            parList(i) = New AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList)
         Next
-        Dim tasks As New List(Of Task(Of CRMfusion_keymatch))
-        Dim objC As CRMfusion_keymatch
-        Dim newTask As Task(Of CRMfusion_keymatch)
+        Dim tasks As New List(Of Task(Of AlvoRix_keymatch))
+        Dim objC As AlvoRix_keymatch
+        Dim newTask As Task(Of AlvoRix_keymatch)
 
         Dim sMatchValue As String = String.Empty
         Dim sMatchHold As String = String.Empty
@@ -1533,7 +1533,7 @@ Public Class BulkLoadToVistaDb
                         objC.par_BlankReturn = "XXXXXX"
                         objC.par_MatchBlank = CBool(row.Item("MatchBlank"))
 
-                        newTask = Task(Of CRMfusion_keymatch).Factory.StartNew(AddressOf objC.GenerateMapValueExtended)
+                        newTask = Task(Of AlvoRix_keymatch).Factory.StartNew(AddressOf objC.GenerateMapValueExtended)
                         tasks.Add(newTask)
                         stepFound += 1
                     Next

@@ -478,7 +478,7 @@ Public Class CrmApi
     ''' This is the default property, so the API object can be indexed directly by object name. It
     ''' fills the cache on first use and returns Nothing if the attribute fill failed.
     ''' </summary>
-    Default ReadOnly Property GetMetaData(ByVal crmObject) As DataTable
+    Default ReadOnly Property Item(ByVal crmObject) As DataTable
         Get
             If Not TabExists(_mMetaDataCache, crmObject) Then
                 FillMetaData(crmObject)

@@ -33,4 +33,23 @@ Public Class Encryption64
         End If
     End Function
 
+    ''' <summary>
+    ''' Saves the setting in the form DecryptFromBase64String reads back with the same key: DES
+    ''' with the key's first 8 characters and the IV above, as Base64. An empty value is saved as is.
+    ''' </summary>
+    Public Sub SaveSettingEncrypt(ByVal appName As String, ByVal section As String, ByVal settingKey As String, ByVal setting As String, Optional ByVal sEncryptionKey As String = "ENCRYPTION_KEY_PLACEHOLDER")
+        If setting.Length = 0 Then
+            SaveSetting(appName, section, settingKey, setting)
+            Return
+        End If
+        key = System.Text.Encoding.UTF8.GetBytes(Microsoft.VisualBasic.Left(sEncryptionKey, 8))
+        Dim des As New System.Security.Cryptography.DESCryptoServiceProvider()
+        Dim inputByteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(setting)
+        Dim ms As New System.IO.MemoryStream()
+        Dim cs As New System.Security.Cryptography.CryptoStream(ms, des.CreateEncryptor(key, IV), System.Security.Cryptography.CryptoStreamMode.Write)
+        cs.Write(inputByteArray, 0, inputByteArray.Length)
+        cs.FlushFinalBlock()
+        SaveSetting(appName, section, settingKey, System.Convert.ToBase64String(ms.ToArray))
+    End Sub
+
 End Class

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports AlvoRixDataLoader
 Imports salesforce
 Imports DataTableExport
-Imports DTdataStore
+Imports DemandTools.DTdataStore
 
 Partial Public Class FindIDs_2
     Inherits System.Windows.Forms.UserControl

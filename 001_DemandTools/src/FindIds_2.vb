@@ -99,7 +99,7 @@ Partial Public Class FindIDs_2
 
 
     ' Custom Batch run events
-    Public Event BatchScenarioLoaded As BatchScenarioLoadedEventHandler
+    Private Event BatchScenarioLoaded As BatchScenarioLoadedEventHandler
     Public Event BatchFindIDsFinalSave As BatchFindIDsFinalSaveEventHandler
 
 

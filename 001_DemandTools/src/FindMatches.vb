@@ -1,4 +1,4 @@
-Imports sforce = SforceDT
+Imports sforce = DemandTools.SforceDT
 Imports FentaLio
 
 ''' <summary>

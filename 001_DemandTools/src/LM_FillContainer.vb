@@ -34,7 +34,7 @@ Public Class LM_FillContainer
     ''' Lead marker is used until InputObjectType is set.
     ''' </summary>
     Private _mBlankMatchString As String = "LLLLL_"
-    Public FentaLioObj As FentaLio.CRMfusion_keymatch
+    Public FentaLioObj As FentaLio.AlvoRix_keymatch
 
     Public Sub FillDataSet()
 

@@ -418,11 +418,11 @@ Public Class LM_SelectIntoObjectStorage
     Private _mPullFields As String() = Nothing
     Private _mPullTypes As Integer() = Nothing
 
-    Private _mFentaLioObj As FentaLio.CRMfusion_keymatch
+    Private _mFentaLioObj As FentaLio.AlvoRix_keymatch
 
     Public Sub New()
         sfdcBinding = New SforceGzip
-        _mFentaLioObj = New FentaLio.CRMfusion_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
+        _mFentaLioObj = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
     End Sub
 
     ''' <summary>

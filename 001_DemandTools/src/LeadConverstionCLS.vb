@@ -75,7 +75,7 @@ Partial Public Class LeadConverstionCtl
                     UiButtonNext.Text = "Step 4 - Find Matches -->"
 
                     ' Match rules cannot be added when leads come from a file or DupeBlocker.
-                    If Me.LeadsToCompare.Equals(StartupGlobals.LeadRecordSource.fromFile) Or Me.LeadsToCompare.Equals(StartupGlobals.LeadRecordSource.fromDupeBlocker) Then
+                    If Me.LeadsToCompare.Equals(LeadRecordSource.fromFile) Or Me.LeadsToCompare.Equals(LeadRecordSource.fromDupeBlocker) Then
                         UiButtonAddAccountMatch.Enabled = False
                         UiButtonAddContactMatch.Enabled = False
                     Else

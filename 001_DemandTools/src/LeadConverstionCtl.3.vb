@@ -485,7 +485,7 @@ Partial Public Class LeadConverstionCtl
         newFinalMatchControl.ShowRelationships = Not (UseBulk)
         newFinalMatchControl.leadSettings1.SetTaskStatus = Me._mAvailableTaskStatus
         newFinalMatchControl.leadSettings1.SetTaskPriority = Me._mAvailableTaskPriority
-        newFinalMatchControl.leadSettings1.cRMfusionCalControlExtraTask.SetValue = "Today"
+        newFinalMatchControl.leadSettings1.alvoRixCalControlExtraTask.SetValue = "Today"
         newFinalMatchControl.leadSettings1.MatchType = DemandTools.LeadConvertMatchType.finalMatch
         util.setHelpIconVisibility(newFinalMatchControl, StartupGlobals.DTGlobalPrims.ShowHelpIcons)
         util.setVisualStyleManager(StartupGlobals.DTGlobalPrims.VisualStyleInformationDT, newFinalMatchControl)

@@ -121,7 +121,7 @@ Partial Public Class LeadConverstionCtl
 		Else
 			'Populate the storage object with lead data from the Salesforce SOQL statement provided in the use scope objects
 			Select Case _mCurrentScenario.RecordSource
-				Case LeadRecordSource.byCondition
+				Case LeadRecordSource.whereCondition
 					If _mCurrentScenario.LeadWhereUseAll = False Then
 						' The saved lead condition is extended with an AND, so it must be a
 						' complete WHERE fragment. With LeadWhereUseAll only the unconverted

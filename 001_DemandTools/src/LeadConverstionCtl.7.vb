@@ -9,7 +9,7 @@ Imports System.Data.OleDb
 
 Imports DemandTools.sForceDT
 
-Imports FentaLio.CRMfusion_keymatch
+Imports FentaLio.AlvoRix_keymatch
 
 Imports Janus.Windows.GridEX
 

@@ -337,7 +337,7 @@ Partial Public Class MassEffectNew
             SaveFileScenario.InitialDirectory = IO.Path.GetDirectoryName(DTGlobalPrims.commandLineParse.ScenarioFile)
             SaveFileScenario.FileName = DTGlobalPrims.commandLineParse.ScenarioFile
         Else
-            SaveFileScenario.InitialDirectory = ScheduleME_defaultDirectory
+            SaveFileScenario.InitialDirectory = DTGlobalFiles.ScheduleME_defaultDirectory
             SaveFileScenario.FileName = ""
         End If
 
@@ -346,8 +346,8 @@ Partial Public Class MassEffectNew
             SaveScenario(SaveFileScenario.FileName)
             ' The folder is remembered, and stored with SaveSetting, only after the user confirms
             ' the dialog.
-            ScheduleME_defaultDirectory = IO.Path.GetDirectoryName(SaveFileScenario.FileName)
-            SaveSetting("DemandTools", "Globals", "ScheduleME_defaultDirectory", ScheduleME_defaultDirectory)
+            DTGlobalFiles.ScheduleME_defaultDirectory = IO.Path.GetDirectoryName(SaveFileScenario.FileName)
+            SaveSetting("DemandTools", "Globals", "ScheduleME_defaultDirectory", DTGlobalFiles.ScheduleME_defaultDirectory)
         End If
 
     End Sub
@@ -358,13 +358,13 @@ Partial Public Class MassEffectNew
             MsgBox("You must select your input data source first", MsgBoxStyle.Information, "MassEffect")
             Exit Sub
         End If
-        OpenFileScenario.InitialDirectory = ScheduleME_defaultDirectory
+        OpenFileScenario.InitialDirectory = DTGlobalFiles.ScheduleME_defaultDirectory
         OpenFileScenario.DefaultExt = "MExml"
         OpenFileScenario.Filter = My.Resources.MassEffectNew_UiButtonLoadScenarioClick_MassEffect_Scenarios___MExml
         If OpenFileScenario.ShowDialog = DialogResult.OK Then
             LoadScenario(OpenFileScenario.FileName)
-            ScheduleME_defaultDirectory = IO.Path.GetDirectoryName(OpenFileScenario.FileName)
-            SaveSetting("DemandTools", "Globals", "ScheduleME_defaultDirectory", ScheduleME_defaultDirectory)
+            DTGlobalFiles.ScheduleME_defaultDirectory = IO.Path.GetDirectoryName(OpenFileScenario.FileName)
+            SaveSetting("DemandTools", "Globals", "ScheduleME_defaultDirectory", DTGlobalFiles.ScheduleME_defaultDirectory)
         End If
     End Sub
 

@@ -486,7 +486,7 @@ Partial Public Class MassEffectNew
                         sSaveString = m.ConstantValue
                         'check for NOW time FIELD
                         If sSaveString.Equals("MassEffect Load Date/Time") Then
-                            If m.MatchType = AlvoRixDataLoader.enMatchType.DateTime Then
+                            If m.MatchType = DTdataStore.eMatchType.isDateTime Then
                                 Dim nowDate As Date
                                 nowDate = Now
                                 Dim unDate As Date = nowDate.ToUniversalTime

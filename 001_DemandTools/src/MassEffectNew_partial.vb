@@ -281,7 +281,7 @@ Partial Public Class MassEffectNew
                         ' ISO 8601 form ending in Z, e.g. 2024-05-01T14:30:00Z. Other fields get
                         ' the local date only.
                         If ItemValue.Equals("MassEffect Load Date/Time") Then
-                            If colEl.MatchType = DTdataStore.MatchTypes.wsdlIsDateTime Then
+                            If colEl.MatchType = DTdataStore.eMatchType.isDateTime Then
                                 Dim res As Date = Now
                                 res = res.ToUniversalTime
                                 ItemValue = res.ToString("yyyy-MM-ddTHH:mm:ssZ")

@@ -159,7 +159,7 @@ Partial Public Class PowerGrid
     ''' <summary>
     ''' Sorting always uses CRMfusion__Index as the only grid sort key. The chosen fields are kept
     ''' in CurrentSortOrder and CurrentSortAscending, which are set before
-    ''' ReOrderCrmfusionIndexColumn runs. Passing Nothing for the fields clears the sort.
+    ''' ReOrderAlvorixIndexColumn runs. Passing Nothing for the fields clears the sort.
     ''' </summary>
     Private Sub SortSheet(ByVal sortFields() As String, ByVal sortAscDesc() As Boolean)
         Dim CurrTopRecord As Integer = pGrid.FirstRow
@@ -184,7 +184,7 @@ Partial Public Class PowerGrid
             CurrentSortOrder = Nothing
             CurrentSortAscending = Nothing
         End If
-        ReOrderCrmfusionIndexColumn(True)
+        ReOrderAlvorixIndexColumn(True)
         ' Restores the top visible row saved at entry, so re-sorting does not scroll the view.
         pGrid.FirstRow = CurrTopRecord
 
@@ -195,7 +195,7 @@ Partial Public Class PowerGrid
         pGrid.RootTable.SortKeys.Clear()
         CurrentSortOrder = Nothing
         CurrentSortAscending = Nothing
-        ReOrderCrmfusionIndexColumn(True)
+        ReOrderAlvorixIndexColumn(True)
     End Sub
 
 #End Region

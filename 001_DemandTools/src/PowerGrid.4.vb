@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports sForceDT
+Imports DemandTools.sForceDT
 Imports Janus.Windows.EditControls
 Partial Public Class PowerGrid
     Inherits System.Windows.Forms.UserControl

@@ -227,7 +227,7 @@ Partial Public Class PowerGrid
         'collapse the grid - it can destroy itself while the PG.delete is executed: collapsing it hides the node even if it does destroy the child nodes
         ReloadRow(dtsfMergeObjs.MasterID)
 
-        ReOrderCrmfusionIndexColumn(True)
+        ReOrderAlvorixIndexColumn(True)
 
         ' Rows.Find needs Id as the primary key. If the master row is missing, Find returns
         ' Nothing and this line throws.
@@ -494,7 +494,7 @@ Partial Public Class PowerGrid
                 dRow.AcceptChanges()
             Next
         End If
-        ReOrderCrmfusionIndexColumn(True)
+        ReOrderAlvorixIndexColumn(True)
         UpdateStatusDisplay()
 
     End Sub
@@ -523,7 +523,7 @@ Partial Public Class PowerGrid
                     dRow.AcceptChanges()
                 Next
             End If
-            ReOrderCrmfusionIndexColumn(True)
+            ReOrderAlvorixIndexColumn(True)
 
         Else
             DTGlobalLogFile.WriteSalesforceDeleteReturnErorrs(deleteReturnResult)

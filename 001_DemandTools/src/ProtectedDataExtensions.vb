@@ -4,7 +4,7 @@ Imports System.Text
 
 Public Module ProtectedDataExtensions
 
-    Public Function Protect(strToProtect As String, Optional scope As DataProtectionScope = DataProtectionScope.CurrentUser, Optional optionalEntropy As String = Nothing) As String
+    <System.Runtime.CompilerServices.Extension()> Public Function Protect(strToProtect As String, Optional scope As DataProtectionScope = DataProtectionScope.CurrentUser, Optional optionalEntropy As String = Nothing) As String
         If String.IsNullOrWhiteSpace(strToProtect) Then
             Return String.Empty
         End If
@@ -25,7 +25,7 @@ Public Module ProtectedDataExtensions
         Return String.Empty
     End Function
 
-    Public Function Unprotect(encryptedStr As String, Optional scope As DataProtectionScope = DataProtectionScope.CurrentUser, Optional optionalEntropy As String = Nothing) As String
+    <System.Runtime.CompilerServices.Extension()> Public Function Unprotect(encryptedStr As String, Optional scope As DataProtectionScope = DataProtectionScope.CurrentUser, Optional optionalEntropy As String = Nothing) As String
         If String.IsNullOrWhiteSpace(encryptedStr) Then
             Return String.Empty
         End If

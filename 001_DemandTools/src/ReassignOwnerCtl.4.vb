@@ -3,31 +3,6 @@ Imports System.Text
 Partial Public Class ReassignOwnerCtl
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents UiButtonPrev As Janus.Windows.EditControls.UIButton
-    Friend WithEvents UiButtonNext As Janus.Windows.EditControls.UIButton
-    Friend WithEvents FieldSelectionRO As FieldSelection
-    Friend WithEvents DataFileLoader20081 As ZenneNor.DataFileLoader2008
-    Friend WithEvents RadioButtonLeadUseConditions As System.Windows.Forms.RadioButton
-    Friend WithEvents dupeTimer As System.Windows.Forms.Timer
-    Friend WithEvents StatusCtl As StatusNewUI
-    Friend WithEvents dupeTimerRetrieve As System.Windows.Forms.Timer
-    Friend WithEvents WhereCond31 As WhereCond3
-
-    Private CurrentPage As Integer
-    Private MetaDataTable As DataTable
-
-
-    Private DescribeObjectResults As salesforce.Sforce.DescribeSObjectResult
-
-    Private getRecs As sForceDT.SelectIntoDataSetX
-    Private getRecsRet As sForceDT.RetreiveIntoDataSetX
-
-    Private multiSelectFields() As String
-    Private multiSelectFieldIDX As Integer
-
-    Private MainDataSet As DataSet
-
-    Private CurrentScenerio As DTdataStore.RO_Store
 
 
     ''' <summary>
@@ -768,7 +743,6 @@ Partial Public Class ReassignOwnerCtl
 
 #Region "Batch Mode"
 
-    Friend Event BatchDataLoaded As BatchDataLoadedEventHandler
 
 #End Region
 

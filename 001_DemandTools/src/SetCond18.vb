@@ -430,7 +430,7 @@ Public Class SetCond18
     Private Function checkFormulaForErrors(ByVal inFormula As String) As String
         GlobalCurrentCheckFormula = inFormula
 
-        Dim Fields() As String = util.FieldsFromFormula(inFormula)
+        Dim Fields() As String = util.FieldsFromFormula(inFormula, False)
         If Not IsNothing(Fields) Then
             For Each field As String In Fields
                 ' Each braced field becomes a parenthesised single identifier with dots replaced.

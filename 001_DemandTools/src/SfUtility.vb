@@ -1012,7 +1012,7 @@ Module sfUtility
         Return searchTable.Columns.Contains(colName)
     End Function
 
-    Public Function fieldExists(ByRef metaTable As DataTable, ByVal checkField As String, ByVal checkValue As Object) As Boolean
+    <System.Runtime.CompilerServices.Extension()> Public Function fieldExists(ByRef metaTable As DataTable, ByVal checkField As String, ByVal checkValue As Object) As Boolean
         Try
             ' String values are quoted for the filter, and other values are inserted as their text
             ' form.

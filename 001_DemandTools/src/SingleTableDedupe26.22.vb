@@ -4,7 +4,7 @@ Imports System.Threading
 Imports VB = Microsoft.VisualBasic
 Imports System.Text
 Imports salesforce
-Imports sforceDT
+Imports DemandTools.sforceDT
 
 Imports Janus.Windows.GridEX
 Imports Janus.Windows.UI

@@ -4,19 +4,6 @@ Partial Public Class SingleTableDedupe26
 
 
 
-    Private Property _getScoreBasedDupes As PullDuplicateData
-    Public Property UseScoreBasedDeDuping As Boolean
-
-
-    Public ReadOnly Property UseDupeManagementForMasters As Boolean
-    Public ReadOnly Property UseBulkWhereConditionForMasters As Boolean
-    Public ReadOnly Property UseWhereConditionForMasters As Boolean
-    Public ReadOnly Property UseDupeBlockerForMasters As Boolean
-    Public ReadOnly Property UseFileForMasters As Boolean
-    Public Property BatchExportOnlyFileName As String
-    Public Property BatchProcess As Boolean
-    Public Property ShowPrompts As Boolean
-    Public ReadOnly Property sfFieldsDictionary As Dictionary(Of String, List(Of String))
 #Region "Find With Where Clause SOQL"
     ''' <summary>
     ''' Builds a SOQL SELECT of the display fields plus every match field, and adds the blanking

@@ -6,7 +6,7 @@ Imports System.ComponentModel
 Imports System.IO
 Imports Janus.Windows.UI.Dock
 Imports Janus.Windows.UI.Tab
-Imports sForceDT
+Imports DemandTools.sForceDT
 Imports PhoneNumbers
 Imports AlvoRixDataLoader.CollectionsExt
 Imports CDIHelpBubble

@@ -14,7 +14,7 @@ Partial Public Class SingleTableDedupe26
     ''' RaiseEvent with no handler attached does nothing in Visual Basic, so raising this event
     ''' needs no null check first.
     ''' </summary>
-    Public Event BatchProcessReady As BatchProcessReadyEventHandler
+    Private Event BatchProcessReady As BatchProcessReadyEventHandler
     ''' <summary>
     ''' This is a public field rather than a property, so outside code can set it directly and no
     ''' code runs when it changes.

@@ -187,7 +187,7 @@ Partial Public Class mc18
                 ' hasIsDeletedField tells the loader the same.
                 If childObject.ToLower.Equals("task") Or childObject.ToLower.Equals("event") Then
                     hasIsDeletedField = True
-                    Dim mdtChild As DataTable = AlvoRixDataLoader.StartupGlobals.DTGlobalMetaData.MetaDataTable(childObject)
+                    Dim mdtChild As DataTable = DemandTools.StartupGlobals.DTGlobalMetaData.MetaDataTable(childObject)
                     If sfUtility.fieldExists(mdtChild, "field", "IsDeleted") Then
                         If useWhere Then
                             countStatement &= " AND (IsDeleted = FALSE)"
@@ -205,7 +205,7 @@ Partial Public Class mc18
                 ' for the downloaded records.
                 countStatement &= ") FROM " & m_Object & " WHERE " & wc3.wc_SOQL
 
-                Dim mdt As DataTable = AlvoRixDataLoader.StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object)
+                Dim mdt As DataTable = DemandTools.StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object)
                 If sfUtility.fieldExists(mdt, "field", "IsDeleted") Then
                     countStatement &= " AND (IsDeleted = FALSE)"
                 End If

@@ -9,7 +9,6 @@ Partial Public Class mc18
 
 #Region " Form Globals "
 
-    Public Property CurrentScenarioFile As String
 
 #End Region
 

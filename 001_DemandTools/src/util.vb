@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Imports System.Xml
 Imports DemandTools.DTGlobals
 
-Module util
+Partial Module util
 
     Public Sub deleteRowsFromDataTable(dTab As DataTable, searchString As String)
         Dim delList As New List(Of DataRow)
@@ -35,7 +35,7 @@ Module util
     ''' Applies styles recursively through late binding. Each call has its own Try, so a failure in
     ''' one control skips only that control's subtree and the siblings are still styled.
     ''' </summary>
-    Public Sub setVisualStyleManager(ByVal vsi As DTGlobals.VisualStyleInformation, ByRef ctl As Windows.Forms.Control)
+    <System.Runtime.CompilerServices.Extension()> Public Sub setVisualStyleManager(ByVal vsi As DTGlobals.VisualStyleInformation, ByRef ctl As Windows.Forms.Control)
         Try
             With CObj(ctl)
                 If checkProperty(ctl, "VisualStyleInfo") Then .VisualStyleInfo = vsi
@@ -365,11 +365,6 @@ Module util
             Return strArr(valIndex + 1)
         End If
         Return ""
-    End Function
-    Public Function TrimByteArray(byteArray() As Byte, charToTrim As Integer) As Byte()
-        Dim strippedArray(byteArray.Length - charToTrim - 1) As Byte
-        Buffer.BlockCopy(byteArray, 3, strippedArray, 0, strippedArray.Length)
-        Return strippedArray
     End Function
 
     ''' <summary>
@@ -1492,16 +1487,6 @@ Module util
         End If
     End Sub
 
-    Public Function arrayColList(ByRef datTable As DataTable) As String()
-        Dim retStr() As String = Nothing
-        Dim idx As Integer = 0
-        For Each dc As DataColumn In datTable.Columns
-            ReDim Preserve retStr(idx)
-            retStr(idx) = dc.ColumnName
-            idx += 1
-        Next
-        Return retStr
-    End Function
     Public Sub replaceListArray(ByRef listStr() As String, ByVal searchVal As String, ByVal replaceVal As String)
         For ctr As Integer = 0 To UBound(listStr)
             If listStr(ctr).ToLower.Equals(searchVal.ToLower) Then listStr(ctr) = replaceVal

@@ -214,7 +214,7 @@ Public Class LogFile
                     slfe.FromID = dr.id
                     ' Written through the shared global log, while the count is kept on this
                     ' instance.
-                    DTGlobals.StartupGlobals.DTGlobalLogFile.WriteLog(slfe)
+                    StartupGlobals.DTGlobalLogFile.WriteLog(slfe)
                     Me.m_ErrorCount += 1
                 Next
             End If
@@ -236,7 +236,7 @@ Public Class LogFile
                     slfe.SalesforceOperation = "UnDelete"
                     slfe.ErrorMessage = " Message: " & s.message & " Status code: " & s.statusCode
                     slfe.FromID = dr.id
-                    DTGlobals.StartupGlobals.DTGlobalLogFile.WriteLog(slfe)
+                    StartupGlobals.DTGlobalLogFile.WriteLog(slfe)
                     Me.m_ErrorCount += 1
                 Next
             End If
@@ -350,7 +350,7 @@ Public Class LogFile
                     lfe.FromID = sr.id
                     lfe.SalesforceOperation = salesforceOperation
                     lfe.ErrorMessage = " Message: " & e.message & " Status code: " & e.statusCode
-                    DTGlobals.StartupGlobals.DTGlobalLogFile.WriteLog(lfe)
+                    StartupGlobals.DTGlobalLogFile.WriteLog(lfe)
                     Me.m_ErrorCount += 1
                 Next
             End If
@@ -371,7 +371,7 @@ Public Class LogFile
                     lfe.FromID = sr.id
                     lfe.SalesforceOperation = "Upsert"
                     lfe.ErrorMessage = " Message: " & e.message & " Status code: " & e.statusCode
-                    DTGlobals.StartupGlobals.DTGlobalLogFile.WriteLog(lfe)
+                    StartupGlobals.DTGlobalLogFile.WriteLog(lfe)
                     Me.m_ErrorCount += 1
                 Next
             End If

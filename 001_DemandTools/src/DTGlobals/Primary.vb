@@ -71,6 +71,7 @@ Public Class Primary
     Public CurrentUserControl As UserControl
 
     Public ToolsControl As hst_snMain
+    Public CrmApiWrapper As New CrmApi
     Public ShowHelpIcons As Boolean
     Public RestoreFileExtension As String
     Public UseOrgDirectory As Boolean

@@ -920,7 +920,7 @@ Public Class ResultError
     ''' statusCode has no Specified flag, so it is always written, as the enum's zero value when
     ''' unset.
     ''' </summary>
-    Public Property statusCode() As StatusCode
+    Public Property statusCode() As Global.salesforce.Sforce.StatusCode
 
     '''<summary>
     '''  Serializes current ResultError object into an XML document
