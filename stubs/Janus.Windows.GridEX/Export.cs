@@ -125,7 +125,7 @@ namespace Janus.Windows.GridEX.Export
                 else Cell(xw, cell.Text, style);
             }
             xw.WriteEndElement();
-            if (IncludeChildTables && r.Table.ChildTables.Count > 0 && (r.Expanded || IncludeCollapsedRows))
+            if (IncludeChildTables && GridEX.Hierarchical && r.Table.ChildTables.Count > 0 && (r.Expanded || IncludeCollapsedRows))
             {
                 GridEXTable last = null;
                 foreach (var k in r.GetChildRows())

@@ -17,6 +17,8 @@ namespace Janus.Windows.GridEX
         private readonly HashSet<GridEXRow> _selRows = new HashSet<GridEXRow>();
         private readonly List<(int r1, int r2, int c1, int c2)> _ranges = new List<(int, int, int, int)>();
         private GridEXRow _anchor;
+        private List<GridEXSelectedItem> _selCache;
+        private int _selVer, _selCacheVer = -1;
         private bool _mouseDown, _clickWasCurrent, _rebinding;
         private GridEXRow _collapseOnUp;
         private (GridEXRow row, GridEXColumn col, bool value)? _checkDown;
@@ -51,9 +53,11 @@ namespace Janus.Windows.GridEX
             return _ranges.Count == 0 ? _selRows.Count : BuildSelectedItems().Count;
         }
 
+        /// <summary>The selected rows in position order (kept until the selection or the shown rows change).</summary>
         internal List<GridEXSelectedItem> BuildSelectedItems()
         {
             EnsureRows();
+            if (_selCache != null && _selCacheVer == _selVer) return _selCache;
             var rows = new SortedDictionary<int, GridEXRow>();
             foreach (var r in _selRows) if (r._position >= 0) rows[r._position] = r;
             foreach (var g in _ranges)
@@ -70,7 +74,8 @@ namespace Janus.Windows.GridEX
                     return cells;
                 }));
             }
-            return items;
+            _selCacheVer = _selVer;
+            return _selCache = items;
         }
 
         private void SelectOnly(GridEXRow r)
@@ -83,7 +88,7 @@ namespace Janus.Windows.GridEX
             OnSelectionChangedGrid();
         }
 
-        private void ClearSelectionSilently() { _selRows.Clear(); _ranges.Clear(); _anchor = null; }
+        private void ClearSelectionSilently() { _selRows.Clear(); _ranges.Clear(); _anchor = null; _selVer++; }
 
         internal void ClearRowSelection() { ClearSelectionSilently(); Invalidate(); OnSelectionChangedGrid(); }
 
@@ -338,7 +343,7 @@ namespace Janus.Windows.GridEX
                     break;
                 case Keys.Right:
                 case Keys.Add:
-                    if (r != null && !r._expanded && (r._type == RowType.GroupHeader || e.KeyCode == Keys.Add && r._table.ChildTables.Count > 0)) { r.Expanded = true; e.Handled = true; }
+                    if (r != null && !r._expanded && (r._type == RowType.GroupHeader || e.KeyCode == Keys.Add && HasGlyph(r))) { r.Expanded = true; e.Handled = true; }
                     break;
             }
         }
@@ -441,7 +446,7 @@ namespace Janus.Windows.GridEX
             return x >= gx && x < gx + Indent;
         }
 
-        private static bool HasGlyph(GridEXRow r) => r._type == RowType.GroupHeader || r._type == RowType.Record && r._table.ChildTables.Count > 0;
+        private bool HasGlyph(GridEXRow r) => r._type == RowType.GroupHeader || r._type == RowType.Record && Hierarchical && r._table.ChildTables.Count > 0;
         #endregion
 
         #region Editing

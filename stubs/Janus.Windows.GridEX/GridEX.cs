@@ -165,7 +165,7 @@ namespace Janus.Windows.GridEX
             }
         }
 
-        /// <summary>A layout holding the grid's present structure and binding.</summary>
+        /// <summary>A layout holding the grid's present structure (its root table); DataSource and DataMember are set by the caller.</summary>
         public GridEXLayout GetLayout()
         {
             var l = new GridEXLayout { RootTable = _root };
@@ -238,7 +238,7 @@ namespace Janus.Windows.GridEX
             if (list is DataView dv)
             {
                 t.Key = t.DataMember = dv.Table.TableName;
-                FillColumns(t, dv.Table);
+                FillColumns(t, dv.Table, Hierarchical);
             }
             else
             {
@@ -246,22 +246,23 @@ namespace Janus.Windows.GridEX
                 PropertyDescriptorCollection props = list is ITypedList tl ? tl.GetItemProperties(null) : list.Count > 0 ? TypeDescriptor.GetProperties(list[0]) : null;
                 if (props != null)
                     foreach (PropertyDescriptor p in props) AddColumn(t, p.Name, p.PropertyType);
+                if (t.Columns.Count == 0) return;
             }
             RootTable = t;
         }
 
-        private static void FillColumns(GridEXTable t, DataTable dt)
+        private static void FillColumns(GridEXTable t, DataTable dt, bool children)
         {
             foreach (DataColumn c in dt.Columns)
             {
                 var col = AddColumn(t, c.ColumnName, c.DataType);
                 if (!string.IsNullOrEmpty(c.Caption)) col.Caption = c.Caption;
             }
-            foreach (DataRelation r in dt.ChildRelations)
+            if (children) foreach (DataRelation r in dt.ChildRelations)
             {
                 if (r.ChildTable == dt) continue;
                 var ct = new GridEXTable { Key = r.RelationName, DataMember = r.RelationName };
-                FillColumns(ct, r.ChildTable);
+                FillColumns(ct, r.ChildTable, true);
                 t.ChildTables.Items.Add(ct);
                 ct._parent = t;
             }
@@ -311,7 +312,7 @@ namespace Janus.Windows.GridEX
             if (e.ListChangedType == ListChangedType.ItemChanged && _root != null && _root.FilterCondition == null && _root.Groups.Count == 0)
             {
                 _formatGen++;
-                if (IsHandleCreated) Invalidate();
+                Repaint();
                 return;
             }
             MarkDirty();
@@ -321,7 +322,24 @@ namespace Janus.Windows.GridEX
         {
             _dirty = true;
             _formatGen++;
-            if (IsHandleCreated) Invalidate();
+            Repaint();
+        }
+
+        /// <summary>Asks for a repaint; a change of the data made on another thread is handed to the grid's thread.</summary>
+        private void Repaint()
+        {
+            if (!IsHandleCreated || IsDisposed) return;
+            if (!InvokeRequired) { Invalidate(); return; }
+            if (_repaintPosted) return;
+            _repaintPosted = true;
+            BeginInvoke((Action)(() => { _repaintPosted = false; Invalidate(); }));
+        }
+        private volatile bool _repaintPosted;
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) Unwatch();
+            base.Dispose(disposing);
         }
 
         /// <summary>Rebuilds the shown rows and columns if data or structure changed since the last build.</summary>
@@ -335,6 +353,7 @@ namespace Janus.Windows.GridEX
 
         private void BuildRows()
         {
+            CommitEdit();
             _building = true;
             try
             {
@@ -367,6 +386,7 @@ namespace Janus.Windows.GridEX
                 SyncGridRows();
                 _selRows.RemoveWhere(r => r._position < 0);
                 _ranges.Clear();
+                _selVer++;
                 int pos = oldCurrent == null ? -1 : oldCurrent._position;
                 if (pos < 0 && oldCurrent != null && oldCurrent._type == RowType.GroupHeader)
                     pos = _display.FindIndex(r => r._groupKey == oldCurrent._groupKey);
@@ -502,7 +522,7 @@ namespace Janus.Windows.GridEX
             if (!r._expanded) return;
             if (r._type == RowType.GroupHeader)
                 foreach (var c in r._children) AddShown(c);
-            else if (r._table.ChildTables.Count > 0)
+            else if (Hierarchical && r._table.ChildTables.Count > 0)
             {
                 GridEXTable last = null;
                 foreach (var c in r.Kids())
@@ -608,13 +628,14 @@ namespace Janus.Windows.GridEX
             if (_dirty) { EnsureRows(); return; }
             var cur = RowAt(CurrentCellAddress.Y);
             int slot = Math.Max(0, CurrentCellAddress.X), first = FirstRowSafe();
-            CancelEditSilently();
+            CommitEdit();
             foreach (var r in _display) r._position = -1;
             Flatten();
             SyncColumns();
             SyncGridRows();
             _ranges.Clear();
             _selRows.RemoveWhere(r => r._position < 0);
+            _selVer++;
             if (cur != null && cur._position >= 0) MoveCurrent(cur._position, slot, false);
             if (first >= 0 && first < _display.Count) SetFirstRow(first);
         }
@@ -624,7 +645,7 @@ namespace Janus.Windows.GridEX
         internal void InvalidateRow(GridEXRow row)
         {
             if (row != null) row._formatGen = -1;
-            if (IsHandleCreated && row != null && row._position >= 0 && row._position < base.RowCount) InvalidateRow(row._position);
+            if (IsHandleCreated && !InvokeRequired && row != null && row._position >= 0 && row._position < base.RowCount) InvalidateRow(row._position);
         }
 
         internal void RemoveListItem(object item)
@@ -753,7 +774,7 @@ namespace Janus.Windows.GridEX
                 foreach (var r in list)
                 {
                     if (r._type == RowType.GroupHeader) { if (type == RowType.GroupHeader) { r._expanded = expanded; _groupState[r._groupKey] = expanded; } Walk(r._children); }
-                    else if (type == RowType.Record && r._table.ChildTables.Count > 0) { r._expanded = expanded; if (expanded) Walk(r.Kids()); }
+                    else if (type == RowType.Record && Hierarchical && r._table.ChildTables.Count > 0) { r._expanded = expanded; if (expanded) Walk(r.Kids()); }
                 }
             }
             Walk(rows);
@@ -979,7 +1000,11 @@ namespace Janus.Windows.GridEX
 
         protected virtual void OnLoadingRow(RowLoadEventArgs e) => LoadingRow?.Invoke(this, e);
         protected virtual void OnFormattingRow(RowLoadEventArgs e) => FormattingRow?.Invoke(this, e);
-        protected virtual void OnSelectionChangedGrid() => SelectionChanged?.Invoke(this, EventArgs.Empty);
+        protected virtual void OnSelectionChangedGrid()
+        {
+            _selVer++;
+            SelectionChanged?.Invoke(this, EventArgs.Empty);
+        }
 
         /// <summary>Raises FormattingRow once per row for the present data (again after a change or Refresh).</summary>
         internal void EnsureFormatted(GridEXRow r)

@@ -48,7 +48,7 @@ namespace Janus.Windows.GridEX
         public ImageHorizontalAlignment ImageHorizontalAlignment { get; set; }
         public TextAlignment TextAlignment { get; set; }
 
-        /// <summary>Lays this style over <paramref name="baseStyle"/>: set values of this one win.</summary>
+        /// <summary>Lays this style over <paramref name="target"/>: the values set in this one win.</summary>
         internal void ApplyTo(GridEXFormatStyle target)
         {
             if (!BackColor.IsEmpty) target.BackColor = BackColor;
@@ -399,8 +399,10 @@ namespace Janus.Windows.GridEX
         public InheritableBoolean AllowEdit { get; set; }
         public InheritableBoolean AllowDelete { get; set; }
         public InheritableBoolean AllowAddNew { get; set; }
-        public int HeaderLines { get; set; } = 1;
-        public int RowHeaderWidth { get; set; }
+        public int HeaderLines { get => _headerLines; set { _headerLines = value; GridEX?.OnStructureLayoutChanged(); } }
+        private int _headerLines = 1;
+        public int RowHeaderWidth { get => _rowHeaderWidth; set { _rowHeaderWidth = value; GridEX?.OnStructureLayoutChanged(); } }
+        private int _rowHeaderWidth;
         public GridEXFormatStyle RowFormatStyle { get; set; } = new GridEXFormatStyle();
         public object Tag { get; set; }
 
@@ -413,7 +415,7 @@ namespace Janus.Windows.GridEX
             var t = new GridEXTable
             {
                 Key = Key, Caption = Caption, DataMember = DataMember, ColumnHeaders = ColumnHeaders, AllowEdit = AllowEdit,
-                AllowDelete = AllowDelete, AllowAddNew = AllowAddNew, HeaderLines = HeaderLines, RowHeaderWidth = RowHeaderWidth,
+                AllowDelete = AllowDelete, AllowAddNew = AllowAddNew, _headerLines = _headerLines, _rowHeaderWidth = _rowHeaderWidth,
                 RowFormatStyle = RowFormatStyle, Tag = Tag
             };
             var map = new Dictionary<GridEXColumn, GridEXColumn>();
