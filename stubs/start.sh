@@ -67,22 +67,22 @@ done
 curl -sf "http://localhost:$HTTP_PORT/" >/dev/null || { echo "stand-in server does not answer, see $RUN/server.log" >&2; exit 1; }
 
 # --- point the program at the stand-in: its GetSetting("DemandTools","Globals",...) values under Mono ---
-SETTINGS="$HOME/.mono/registry/CurrentUser/software/vb and vba program settings/demandtools/globals"
-mkdir -p "$SETTINGS"
+SETTINGS="$HOME/.mono/registry/CurrentUser/software/vb and vba program settings/demandtools"
 ENDPOINT="http://localhost:$HTTP_PORT/services/Soap/u/44.0"
-if ! command -v python3 >/dev/null 2>&1; then
-  printf '<values><value name="EndPoint" type="string">%s</value><value name="UseEndpointURL" type="string">True</value></values>\n' "$ENDPOINT" > "$SETTINGS/values.xml"
-else python3 - "$SETTINGS/values.xml" "$ENDPOINT" <<'PY'
+# The endpoint, and the login form's user name/password tab rather than its OAuth tab.
+python3 - "$SETTINGS" "$ENDPOINT" <<'PY'
 import os, sys, xml.etree.ElementTree as ET
-path, endpoint = sys.argv[1], sys.argv[2]
-root = ET.parse(path).getroot() if os.path.exists(path) and os.path.getsize(path) > 0 else ET.Element("values")
-for name, value in (("EndPoint", endpoint), ("UseEndpointURL", "True")):
-    for old in [v for v in root.findall("value") if v.get("name") == name]:
-        root.remove(old)
-    v = ET.SubElement(root, "value", name=name, type="string"); v.text = value
-ET.ElementTree(root).write(path, encoding="utf-8")
+base, endpoint = sys.argv[1], sys.argv[2]
+for section, pairs in (("globals", (("EndPoint", endpoint), ("UseEndpointURL", "True"))), ("login", (("OAuthLogin", "False"),))):
+    path = os.path.join(base, section, "values.xml")
+    os.makedirs(os.path.dirname(path), exist_ok=True)
+    root = ET.parse(path).getroot() if os.path.exists(path) and os.path.getsize(path) > 0 else ET.Element("values")
+    for name, value in pairs:
+        for old in [v for v in root.findall("value") if v.get("name") == name]:
+            root.remove(old)
+        v = ET.SubElement(root, "value", name=name, type="string"); v.text = value
+    ET.ElementTree(root).write(path, encoding="utf-8")
 PY
-fi
 
 cat <<EOF
 Stand-ins up (log: $RUN/server.log, pid $(cat "$RUN/server.pid")).

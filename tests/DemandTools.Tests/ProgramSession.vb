@@ -1,0 +1,26 @@
+' Shared test set-up: one login to the stand-in server (stubs/start.sh) through the program's own
+' batch login and start code, for every test of the run. The tests share the program's globals, so
+' they run one at a time.
+Imports DemandTools
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module ProgramSession
+    Public Const UserName As String = "admin@example.com"
+    Public Const Password As String = "Welcome123"
+    Private loggedIn As Boolean
+
+    ''' <summary>Logs in once, as the start does for a batch run, and reads the session's data.</summary>
+    Public Sub EnsureLoggedIn()
+        If loggedIn Then Return
+        StartupGlobals.DTGlobalLogFile = New DTGlobals.LogFile
+        StartupGlobals.DTGlobalFentaLio = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
+        StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
+        StartupGlobals.DTGlobalUserVars.CurrentUser = UserName
+        StartupGlobals.DTGlobalUserVars.CurrentPassword = Password
+        Dim login As New DT_Login
+        login.goLoginBatch()
+        Assert.Equal("Successful Login", login.LastLoginResult)
+        DemandTools.My.MyApplication.ReadSessionInfo()
+        loggedIn = True
+    End Sub
+End Module
