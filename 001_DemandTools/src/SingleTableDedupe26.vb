@@ -74,7 +74,7 @@ Partial Public Class SingleTableDedupe26
     Dim _startTime As DateTime
  
     Dim _mBatchProcess As Boolean
-    Dim _mBatchExportFileName As String
+    Dim _mBatchExportFileName As String = ""
     Dim _mFormattedBatchExportFile As Boolean
     ''' <summary>
     ''' Nothing until a StringBuilder is created, so calling Append on it before then throws.
