@@ -1494,7 +1494,7 @@ Public Class DTdataStore
         ''' Rules are the same only when both flags, object, name and the first rules table all
         ''' match.
         ''' </summary>
-        Public ReadOnly Property SameRule(ByVal testMr As MasterRules) As Boolean
+        Default Public ReadOnly Property SameRule(ByVal testMr As MasterRules) As Boolean
             Get
                 If Not Me.UseScoreDelta.Equals(testMr.UseScoreDelta) Then
                     Return False
@@ -1537,7 +1537,7 @@ Public Class DTdataStore
             End Get
         End Property
 
-        ReadOnly Property AreRulesValid(ByVal metaData As DataTable) As Boolean
+        Default ReadOnly Property AreRulesValid(ByVal metaData As DataTable) As Boolean
             'runs down the list of fields in the fieldRuleDataSet and returns the number of fields that do not exist
             Get
 
@@ -2520,7 +2520,7 @@ Public Class DTdataStore
         Public ParentImageIndex As Integer
         Public Transform As String
 
-        ReadOnly Property NewMassEffectImageIndex(ByVal scenarioVersion As Double) As Integer
+        Default ReadOnly Property NewMassEffectImageIndex(ByVal scenarioVersion As Double) As Integer
             'the image index values changed from v2.4+ so passing the version allows the storage class to contain the new images
             Get
                 ' The test is strictly greater than 2.4. A scenario marked exactly 2.4 is still

@@ -462,7 +462,7 @@ Public Class FieldAnalyze
                         ' Plain string fields go to picklist analysis when the per-object
                         ' StringAsPicklist setting asks for it. That settings object exists only
                         ' after StartupControl has run.
-                        If _mIsStringFieldTreatedAsPicklist.Item(_mSfdcObject, fieldName) Then
+                        If _mIsStringFieldTreatedAsPicklist(_mSfdcObject, fieldName) Then
                             AddPicklistAnalysis(fieldName, , forceFromDatabase)
                         Else
                             AddStringAnalysis(fieldName, , forceFromDatabase)
@@ -1840,7 +1840,7 @@ Public Class FieldAnalyze
         gridEXFieldData.GroupByBoxVisible = False
         gridEXFieldData.SetDataBinding(_mFieldDataSet.Tables(_mSfdcObject), "")
         gridEXFieldData.RepeatHeaders = Janus.Windows.GridEX.InheritableBoolean.True
-        gridEXFieldData.SelectionMode = SelectionMode.MultipleSelection
+        gridEXFieldData.SelectionMode = Janus.Windows.GridEX.SelectionMode.MultipleSelection
         gridEXFieldData.VisualStyleAreas.ScrollBarsStyle = VisualStyle.Professional
     End Sub
 

@@ -1091,7 +1091,7 @@ Public Class FieldRules
             m_ObjectType = tmpMasterRuleStore.ObjectType
             ' m_MainData must be replaced before cleanIncommingDataSet runs, because that function
             ' scans m_MainData.Tables for the ScoreTable_ tables loaded with the file.
-            m_MainData = tmpMasterRuleStore.FieldRuleDataSet()
+            m_MainData = tmpMasterRuleStore.FieldRuleDataSet
             EditBoxRuleName.Text = tmpMasterRuleStore.RuleName
             ' First, we verify the meta data
             If Not cleanIncommingDataSet(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_ObjectType), m_MainData.Tables(m_ObjectType), errorMsg, warningMsg) Then

@@ -155,11 +155,11 @@ Partial Public Class FindIDs_2
                             ' passed as a field path, so related fields get date or number formats
                             ' too.
                             Select Case sfUtility.findFieldType(m_Object, c.ColumnName.Split("."c))
-                                Case user_setup.Fieldtype.[Date]
+                                Case salesforce.Sforce.soapType.xsddate
                                     col3.FormatString = "d"
-                                Case user_setup.Fieldtype.DateTime
+                                Case salesforce.Sforce.soapType.xsddateTime
                                     col3.FormatString = "g"
-                                Case user_setup.Fieldtype.[DOUBLE]
+                                Case salesforce.Sforce.soapType.xsddouble
                                     col3.FormatString = "0.###############"
                             End Select
                         End If
@@ -262,7 +262,7 @@ Partial Public Class FindIDs_2
         End If
 
         Dim MyGroup As New FidsMatchCondition
-        TranslateControls.setHelpIconVisibility(MyGroup, StartupGlobals.DTGlobalPrims.ShowHelpIcons)
+        util.setHelpIconVisibility(MyGroup, StartupGlobals.DTGlobalPrims.ShowHelpIcons)
         MyGroup.MatchNumber = gNumber
         MyGroup.MatchName = "Match: " & gNumber.ToString
         MyGroup.DataImportColumnList = __DataImport1.DataColumnsLoadOrNoLoad

@@ -128,7 +128,7 @@ Partial Public Class FindIDs_2
         StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("FindID's Bulk", "Find Matching Objects", m_Object, "")
 
         bulkDataProcess = New BulkLoadToVistaDb
-        bulkDataProcess(True) = util.GetUniqueFileName(StartupGlobals.DTGlobalFiles.BaseDirCache(False) & "BulkFindIdsTmp", "vdb5", "")
+        bulkDataProcess.DbName(True) = util.GetUniqueFileName(StartupGlobals.DTGlobalFiles.BaseDirCache(False) & "BulkFindIdsTmp", "vdb5", "")
         bulkDataProcess.InputCSVFile = __DataImport1.DataFileNameFull
         bulkDataProcess.InputScenario = inScen
         bulkDataProcess.sfdcObject = m_Object

@@ -247,7 +247,7 @@ Public Class GetMetaZipData39
 
                 MetaPropStorage = New MetaDataFilePropertiesStorage39(_finalMetaFileProperties, _cacheZipFile)
 
-                astr = MetaPropStorage.get_MetaObjectFullNamesToDownload(_mLimitByIds)
+                astr = MetaPropStorage.MetaObjectFullNamesToDownload(_mLimitByIds)
                 ' Nothing means there is nothing to download, so the ZIP and cache files are left
                 ' as they are.
                 If Not IsNothing(astr) Then

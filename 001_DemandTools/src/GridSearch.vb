@@ -141,7 +141,7 @@ Public Class GridSearch
                 Else
                     ' Multiple selections are joined with "|". Single quotes are escaped first,
                     ' then brackets are wrapped; the bracket pass does not touch quotes.
-                    Dim tmpStr As String = Me.ValueSelectorSetValue.Value("|")
+                    Dim tmpStr As String = Me.ValueSelectorSetValue("|")
                     tmpStr = util.escapeSingleQuotes(tmpStr, False)
                     tmpStr = cleanSquareBrackets(tmpStr)
                     Return tmpStr

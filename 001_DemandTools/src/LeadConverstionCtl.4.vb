@@ -152,11 +152,11 @@ Partial Public Class LeadConverstionCtl
         Dim lastModifiedBy As Object = ""
         ' When a user id has no entry, the name stays empty and the line reads "Created by:" with
         ' nothing after it.
-        If Not IsNothing(StartupGlobals.DTGlobalMetaData.UserMetaInforation(ruleRow.Item("createdbyid"))) Then
-            createdBy = StartupGlobals.DTGlobalMetaData.UserMetaInforation(ruleRow.Item("createdbyid")).FullNameActive
+        If Not IsNothing(StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow.Item("createdbyid"))) Then
+            createdBy = StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow.Item("createdbyid")).FullNameActive
         End If
-        If Not IsNothing(StartupGlobals.DTGlobalMetaData.UserMetaInforation(ruleRow.Item("lastmodifiedbyid"))) Then
-            lastModifiedBy = StartupGlobals.DTGlobalMetaData.UserMetaInforation(ruleRow.Item("lastmodifiedbyid")).FullNameActive
+        If Not IsNothing(StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow.Item("lastmodifiedbyid"))) Then
+            lastModifiedBy = StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow.Item("lastmodifiedbyid")).FullNameActive
         End If
 
         sb.AppendLine("Scenario: " & ruleRow.Item("Name"))

@@ -111,7 +111,7 @@ Partial Public Class LeadConverstionCtl
             SaveFileScenario.InitialDirectory = System.IO.Path.GetDirectoryName(DTGlobalPrims.commandLineParse.ScenarioFile)
             SaveFileScenario.FileName = System.IO.Path.GetFileNameWithoutExtension(CurrentScenarioFile)
         Else
-            SaveFileScenario.InitialDirectory = DTGlobalFiles.GetFolder(False)
+            SaveFileScenario.InitialDirectory = DTGlobalFiles.baseDirLeadReassignScenario(False)
             SaveFileScenario.FileName = IO.Path.GetFileNameWithoutExtension(_mCurrentScenarioFile)
         End If
         If SaveFileScenario.ShowDialog = DialogResult.OK Then
@@ -132,7 +132,7 @@ Partial Public Class LeadConverstionCtl
         UiButtonLoadScenario.Click, UiButtonRunScenario.Click
         Try
             Dim tb As Janus.Windows.EditControls.UIButton = CType(sender, Janus.Windows.EditControls.UIButton)
-            OpenFileScenario.InitialDirectory = DTGlobalFiles.GetFolder(False)
+            OpenFileScenario.InitialDirectory = DTGlobalFiles.baseDirLeadReassignScenario(False)
             OpenFileScenario.FileName = ""
             If OpenFileScenario.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim lp As DTdataStore.LM_LeadConvert = LoadScenario(OpenFileScenario.FileName, False)

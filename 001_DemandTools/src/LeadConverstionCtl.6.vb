@@ -126,7 +126,7 @@ Partial Public Class LeadConverstionCtl
 						' The saved lead condition is extended with an AND, so it must be a
 						' complete WHERE fragment. With LeadWhereUseAll only the unconverted
 						' filter remains.
-						getLeadData.SqlString = Me._mCurrentScenario.LastLeadSOQL() & " AND (IsConverted = false)"
+						getLeadData.SqlString = Me._mCurrentScenario.LastLeadSOQL & " AND (IsConverted = false)"
 					Else
 						getLeadData.SqlString = " (IsConverted = false)"
 					End If
@@ -146,7 +146,7 @@ Partial Public Class LeadConverstionCtl
 				If _mCurrentScenario.ContactUseConditions Then
 					' Only contacts that have an account are loaded, whether or not contact
 					' conditions are used.
-					getContactData.SqlString = Me._mCurrentScenario.LastContactSOQL() & " AND AccountId != ''"
+					getContactData.SqlString = Me._mCurrentScenario.LastContactSOQL & " AND AccountId != ''"
 				Else
 					getContactData.SqlString = "AccountId != ''"
 				End If
@@ -163,7 +163,7 @@ Partial Public Class LeadConverstionCtl
 				getAccountData.InputObjectType = LeadConvertObjectType.Account
 				getAccountData.InScenario = Me._mCurrentScenario
 				' Without account conditions SqlString is left unset for the account loader.
-				If _mCurrentScenario.AccountUseConditions Then getAccountData.SqlString = Me._mCurrentScenario.LastAccountSOQL()
+				If _mCurrentScenario.AccountUseConditions Then getAccountData.SqlString = Me._mCurrentScenario.LastAccountSOQL
 				StatusNewUIAccounts.Stat_ResetStatus()
 				StatusNewUIAccounts.Stat_Status = "Downloading Account data"
 				StatusNewUIAccounts.Stat_ShowStatus()

@@ -252,6 +252,12 @@ Partial Public Class LeadConverstionCtl
 
     End Sub
 
+    Private ReadOnly Property MassEffectloadingDT As Boolean
+        Get
+            Return tmrFindMatches.Enabled OrElse tmrRetrieveFields.Enabled
+        End Get
+    End Property
+
     Protected Sub SalesforceEditClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
         'Get ObjectType, Field, CurrentValue, NewLocation, UpdateMode and ButtonText 

@@ -212,7 +212,7 @@ Partial Public Class MassEffectNew
         If nodePicked.GetNodeCount(False) = 1 AndAlso nodePicked.Nodes(0).FullPath.ToLower.EndsWith("holder") Then
             ' Redrawing is held off while the field nodes are added, and resumed below.
             TvDestination.SuspendUpdate()
-            getSubFieldData(nodePicked, Me.ProcessType, DTGlobalMetaData.Item(nodePicked.Text), hasRdataSourceObject)
+            getSubFieldData(nodePicked, Me.ProcessType, DTGlobalMetaData(nodePicked.Text), hasRdataSourceObject)
             ' For upsert, when hasRdataSourceObject ends up False the node is left with no
             ' children, so that object offers nothing to map.
             If Me.ProcessType.Equals(MassEffectProcessType.Upsert) AndAlso Not hasRdataSourceObject Then

@@ -375,7 +375,7 @@ Partial Public Class MassEffectNew
 
         Dim rawVal As Object = Nothing
         Try
-            rawVal = meReader.Item(massEffectMatch.InputIndex)
+            rawVal = meReader(massEffectMatch.InputIndex)
             If IsDBNull(rawVal) Then Return ""
             If rawVal.ToString.Trim.Length = 0 Then Return ""
             Select Case massEffectMatch.MatchType
@@ -497,7 +497,7 @@ Partial Public Class MassEffectNew
                                           ByVal objectPrefix As String) As String
         Try
             Dim idColName As String = meReader.HeaderString(inputIdFieldIndex)
-            Dim inputId As String = meReader.Item(inputIdFieldIndex).ToString()
+            Dim inputId As String = meReader(inputIdFieldIndex).ToString()
             Dim idRow() As DataRow
             If inputId.Length.Equals(0) Then
                 Return ""
@@ -601,7 +601,7 @@ Partial Public Class MassEffectNew
 
             While cRec <= endIdx
                 MeReader.Read()
-                If Not MeReader.Item(idColumnIdx).ToString.ToLower.StartsWith(keyPre.ToLower) Then
+                If Not MeReader(idColumnIdx).ToString.ToLower.StartsWith(keyPre.ToLower) Then
                     wrgIds += 1
                 End If
                 cRec += 1

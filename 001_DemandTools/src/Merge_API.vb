@@ -56,7 +56,7 @@ Public Class Merge_API
             For Each Main As SingleMergeData In MergeResults.Items
                 For Each SubO In Main.Slaves
                     If SubO.Success Then
-                        L.Add(SubO.SlaveId)
+                        L.Add(SubO.Id)
                     End If
                 Next
             Next
@@ -136,7 +136,7 @@ Public Class Merge_API
                 cUpdate = MergeResults.itemBySlave(Resp.SubordinateId.ToString)
             End If
             If Not IsNothing(cUpdate) Then
-                Dim cSlave = cUpdate.Slaves.Find(Function(p) p.SlaveId.Equals(Resp.SubordinateId.ToString))
+                Dim cSlave = cUpdate.Slaves.Find(Function(p) p.Id.Equals(Resp.SubordinateId.ToString))
                 cSlave.MergeTime = Now
                 ' A single faulted subordinate marks the whole group unsuccessful. Because Success
                 ' starts True, a group with no faults still counts as successful.

@@ -166,7 +166,7 @@ Partial Public Class PowerGrid
 
         saveInfo.CellChangeData = changeDataInfo
         saveInfo.DoNotUpdateCellsAfterPost = ExitAfterPost
-        saveInfo.ReloadFields = PostData_RelatedSearch(changeDataInfo.changeFields)
+        saveInfo.ReloadFields = PostData_RelatedSearch(changeDataInfo.SaveFields(True))
         saveInfo.GridTable = GRIDdataSet.Tables(m_Object)
 
         ' The timer is enabled before the thread starts. Its ticks run on the UI thread, and they

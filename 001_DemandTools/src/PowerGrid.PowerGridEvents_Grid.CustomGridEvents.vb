@@ -95,7 +95,7 @@ Partial Public Class PowerGrid
         End Try
         Dim flistC() As String = Nothing
         Dim dlistC() As String = Nothing
-        Dim nlistC() As Boolean = Nothing
+        Dim nlistC() As String = Nothing
 
         Dim masterValue As String = "", tempString As String = ""
         Dim fieldCount As Integer = 0 'only used for the object compare row in the temp table since this is a weird table

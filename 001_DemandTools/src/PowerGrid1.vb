@@ -149,7 +149,7 @@ Partial Public Class PowerGrid
                                 gMenu.MenuItems.Add("Revert to original value", AddressOf customTransform_click)
                                 gMenu.MenuItems.Add("-")
                                 If GridUtil_SingleColumnSelected(Me.pGrid) Then
-                                    Dim tmpEnrichmentList() As String = EnrichmentAvailable(c1.DataMember)
+                                    Dim tmpEnrichmentList() As String = EnrichmentNames(c1.DataMember)
                                     If Not IsNothing(tmpEnrichmentList) Then
                                         Dim menuEnrichment As New MenuItem
                                         menuEnrichment = gMenu.MenuItems.Add("Enrich")

@@ -18,7 +18,7 @@ Partial Public Class ReassignOwnerCtl
         m_objectName = m_RoObject
 
         MetaDataTable = DTGlobalMetaData.MetaDataTable(RoObject)
-        DescribeObjectResults = DTGlobalMetaData.DescribeResults(RoObject)
+        DescribeObjectResults = DTGlobalMetaData(RoObject)
 
         Dim m_updateable As Boolean = DescribeObjectResults.updateable
 

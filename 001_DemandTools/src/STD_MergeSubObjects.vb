@@ -141,7 +141,7 @@ Public Class STD_MergeSubObjects
     Public Property childObjectTable() As DataTable
         Get
             If IsNothing(m_childObjectTable) Then
-                m_childObjectTable = StartupGlobals.DTGlobalMetaData.get_ChildTable(m_ObjectType)
+                m_childObjectTable = StartupGlobals.DTGlobalMetaData.ChildTable(m_ObjectType)
             End If
             Return m_childObjectTable
         End Get
@@ -300,7 +300,7 @@ Public Class STD_MergeSubObjects
                 Status = "Reparenting " & Row("childSObject") & " Objects"
 
                 UpdateObj.ObjectType = CStr(Row("childSObject"))
-                UpdateObj.MetaTable = StartupGlobals.DTGlobalMetaData.get_MetaDataTable(CStr(Row("childSObject")))
+                UpdateObj.MetaTable = StartupGlobals.DTGlobalMetaData.MetaDataTable(CStr(Row("childSObject")))
                 ' The whole slave array is passed at once, unlike the pairs used by the merge
                 ' call.
                 UpdateObj.SlaveID = m_SlaveIDs
@@ -346,7 +346,7 @@ Public Class STD_MergeSubObjects
                     Status = "Cloning " & Row("childSObject") & " Objects"
 
                     UpdateObj.ObjectType = CStr(Row("childSObject"))
-                    UpdateObj.MetaTable = StartupGlobals.DTGlobalMetaData.get_MetaDataTable(CStr(Row("childSObject")))
+                    UpdateObj.MetaTable = StartupGlobals.DTGlobalMetaData.MetaDataTable(CStr(Row("childSObject")))
                     UpdateObj.SlaveID = m_SlaveIDs
                     UpdateObj.HasOwnerID = CBool(Row("ContainsOwnerID"))
                     UpdateObj.RefField = CStr(Row("field"))

@@ -200,7 +200,7 @@ Public Class ScenarioDirectory
                 ' A top-level folder is listed only if the SalesforceObjectDictionary entry for
                 ' its name is true.
                 If Not directory.Name = "System Volume Information" AndAlso _
-                        DTGlobalMetaData.SalesforceObjectDictionary.Item(directory.Name) Then
+                        DTGlobalMetaData.SalesforceObjectDictionary(directory.Name) Then
                     LoadDirectoryInTreeListView(Nothing, directory)
                 End If
             Next

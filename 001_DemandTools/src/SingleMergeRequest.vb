@@ -123,6 +123,7 @@ Public Class SingleSlave
     Public Used As Boolean = False
     Public Success As Boolean = False
     Public Mergetime As Date = Nothing
+    Public ErrorMsg As String = ""
     Public Sub New(ByVal iDvalue As String)
         Id = iDvalue
     End Sub

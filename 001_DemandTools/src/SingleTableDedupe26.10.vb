@@ -456,7 +456,7 @@ Partial Public Class SingleTableDedupe26
                 ' String.Equals is ordinal and case-sensitive, so this check can be stricter than
                 ' the Select filter when the table compares case-insensitively.
                 If dupeKey.Equals(oRow("AlvoRix_dupeKey")) Then
-                    sRule = scoreHash(CStr(oRow("Id")))
+                    sRule = scoreHash.Item(CStr(oRow("Id")))
                     oRow("AlvoRix_Icon") = sRule.Icon
                     If sRule.isSet Then
                         oRow("AlvoRix_Use") = True
@@ -471,7 +471,7 @@ Partial Public Class SingleTableDedupe26
             ' Without a filter, every row gets its score, but only set rows get the use flag and
             ' icon. AlvoRix_Use is set to True here and never cleared.
             For Each oRow As DataRow In _vistaLinkedDataSet.Tables(_dedupeObject).Rows
-                sRule = scoreHash(CStr(oRow("Id")))
+                sRule = scoreHash.Item(CStr(oRow("Id")))
                 If sRule.isSet Then
                     oRow("AlvoRix_Use") = True
                     oRow("AlvoRix_Icon") = sRule.Icon

@@ -60,7 +60,7 @@ Partial Public Class SingleTableDedupe26
             fieldRule = CType(o, DTdataStore.MasterFieldRules)
             ' The rule is rejected when its fields no longer match the object's current metadata,
             ' and nothing is merged.
-            If Not fieldRule.IsValidForTable(DTGlobalMetaData.MetaDataTable(_dedupeObject)) Then
+            If Not fieldRule.AreRulesValid(DTGlobalMetaData.MetaDataTable(_dedupeObject)) Then
                 StatusCtl.Stat_ResetStatus()
                 StatusCtl.Stat_HideStatus()
                 UiProgressBarMerge.Visible = False

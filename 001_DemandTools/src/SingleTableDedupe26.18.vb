@@ -486,7 +486,7 @@ Partial Public Class SingleTableDedupe26
         ' With nothing checked this creates a zero-length array, not Nothing.
         ReDim GetCheckedItems(clb.CheckedItems.Count - 1)
         For idx = 0 To clb.CheckedItems.Count - 1
-            GetCheckedItems(idx) = clb.CheckedItems.Item(index:=idx).Field.ToString
+            GetCheckedItems.SetValue(clb.CheckedItems.Item(index:=idx).Field.ToString, idx)
         Next
     End Function
 

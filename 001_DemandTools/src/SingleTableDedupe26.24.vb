@@ -310,7 +310,7 @@ Public Class MergeTime
         End Set
     End Property
 
-    Public ReadOnly Property TimeLeft(ByVal totalMergesleft As Integer) As String
+    Default Public ReadOnly Property TimeLeft(ByVal totalMergesleft As Integer) As String
         Get
             ' No sample yet, so the zero average would only print a misleading 00:00:00.
             If _mNumberMerge = 0 Then

@@ -538,7 +538,7 @@ Partial Public Class SingleTableDedupe26
         ''This is the first time __use columns are added to metadata table
 
         StartupGlobals.DTGlobalMetaData.l_getMetaData(_dedupeObject, _metaDataSet, _describeObjectResults, cancontinue, "|")
-        _childObjectDataTable = StartupGlobals.DTGlobalMetaData.get_ChildTable(_dedupeObject, _describeObjectResults)
+        _childObjectDataTable = StartupGlobals.DTGlobalMetaData.ChildTable(_dedupeObject, _describeObjectResults)
 
 
         ' The object name and combo are reset so nothing later runs against an object that cannot

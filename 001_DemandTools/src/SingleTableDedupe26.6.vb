@@ -375,7 +375,7 @@ Partial Public Class SingleTableDedupe26
         col.AllowSort = False
 
         Dim colName As String
-        For Each sourceRow In fsShowFields("Order")
+        For Each sourceRow In fsShowFields.FieldSelectFieldRows("Order")
 
             colName = CStr(sourceRow.Item("Field"))
             col = table1.Columns.Add(colName)

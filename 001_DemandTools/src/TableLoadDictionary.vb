@@ -49,7 +49,7 @@ Public Class TableLoadDictionary
     Public Sub add(ByVal Key As String)
         Dim bulkTable As New BulkAPI.BulkLoadTable
         If DataBaseName.Length > 0 Then
-            bulkTable(False) = DataBaseName
+            bulkTable.DbName(False) = DataBaseName
         End If
         ' Encoding and separator are passed only when a directory is set.
         If CsvDirectory.Length > 0 Then

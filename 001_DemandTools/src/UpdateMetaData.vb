@@ -281,7 +281,7 @@ Public Class UpdateMetaData39
     Private Sub CreatePackagesXmlFile(ByRef saveToZip As ZipFile)
         Dim tempFileName As String = util.GetUniqueFileName(StartupGlobals.DTGlobalFiles.BaseDirCache(False) & "package", "xml", "yyyyMMdd")
 
-        Dim xw As XmlTextWriter = New XmlTextWriter(tempFileName, Encoding.UTF8)
+        Dim xw As XmlTextWriter = New XmlTextWriter(tempFileName, System.Text.Encoding.UTF8)
         xw.WriteStartDocument()
         xw.WriteStartElement("Package", "http://soap.sforce.com/2006/04/metadata")
         xw.WriteStartElement("types")

@@ -46,7 +46,7 @@ Partial Public Class mc18
                 'If the column is previously updated and you're entering the same value into the cell, it won't
                 'throw an error, so check for it.
                 If Not DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error:") Or DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error*") Then
-                    row.Item("New_" & column.ColumnName) = DbVarset(CStr(row.Item("New_" & column.ColumnName)), column.DataType, SetCond181.ftDic.Item(column.ColumnName.ToLower))
+                    row.Item("New_" & column.ColumnName) = DbVarset(CStr(row.Item("New_" & column.ColumnName)), column.DataType, SetCond181.ftDic(column.ColumnName.ToLower))
                 End If
             Next column
         Next row
@@ -71,7 +71,7 @@ Partial Public Class mc18
 
                 'A way to make this work -- bring in the dataset have the preconditioned set at the start
                 '*** it's like a mini new preconditioning.
-                If (DbVarAsString(row.Item(column.ColumnName), SetCond181.ftDic.Item(column.ColumnName.ToLower), True, "AlvoRix__Error") <> DbVarAsString(row.Item("New_" & column.ColumnName), SetCond181.ftDic.Item(column.ColumnName.ToLower), True, "AlvoRix__Error")) _
+                If (DbVarAsString(row.Item(column.ColumnName), SetCond181.ftDic(column.ColumnName.ToLower), True, "AlvoRix__Error") <> DbVarAsString(row.Item("New_" & column.ColumnName), SetCond181.ftDic(column.ColumnName.ToLower), True, "AlvoRix__Error")) _
                     And (Not DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error:") Or DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error*")) Then
                     row.Item("AlvoRix_Change") = True
                 End If

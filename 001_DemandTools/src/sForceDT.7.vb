@@ -632,6 +632,9 @@ Partial Public Class sForceDT
         Private Function getMoreData(ByRef qLocator As String) As QueryResult
             Return globalSforce.queryMore(qLocator)
         End Function
+        Private Sub useOcountData(ByVal qResult As QueryResult)
+            FillDataSet(qResult, IDS_InDataSet.Tables(IDS_inTable), IDS_pullFields, IDS_ExportField, IDS_ExportFileNameField, IDS_ExportDirectory, IDS_ExtensionField)
+        End Sub
 
 
     End Class

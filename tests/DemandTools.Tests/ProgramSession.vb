@@ -12,6 +12,8 @@ Public Module ProgramSession
     ''' <summary>Logs in once, as the start does for a batch run, and reads the session's data.</summary>
     Public Sub EnsureLoggedIn()
         If loggedIn Then Return
+        ' The install folder is this test's output folder, not the test host's.
+        StartupGlobals.DTGlobalFiles.baseDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
         StartupGlobals.DTGlobalLogFile = New DTGlobals.LogFile
         StartupGlobals.DTGlobalFentaLio = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
         StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain

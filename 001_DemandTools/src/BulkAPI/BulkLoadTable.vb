@@ -491,7 +491,7 @@ Public Class BulkLoadTable
 
         Try
             ' An object missing from the metadata cache makes the build fail instead of throwing.
-            sfDesc = DTGlobalMetaData.item(sfObject)
+            sfDesc = DTGlobalMetaData(sfObject)
         Catch ex As Exception
             Return False
         End Try

@@ -344,6 +344,17 @@ Public Class MetaData
         End Get
     End Property
 
+    Public ReadOnly Property EntityDefinitionMeta() As EntityDefinitions
+        Get
+            If IsNothing(m_EntityDefinitionMeta) Then
+                m_EntityDefinitionMeta = New EntityDefinitions
+                DTGlobalPrims.CrmApiWrapper.fillEntityDefinitions(m_EntityDefinitionMeta)
+            End If
+            Return m_EntityDefinitionMeta
+        End Get
+    End Property
+    Private m_EntityDefinitionMeta As EntityDefinitions = Nothing
+
     Public ReadOnly Property SfMetaStore() As sfMetaDataStoreCollection
         Get
             Return m_SfMetaStore

@@ -72,6 +72,8 @@ Public Class Primary
 
     Public ToolsControl As hst_snMain
     Public CrmApiWrapper As New CrmApi
+    ' No licence key ships with the program: nothing sets this.
+    Public HMACkey As String
     Public ShowHelpIcons As Boolean
     Public RestoreFileExtension As String
     Public UseOrgDirectory As Boolean
