@@ -100,5 +100,5 @@ if [[ "${1:-}" == "run" ]]; then
   EXE="$ROOT/001_DemandTools/src/bin/Debug/net48/DemandTools.exe"
   [[ -f "$EXE" ]] || { echo "$EXE not built yet" >&2; exit 1; }
   cd "$ROOT"
-  MONO_IOMAP=all exec xvfb-run -a mono "$EXE" "$@"
+  MONO_IOMAP=all exec xvfb-run -a -s "-screen 0 1600x1000x24" mono "$EXE" "$@"
 fi
