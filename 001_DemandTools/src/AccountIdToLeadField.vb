@@ -63,7 +63,7 @@ Public Class AccountIdToLeadField
 
         ' This same filter sizes the progress bar and the Id array in SaveRestoreData, so keep
         ' them identical.
-        mActiveLeadRowCount = _mLeadConvertDataSet.Tables("Lead").Select("AlvoRix__Use AND AlvoRix__StepNumber <> 999").Length
+        mActiveLeadRowCount = _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__StepNumber <> 999").Length
 
         ' Runs before the zero-row check, so an interactive run with no field chosen stops here
         ' even when no leads are checked.
@@ -137,9 +137,9 @@ Public Class AccountIdToLeadField
         If tabExists(_mLeadConvertDataSet, "Account") Then
             ' '001' is the Salesforce Account key prefix, so the match Id itself is the value
             ' written.
-            Dim mLeadRows() As DataRow = _mLeadConvertDataSet.Tables("Lead").Select("AlvoRix__Use AND AlvoRix__MatchId LIKE '001*'")
+            Dim mLeadRows() As DataRow = _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__MatchId LIKE '001*'")
             For Each mLeadRow As DataRow In mLeadRows
-                mValues(0) = mLeadRow("AlvoRix__MatchId")
+                mValues(0) = mLeadRow("CRMfusion__MatchId")
 
                 mSforceDTbatchinterface.addUpdateObject(mLeadRow("Id"), mFields, mValues, Nothing, "")
 
@@ -160,12 +160,12 @@ Public Class AccountIdToLeadField
         ' --------------------------------------------------------------------------------
         If tabExists(_mLeadConvertDataSet, "Contact") Then
             ' '003' is the Contact key prefix. The value comes from that contact's AccountId.
-            Dim mLeadRows() As DataRow = _mLeadConvertDataSet.Tables("Lead").Select("AlvoRix__Use AND AlvoRix__MatchId LIKE '003*'")
+            Dim mLeadRows() As DataRow = _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__MatchId LIKE '003*'")
             For Each mLeadRow As DataRow In mLeadRows
                 ' we need to fetch the contact's AccountId
                 For Each mRelatedRow As DataRow In mLeadRow.GetChildRows("ContactRel")
                     ' look for matching Id to MatchId
-                    If (mRelatedRow("Id").ToString.Equals(mLeadRow("AlvoRix__MatchId").ToString)) Then
+                    If (mRelatedRow("Id").ToString.Equals(mLeadRow("CRMfusion__MatchId").ToString)) Then
                         mValues(0) = mRelatedRow("AccountId")   'Lookup the AccountId to update in the Contact parent table
                         mSforceDTbatchinterface.addUpdateObject(mLeadRow("Id"), mFields, mValues, Nothing, "")
 
@@ -210,7 +210,7 @@ Public Class AccountIdToLeadField
     Private Function SaveRestoreData(ByVal FieldName As String) As String
         Dim mSaveFile As String = GetUniqueFileNameWithDate(DTGlobalFiles.baseDirRestoreFilesFull & "LCRestore_" & ".csv")
         ' With zero rows the upper bound is -1, which gives an empty array.
-        Dim mSelectedLeadIds(_mLeadConvertDataSet.Tables("Lead").Select("AlvoRix__Use AND AlvoRix__StepNumber <> 999").Length - 1) As String
+        Dim mSelectedLeadIds(_mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__StepNumber <> 999").Length - 1) As String
         Dim j As Integer = 0
         Dim Str() As String
         Dim mPortableDT As New sForceDT
@@ -225,7 +225,7 @@ Public Class AccountIdToLeadField
         BuildDumpDataTable(mDataSet, "Lead", Str, "")
 
 
-        For Each mActiveLeadRow As DataRow In _mLeadConvertDataSet.Tables("Lead").Select("AlvoRix__Use AND AlvoRix__StepNumber <> 999")
+        For Each mActiveLeadRow As DataRow In _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__StepNumber <> 999")
             mSelectedLeadIds(j) = mActiveLeadRow("Id")
             j += 1
         Next

@@ -37,13 +37,13 @@ Partial Public Class LeadConverstionCtl
         For Each lRow As DataRow In DisplayDataSet.Tables("Lead").Rows
             dr = dt.NewRow
             dr("LeadId") = lRow("Id")
-            dr("MatchId") = lRow("AlvoRix__MatchId")
+            dr("MatchId") = lRow("CRMfusion__MatchId")
             dt.Rows.Add(dr)
             'Build Contact matches
             If buildContacts Then
                 Dim contactRows() As DataRow = lRow.GetChildRows("ContactRel")
                 For Each Row As DataRow In contactRows
-                    If Not lRow("AlvoRix__MatchId").ToString.Equals(Row("Id")) Then
+                    If Not lRow("CRMfusion__MatchId").ToString.Equals(Row("Id")) Then
                         dr = dt.NewRow
                         dr("LeadId") = lRow("Id")
                         dr("MatchId") = Row("Id")
@@ -55,7 +55,7 @@ Partial Public Class LeadConverstionCtl
             If buildAccounts Then
                 Dim buildAccountRows() As DataRow = lRow.GetChildRows("AccountRel")
                 For Each Row As DataRow In buildAccountRows
-                    If Not lRow("AlvoRix__MatchId").ToString.Equals(Row("Id")) Then
+                    If Not lRow("CRMfusion__MatchId").ToString.Equals(Row("Id")) Then
                         dr = dt.NewRow
                         dr("LeadId") = lRow("Id")
                         dr("MatchId") = Row("Id")
@@ -238,27 +238,27 @@ Partial Public Class LeadConverstionCtl
             Case "commandcheckall"
                 'Set All Items Checked
                 For Each dr As DataRow In DisplayDataSet.Tables("Lead").Rows
-                    dr("AlvoRix__Use") = True
+                    dr("CRMfusion__Use") = True
                 Next
             Case "commandchecknone"
                 'Set All Items UnChecked
                 For Each dr As DataRow In DisplayDataSet.Tables("Lead").Rows
-                    dr("AlvoRix__Use") = False
+                    dr("CRMfusion__Use") = False
                 Next
             Case "commandfinalmatches"
                 'Set Final Match Results Only Checked
-                For Each dr As DataRow In DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = 999")
-                    dr("AlvoRix__Use") = True
+                For Each dr As DataRow In DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = 999")
+                    dr("CRMfusion__Use") = True
                 Next
             Case "commandcontactmatches"
                 'Set Contact Match Results Only Checked
                 If Not (_mCurrentScenario.AreContactsUsed) Then
                     Exit Select
                 End If
-                Dim contactSel As String = "AlvoRix__StepNumber in ("
+                Dim contactSel As String = "CRMfusion__StepNumber in ("
                 ' Entry i of ContactUsedArray describes match step i + 1. Contact steps are the
                 ' entries set to True, and account steps are the entries set to False. For
-                ' example, {True, False, True} gives "AlvoRix__StepNumber in (1,3)" here and "in
+                ' example, {True, False, True} gives "CRMfusion__StepNumber in (1,3)" here and "in
                 ' (2)" in the account case.
                 For i = 0 To _mCurrentScenario.ContactUsedArray.Length - 1
                     If _mCurrentScenario.ContactUsedArray(i) Then
@@ -270,14 +270,14 @@ Partial Public Class LeadConverstionCtl
                 contactSel = contactSel.Substring(0, contactSel.Length - 1)
                 contactSel &= ")"
                 For Each dr As DataRow In DisplayDataSet.Tables("Lead").Select(contactSel)
-                    dr("AlvoRix__Use") = True
+                    dr("CRMfusion__Use") = True
                 Next
             Case "commandaccountmatches"
                 'Set Account Match Results Only Checked
                 If Not _mCurrentScenario.AreAccountsUsed Then
                     Exit Select
                 End If
-                Dim accountSel As String = "AlvoRix__StepNumber in ("
+                Dim accountSel As String = "CRMfusion__StepNumber in ("
                 ' Account steps are found by the same ContactUsedArray, taking the entries that
                 ' are False.
                 For i = 0 To _mCurrentScenario.ContactUsedArray.Length - 1
@@ -288,7 +288,7 @@ Partial Public Class LeadConverstionCtl
                 accountSel = accountSel.Substring(0, accountSel.Length - 1)
                 accountSel &= ")"
                 For Each dr As DataRow In DisplayDataSet.Tables("Lead").Select(accountSel)
-                    dr("AlvoRix__Use") = True
+                    dr("CRMfusion__Use") = True
                 Next
         End Select
 
@@ -381,7 +381,7 @@ Partial Public Class LeadConverstionCtl
         System.Windows.Forms.Application.DoEvents()
 
         ' Commits any pending grid edit, such as a checkbox still being edited, so the Select on
-        ' AlvoRix__Use below sees it.
+        ' CRMfusion__Use below sees it.
         gridEXLeadConvert.UpdateData()
         Dim lcItem As SingleDemandToolsLeadToConvert
         Dim bestMatchId As String
@@ -389,10 +389,10 @@ Partial Public Class LeadConverstionCtl
         Dim matchRow As DataRow
 
         'Build collection of dictionary objects to convert and add to _Convert object
-        For Each dr As DataRow In DisplayDataSet.Tables("Lead").Select("AlvoRix__Use")
+        For Each dr As DataRow In DisplayDataSet.Tables("Lead").Select("CRMfusion__Use")
             lcItem = New SingleDemandToolsLeadToConvert
-            bestMatchId = util.DbVarAsString(dr("AlvoRix__MatchId"))
-            matchStepID = dr("AlvoRix__StepNumber")
+            bestMatchId = util.DbVarAsString(dr("CRMfusion__MatchId"))
+            matchStepID = dr("CRMfusion__StepNumber")
             lcItem.LeadId = dr("Id")
             lcItem.MatchStep = matchStepID
             lcItem.CurrentLeadOwnerId = dr("OwnerId")
@@ -401,7 +401,7 @@ Partial Public Class LeadConverstionCtl
             ' index SingleMatches by step - 1, so step 1 reads index 0.
             If matchStepID.Equals(999) Then
                 lcItem.LeadSettings = _mCurrentScenario.finalMatch.LeadSettingsData
-                lcItem.FinalMatchAccountKey = util.DbVarAsString(dr("AlvoRix__FinalMatchAccountKey"))
+                lcItem.FinalMatchAccountKey = util.DbVarAsString(dr("CRMfusion__FinalMatchAccountKey"))
             Else
                 lcItem.LeadSettings = _mCurrentScenario.SingleMatches(matchStepID - 1).LeadSettingsData
             End If
@@ -483,7 +483,7 @@ Partial Public Class LeadConverstionCtl
         LeadGridSuspendBinding()
         ' Every checked row is removed, whether it succeeded, failed, or was not reached after a
         ' cancel. The per-lead outcome is kept only in the CSV written below.
-        Dim completedRows() As DataRow = DisplayDataSet.Tables("Lead").Select("AlvoRix__Use")
+        Dim completedRows() As DataRow = DisplayDataSet.Tables("Lead").Select("CRMfusion__Use")
         Dim msg As StringBuilder
         ' Deletes from the end of the selected array toward the start.
         For i = completedRows.Length - 1 To 0 Step -1

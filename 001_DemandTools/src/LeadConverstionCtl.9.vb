@@ -17,7 +17,7 @@ Partial Public Class LeadConverstionCtl
                             ' Step numbers are 1-based positions in SingleMatches. 999 marks the
                             ' final match step, which has no mapping, so those rows get no field
                             ' colouring.
-                            Dim ctStepNumber As Integer = e.Row.Parent.DataRow("AlvoRix__StepNumber")
+                            Dim ctStepNumber As Integer = e.Row.Parent.DataRow("CRMfusion__StepNumber")
                             If Not ctStepNumber.Equals(999) Then
                                 For Each MapRow As DataRow In _mCurrentScenario.SingleMatches(ctStepNumber - 1).MappingDataSet.Tables(0).Rows
                                     If e.Row.Table.Columns.Contains(MapRow("ContactField")) Then
@@ -27,9 +27,9 @@ Partial Public Class LeadConverstionCtl
                             End If
 
                             'MANDATORY fields only
-                            e.Row.Cells("AlvoRix__Select").FormatStyle = ContactMatchStyle
+                            e.Row.Cells("CRMfusion__Select").FormatStyle = ContactMatchStyle
                         Case "accountrel"
-                            Dim ctStepNumber As Integer = e.Row.Parent.DataRow("AlvoRix__StepNumber")
+                            Dim ctStepNumber As Integer = e.Row.Parent.DataRow("CRMfusion__StepNumber")
                             If Not ctStepNumber.Equals(999) Then
                                 For Each MapRow As DataRow In _mCurrentScenario.SingleMatches(ctStepNumber - 1).MappingDataSet.Tables(0).Rows
                                     If e.Row.Table.Columns.Contains(MapRow("AccountField")) Then
@@ -39,10 +39,10 @@ Partial Public Class LeadConverstionCtl
                             End If
 
                             'MANDATORY fields only
-                            e.Row.Cells("AlvoRix__Select").FormatStyle = AccountMatchStyle
+                            e.Row.Cells("CRMfusion__Select").FormatStyle = AccountMatchStyle
 
                         Case "lead"
-                            Dim ctStepNumber As Integer = e.Row.DataRow("AlvoRix__StepNumber")
+                            Dim ctStepNumber As Integer = e.Row.DataRow("CRMfusion__StepNumber")
                             If Not ctStepNumber.Equals(999) Then
                                 For Each MapRow As DataRow In _mCurrentScenario.SingleMatches(ctStepNumber - 1).MappingDataSet.Tables(0).Rows
                                     If e.Row.Table.Columns.Contains(MapRow("LeadField")) Then
@@ -103,7 +103,7 @@ Partial Public Class LeadConverstionCtl
     End Sub
     ''' <summary>
     ''' Group headers cannot hold a check value, so nested groups are walked recursively and only
-    ''' Record rows get AlvoRix__Use set.
+    ''' Record rows get CRMfusion__Use set.
     ''' </summary>
     Private Sub CheckGroupExtended(ByRef geRow As GridEXRow, ByVal checkVal As Boolean)
         'since groups cannot be checked, we need to check all the children in the group
@@ -113,7 +113,7 @@ Partial Public Class LeadConverstionCtl
             If lm.RowType = Janus.Windows.GridEX.RowType.GroupHeader Then
                 CheckGroupExtended(lm, checkVal)
             ElseIf lm.RowType = Janus.Windows.GridEX.RowType.Record Then
-                lm.DataRow("AlvoRix__Use") = checkVal
+                lm.DataRow("CRMfusion__Use") = checkVal
             End If
         Next
         ' Accepting changes keeps these check edits from being tracked as pending row changes.
@@ -133,14 +133,14 @@ Partial Public Class LeadConverstionCtl
             Else
                 Dim dr As DataRowView = gridEXLeadConvert.CurrentRow.DataRow
 
-                dr("AlvoRix__Step") = "Final Match"
+                dr("CRMfusion__Step") = "Final Match"
                 ' 999 is the step number that the report and the final match export filter on, so
                 ' it must stay in step with those queries.
-                dr("AlvoRix__StepNumber") = 999
+                dr("CRMfusion__StepNumber") = 999
                 ' An empty MatchId is what the report counts as "new Contacts" (StepNumber = 999
                 ' AND MatchId = '').
-                dr("AlvoRix__MatchId") = ""
-                dr("AlvoRix__MatchedObject") = "None"
+                dr("CRMfusion__MatchId") = ""
+                dr("CRMfusion__MatchedObject") = "None"
             End If
 
             ' The position is read before the data changes, because the update and refetch can
@@ -162,7 +162,7 @@ Partial Public Class LeadConverstionCtl
     End Sub
     ''' <summary>
     ''' Groups are stored as "column;sortorder" pairs joined by commas, for example
-    ''' "AlvoRix__Step;1,Owner.Name;1". The sort order is the integer value of the enum.
+    ''' "CRMfusion__Step;1,Owner.Name;1". The sort order is the integer value of the enum.
     ''' </summary>
     Private Sub SaveGridGrouping()
         'save grouping info
@@ -184,8 +184,8 @@ Partial Public Class LeadConverstionCtl
     Private Sub LoadGridGrouping()
         Dim GroupInfo As String = ""
         Try
-            ' If nothing has been saved yet, the grid defaults to grouping by AlvoRix__Step.
-            GroupInfo = GetSetting("DemandTools", "Globals", "LeadConvertGridGroups", "AlvoRix__Step;1")
+            ' If nothing has been saved yet, the grid defaults to grouping by CRMfusion__Step.
+            GroupInfo = GetSetting("DemandTools", "Globals", "LeadConvertGridGroups", "CRMfusion__Step;1")
             If GroupInfo.Length = 0 Then Exit Sub
 
             Dim myRoot As GridEXTable = gridEXLeadConvert.RootTable
@@ -264,7 +264,7 @@ Partial Public Class LeadConverstionCtl
         ' checked.
         LeadGridSuspendBinding()
         For Each dRow As DataRow In DisplayDataSet.Tables("Lead").Rows
-            dRow("AlvoRix__Use") = True
+            dRow("CRMfusion__Use") = True
         Next
         LeadGridResumeBinding()
         If DisplayDataSet.Tables("Lead").Rows.Count < autoUpdateDisplayConversionStatus Then DisplayConversionStatus()
@@ -273,7 +273,7 @@ Partial Public Class LeadConverstionCtl
     Private Sub UiButtonCheckNone_Click(ByVal sender As Object, ByVal e As EventArgs)
         LeadGridSuspendBinding()
         For Each dRow As DataRow In DisplayDataSet.Tables("Lead").Rows
-            dRow("AlvoRix__Use") = False
+            dRow("CRMfusion__Use") = False
         Next
         LeadGridResumeBinding()
         If DisplayDataSet.Tables("Lead").Rows.Count < autoUpdateDisplayConversionStatus Then DisplayConversionStatus()
@@ -330,7 +330,7 @@ Partial Public Class LeadConverstionCtl
         ' empty id.
         QS.SOQLWhere = "campaignid = '" & Replace(Replace("" & selectCampaignComboLead.uIComboBoxUser.SelectedValue, "\", "\\"), "'", "\'") & "'"
         QS.SFDCObject = "CampaignMemberStatus"
-        For Each sRes As String In QS.GetXMLData
+        For Each sRes As String In If(QS.GetXMLData, New String() {})
             uIComboBoxLeadCampaignStatus.Items.Add(sRes)
         Next
     End Sub
@@ -342,8 +342,8 @@ Partial Public Class LeadConverstionCtl
             For Each sMatch As DTdataStore.LM_SingleMatch In _mCurrentScenario.SingleMatches
                 ' Each single match step counts leads whose MatchId starts with either prefix, and
                 ' the report shows the two counts as one total.
-                leadExactCnt = DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = " & sMatch.MatchNumber & " AND AlvoRix__MatchId like '001*'").Length
-                leadFuzzyCnt = DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = " & sMatch.MatchNumber & " AND AlvoRix__MatchId like '003*'").Length
+                leadExactCnt = DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = " & sMatch.MatchNumber & " AND CRMfusion__MatchId like '001*'").Length
+                leadFuzzyCnt = DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = " & sMatch.MatchNumber & " AND CRMfusion__MatchId like '003*'").Length
                 reportText.AppendLine(sMatch.MatchName)
                 reportText.AppendLine("Leads to convert: " & (leadExactCnt + leadFuzzyCnt).ToString("##,0"))
                 reportText.AppendLine()
@@ -356,24 +356,24 @@ Partial Public Class LeadConverstionCtl
         If LeadsToCompare.Equals(LeadRecordSource.fromDupeBlocker) Or ((LeadsToCompare.Equals(LeadRecordSource.fromFile) And Not UiComboBoxMatchingField.Text.ToLower.StartsWith("select "))) Then
             If CompareContacts Then
                 reportText.Append("Leads to convert to existing Contacts: ")
-                reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = 999").Length.ToString("##,0"))
+                reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = 999").Length.ToString("##,0"))
             Else
                 reportText.Append("Leads to convert to existing Account (created Contacts): ")
-                reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = 999").Length.ToString("##,0"))
+                reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = 999").Length.ToString("##,0"))
             End If
         Else
             If _mCurrentScenario.finalMatch.FinalMatchOptions.Equals(LeadConvertFinalMatchOptions.doNothing) Then
                 reportText.AppendLine("No Leads effected")
             Else
                 reportText.Append("Leads to convert to new Contacts: ")
-                reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = 999 AND AlvoRix__MatchId = ''").Length.ToString("##,0"))
+                reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = 999 AND CRMfusion__MatchId = ''").Length.ToString("##,0"))
                 reportText.Append("New Accounts to create: ")
                 ' With duplicate accounts limited, one account is counted per unique populated
                 ' match key instead of one per final match lead.
                 If FinalMatch.UiCheckBoxLimitDuplicateAccounts.Checked Then
                     reportText.AppendLine(countUniquePopulatedMatchKeys(True).ToString("##,0"))
                 Else
-                    reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("AlvoRix__StepNumber = 999").Length.ToString("##,0"))
+                    reportText.AppendLine(DisplayDataSet.Tables("Lead").Select("CRMfusion__StepNumber = 999").Length.ToString("##,0"))
 
                 End If
             End If
@@ -394,23 +394,23 @@ Partial Public Class LeadConverstionCtl
         dt.Columns.Add("SelectedMatch", GetType(Boolean))
         Select Case exObject.ToLower
             Case "contact"
-                filterTxt = "AlvoRix__MatchId LIKE '003%'"
+                filterTxt = "CRMfusion__MatchId LIKE '003%'"
                 relationName = "ContactRel"
             Case "account"
-                filterTxt = "AlvoRix__MatchId LIKE '001%'"
+                filterTxt = "CRMfusion__MatchId LIKE '001%'"
                 relationName = "AccountRel"
         End Select
-        ' AlvoRix__Use is a boolean column, so it can stand alone as a filter condition.
+        ' CRMfusion__Use is a boolean column, so it can stand alone as a filter condition.
         If justChecked Then
-            filterTxt = String.Concat(filterTxt, " AND AlvoRix__Use")
+            filterTxt = String.Concat(filterTxt, " AND CRMfusion__Use")
         End If
         Dim MLeads() As DataRow = DisplayDataSet.Tables("Lead").Select(filterTxt)
         For Each MLead As DataRow In MLeads
             nr = dt.NewRow
             nr.Item("LeadId") = MLead.Item("Id")
-            nr.Item("MatchId") = MLead.Item("AlvoRix__MatchId")
+            nr.Item("MatchId") = MLead.Item("CRMfusion__MatchId")
             nr.Item("SelectedMatch") = True
-            nr.Item("Use") = MLead.Item("AlvoRix__Use")
+            nr.Item("Use") = MLead.Item("CRMfusion__Use")
             dt.Rows.Add(nr)
             If Not justChecked Then
                 'add all other matches
@@ -418,14 +418,14 @@ Partial Public Class LeadConverstionCtl
                 For Each mRel As DataRow In mRels
                     ' The selected match is already written above, so it is skipped here to avoid
                     ' a duplicate row.
-                    If Not MLead("AlvoRix__MatchId").ToString.Equals(mRel.Item("Id")) Then
+                    If Not MLead("CRMfusion__MatchId").ToString.Equals(mRel.Item("Id")) Then
                         nr = dt.NewRow
                         nr.Item("LeadId") = MLead.Item("Id")
                         nr.Item("MatchId") = mRel.Item("Id")
                         nr.Item("SelectedMatch") = False
                         ' Alternative matches inherit the lead's Use flag, so all rows for a lead
                         ' share one check state.
-                        nr.Item("Use") = MLead.Item("AlvoRix__Use")
+                        nr.Item("Use") = MLead.Item("CRMfusion__Use")
                         dt.Rows.Add(nr)
                     End If
                 Next
@@ -440,9 +440,9 @@ Partial Public Class LeadConverstionCtl
     ''' exactly one row.
     ''' </summary>
     Private Function BuildFinalMatchExportDataSet(Optional ByVal tableName As String = "Matches", Optional justChecked As Boolean = False) As DataSet
-        Dim ds As New DataSet, nr As DataRow, filterTxt As String = "AlvoRix__StepNumber = 999"
+        Dim ds As New DataSet, nr As DataRow, filterTxt As String = "CRMfusion__StepNumber = 999"
         If justChecked Then
-            filterTxt = String.Concat(filterTxt, " AND AlvoRix__Use")
+            filterTxt = String.Concat(filterTxt, " AND CRMfusion__Use")
         End If
         Dim dt As DataTable = ds.Tables.Add(tableName)
         dt.Columns.Add("Use", GetType(Boolean))
@@ -455,7 +455,7 @@ Partial Public Class LeadConverstionCtl
             nr.Item("LeadId") = MLead.Item("Id")
             nr.Item("MatchId") = ""
             nr.Item("SelectedMatch") = True
-            nr.Item("Use") = MLead.Item("AlvoRix__Use")
+            nr.Item("Use") = MLead.Item("CRMfusion__Use")
             dt.Rows.Add(nr)
         Next
         ds.AcceptChanges()

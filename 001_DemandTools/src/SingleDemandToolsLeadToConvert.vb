@@ -142,7 +142,7 @@ Public Class SingleDemandToolsLeadToConvert
             ' This check runs again after the inactive-owner replacement, because the replacement
             ' can be inactive too, or unchanged if InactiveOwnership matches no case.
             If Not DTGlobalMetaData.UserMetaInforation.isActive(tOwner) Then
-                tOwner = DTGlobalUserVars.CurrentUser
+                tOwner = DTGlobalUserVars.CurrentUserID
             End If
             Return tOwner
         End Get

@@ -100,6 +100,8 @@ namespace Janus.Windows.UI.CommandBars
             base.OnOpening(e);
         }
 
+        internal void RunCommand(UICommand command) => OnCommandClick(new CommandEventArgs(command));
+
         protected virtual void OnCommandClick(CommandEventArgs e)
         {
             CommandClick?.Invoke(this, e);

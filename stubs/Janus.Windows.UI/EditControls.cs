@@ -93,6 +93,8 @@ namespace Janus.Windows.EditControls
                 DropDownContextMenu.Show(this, new Point(0, Height));
                 return;
             }
+            // A button tied to a command of its menu runs that command, as choosing it in the menu does.
+            if (DropDownContextMenu?.Commands[AssociatedUICommand] is UICommand cmd) DropDownContextMenu.RunCommand(cmd);
             base.OnClick(e);
         }
 
