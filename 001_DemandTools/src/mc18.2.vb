@@ -171,8 +171,8 @@ Partial Public Class mc18
         table1.Key = m_Object
 
         'GridWizzard to add column to order grid
-        col = table1.Columns.Add("CRMfusion_Use")
-        col.DataMember = "CRMfusion_Use"
+        col = table1.Columns.Add("AlvoRix_Use")
+        col.DataMember = "AlvoRix_Use"
         col.EditType = EditType.CheckBox
         col.ColumnType = ColumnType.CheckBox
         col.Caption = "Use"
@@ -180,8 +180,8 @@ Partial Public Class mc18
         col.UseHeaderSelector = True
         col.TextAlignment = TextAlignment.Far
 
-        col = table1.Columns.Add("CRMfusion_Change")
-        col.DataMember = "CRMfusion_Change"
+        col = table1.Columns.Add("AlvoRix_Change")
+        col.DataMember = "AlvoRix_Change"
         col.EditType = EditType.NoEdit
         col.ColumnType = ColumnType.CheckBox
         col.Caption = "Data Changed"
@@ -292,9 +292,9 @@ Partial Public Class mc18
     Private Function GetRecordsToUpdate() As Integer
         Dim rows() As DataRow
         If UiCheckBoxUpdateUnchanged.Checked Then
-            rows = mc18DataSet.Tables(m_Object).Select("CRMfusion_Use")
+            rows = mc18DataSet.Tables(m_Object).Select("AlvoRix_Use")
         Else
-            rows = mc18DataSet.Tables(m_Object).Select("CRMfusion_Use AND CRMfusion_Change")
+            rows = mc18DataSet.Tables(m_Object).Select("AlvoRix_Use AND AlvoRix_Change")
         End If
 
         Return rows.Length
@@ -401,12 +401,12 @@ Partial Public Class mc18
 
         'add a changed field and Set the default value of this column to false. 
         'thus, any new row wil automatically be unchanged.
-        newCol = New DataColumn("CRMfusion_Use", GetType(Boolean))
+        newCol = New DataColumn("AlvoRix_Use", GetType(Boolean))
         ' Use starts True, so every downloaded row is selected. Change starts False, so a row
         ' counts as changed only once something sets it.
         newCol.DefaultValue = True
         mc18DataSet.Tables(m_Object).Columns.Add(newCol)
-        newCol = New DataColumn("CRMfusion_Change", GetType(Boolean))
+        newCol = New DataColumn("AlvoRix_Change", GetType(Boolean))
         newCol.DefaultValue = False
         mc18DataSet.Tables(m_Object).Columns.Add(newCol)
 

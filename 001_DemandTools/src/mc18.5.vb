@@ -45,7 +45,7 @@ Partial Public Class mc18
             For Each column As DataColumn In columns
                 'If the column is previously updated and you're entering the same value into the cell, it won't
                 'throw an error, so check for it.
-                If Not DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error:") Or DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error*") Then
+                If Not (DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error:") Or DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error*")) Then
                     row.Item("New_" & column.ColumnName) = DbVarset(CStr(row.Item("New_" & column.ColumnName)), column.DataType, SetCond181.ftDic(column.ColumnName.ToLower))
                 End If
             Next column
@@ -72,7 +72,7 @@ Partial Public Class mc18
                 'A way to make this work -- bring in the dataset have the preconditioned set at the start
                 '*** it's like a mini new preconditioning.
                 If (DbVarAsString(row.Item(column.ColumnName), SetCond181.ftDic(column.ColumnName.ToLower), True, "AlvoRix__Error") <> DbVarAsString(row.Item("New_" & column.ColumnName), SetCond181.ftDic(column.ColumnName.ToLower), True, "AlvoRix__Error")) _
-                    And (Not DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error:") Or DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error*")) Then
+                    And Not (DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error:") Or DbVarAsString(row.Item("New_" & column.ColumnName)).ToLower.StartsWith("error*")) Then
                     row.Item("AlvoRix_Change") = True
                 End If
             Next column

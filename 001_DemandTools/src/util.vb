@@ -1105,10 +1105,23 @@ Partial Module util
 
         End Try
         Try
-            If Not DontEnd Then My.Forms.hst_snMain.Close()
+            If Not DontEnd Then
+                RemoveHandler Application.Idle, AddressOf CloseMainWindow
+                AddHandler Application.Idle, AddressOf CloseMainWindow
+            End If
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Closes the main window from the message loop itself, once it is idle: closed while a tool
+    ''' still pumps messages (DoEvents), the window's quit message is lost under Mono and the
+    ''' program would not end.
+    ''' </summary>
+    Private Sub CloseMainWindow(sender As Object, e As EventArgs)
+        RemoveHandler Application.Idle, AddressOf CloseMainWindow
+        My.Forms.hst_snMain.Close()
     End Sub
 
     ''' <summary>
@@ -2055,6 +2068,9 @@ Partial Module util
     ''' </summary>
     Public Function isValidFileName(ByVal inFileName As String) As Boolean
         Dim regexObj As New Regex("^(([a-zA-Z]:|\\)\\)?(((\.)|(\.\.)|([^\\/:\*\?" & Chr(34) & "\|<>\. ](([^\\/:\*\?" & Chr(34) & "\|<>\. ])|([^\\/:\*\?" & Chr(34) & "\|<>]*[^\\/:\*\?" & Chr(34) & "\|<>\. ]))?))\\)*[^\\/:\*\?" & Chr(34) & "\|<>\. ](([^\\/:\*\?" & Chr(34) & "\|<>\. ])|([^\\/:\*\?" & Chr(34) & "\|<>]*[^\\/:\*\?" & Chr(34) & "\|<>\. ]))?$")
+        ' The pattern knows Windows paths only; where the system's folder separator is another
+        ' (Mono), the path is checked below its root with that separator read as a backslash.
+        If IO.Path.DirectorySeparatorChar <> "\"c Then inFileName = inFileName.Replace(IO.Path.DirectorySeparatorChar, "\"c).TrimStart("\"c)
         If regexObj.IsMatch(inFileName) Then
             Return True
         Else

@@ -10,8 +10,8 @@ Public Module ProgramSession
     Private loggedIn As Boolean
 
     ''' <summary>Logs in once, as the start does for a batch run, and reads the session's data.</summary>
-    Public Sub EnsureLoggedIn()
-        If loggedIn Then Return
+    Public Sub EnsureLoggedIn(Optional ByVal again As Boolean = False)
+        If loggedIn And Not again Then Return
         ' The install folder is this test's output folder, not the test host's.
         StartupGlobals.DTGlobalFiles.baseDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
         StartupGlobals.DTGlobalLogFile = New DTGlobals.LogFile

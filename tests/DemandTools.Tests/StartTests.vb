@@ -17,5 +17,7 @@ Public Class StartTests
         Dim login As New DT_Login
         Assert.False(login.Logon(ProgramSession.UserName, ""))
         Assert.NotEqual("", StartupGlobals.DTGlobalUserVars.LoginErrorString)
+        ' The failed login cleared the shared session: the other tests need it back.
+        ProgramSession.EnsureLoggedIn(True)
     End Sub
 End Class

@@ -169,6 +169,8 @@ Public Class Primary
 
     Public Sub New()
         DTGlobalDumpFile.WriteSingleLine("Created Primary Globals Class")
+        ' The fixed lookup tables ship inside the program (SavedGlobals.xml).
+        SavedGlobals.ReadXml(GetType(Primary).Assembly.GetManifestResourceStream("DemandTools.SavedGlobals.xml"))
 
         Dim Encrypt As New Encryption64
 
