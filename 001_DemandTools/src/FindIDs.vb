@@ -50,24 +50,24 @@ Partial Public Class FindIDs_2
         GridExTableParent.DataMember = MainTable
         GridExTableParent.Key = MainTable
 
-        'first 3 columns are AlvoRix columns
+        'first 3 columns are CRMfusion columns
         Dim col1 As Janus.Windows.GridEX.GridEXColumn
-        col1 = GridExTableParent.Columns.Add("AlvoRixField_Use")
+        col1 = GridExTableParent.Columns.Add("CRMfusionField_Use")
         col1.Caption = "Use"
-        col1.DataMember = "AlvoRixField_Use"
+        col1.DataMember = "CRMfusionField_Use"
         col1.ColumnType = Janus.Windows.GridEX.ColumnType.CheckBox
         col1.Selectable = True
         col1.EditType = Janus.Windows.GridEX.EditType.CheckBox
         col1.Width = 40
-        col1 = GridExTableParent.Columns.Add("AlvoRixField_MatchCount")
+        col1 = GridExTableParent.Columns.Add("CRMfusionField_MatchCount")
         col1.Caption = "Matches"
-        col1.DataMember = "AlvoRixField_MatchCount"
+        col1.DataMember = "CRMfusionField_MatchCount"
         col1.ColumnType = Janus.Windows.GridEX.ColumnType.Text
         col1.EditType = Janus.Windows.GridEX.EditType.NoEdit
         col1.Width = 60
-        col1 = GridExTableParent.Columns.Add("AlvoRixField_UniqueMatchCount")
+        col1 = GridExTableParent.Columns.Add("CRMfusionField_UniqueMatchCount")
         col1.Caption = "Unique Matches"
-        col1.DataMember = "AlvoRixField_UniqueMatchCount"
+        col1.DataMember = "CRMfusionField_UniqueMatchCount"
         col1.ColumnType = Janus.Windows.GridEX.ColumnType.Text
         col1.EditType = Janus.Windows.GridEX.EditType.NoEdit
         col1.Width = 60
@@ -75,9 +75,9 @@ Partial Public Class FindIDs_2
         'rest are from parent datatable
         For Each c As DataColumn In InputData.Tables(MainTable).Columns
             'for each data column
-            If Not c.ColumnName.ToLower.StartsWith("alvorix") Then
+            If Not c.ColumnName.ToLower.StartsWith("crmfusion") Then
 
-                ' Columns whose names start with "alvorix" in any letter case are not shown; only
+                ' Columns whose names start with "crmfusion" in any letter case are not shown; only
                 ' the three fixed columns above represent them.
                 col1 = GridExTableParent.Columns.Add(c.ColumnName)
                 col1.Caption = c.ColumnName
@@ -121,17 +121,17 @@ Partial Public Class FindIDs_2
                 ' to keep child column widths in step.
                 GridExTableChild.Key = m_Object & "Display" & fms.StepNumber
 
-                Dim col3 As Janus.Windows.GridEX.GridEXColumn = GridExTableChild.Columns.Add("AlvoRix__MatchStep")
+                Dim col3 As Janus.Windows.GridEX.GridEXColumn = GridExTableChild.Columns.Add("CRMfusion__MatchStep")
                 col3.Caption = "Match Step"
-                col3.DataMember = "AlvoRix__MatchStep"
+                col3.DataMember = "CRMfusion__MatchStep"
                 col3.ColumnType = Janus.Windows.GridEX.ColumnType.Text
                 col3.EditType = Janus.Windows.GridEX.EditType.NoEdit
                 col3.Width = ColumnWidth
                 col3.CellStyle.BackColor = colorlite
 
-                col3 = GridExTableChild.Columns.Add("AlvoRix__MatchStepName")
+                col3 = GridExTableChild.Columns.Add("CRMfusion__MatchStepName")
                 col3.Caption = "Match Name"
-                col3.DataMember = "AlvoRix__MatchStepName"
+                col3.DataMember = "CRMfusion__MatchStepName"
                 col3.ColumnType = Janus.Windows.GridEX.ColumnType.Text
                 col3.EditType = Janus.Windows.GridEX.EditType.NoEdit
                 col3.Width = ColumnWidth
@@ -140,7 +140,7 @@ Partial Public Class FindIDs_2
                 For Each c As DataColumn In InputData.Tables(m_Object & "DisplayMulti").Columns
 
                     'for each data column
-                    If Not c.ColumnName.ToLower.StartsWith("alvorix") Then
+                    If Not c.ColumnName.ToLower.StartsWith("crmfusion") Then
 
                         col3 = GridExTableChild.Columns.Add(c.ColumnName)
                         col3.Caption = c.ColumnName

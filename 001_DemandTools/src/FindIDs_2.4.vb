@@ -222,7 +222,7 @@ Partial Public Class FindIDs_2
                 uniqueMatchCounts(i) = 0
             Next
 
-            ' Every input row is counted here whether or not AlvoRixField_Use is set, unlike the
+            ' Every input row is counted here whether or not CRMfusionField_Use is set, unlike the
             ' export routines.
             For Each upRow As DataRow In InputData.Tables(MainTable).Rows
 
@@ -313,7 +313,7 @@ Partial Public Class FindIDs_2
 
         For Each upRow As DataRow In InputData.Tables(MainTable).Rows
 
-            If CBool(upRow("AlvoRixField_Use")) Then
+            If CBool(upRow("CRMfusionField_Use")) Then
 
 
                 matchStepNumber = -1
@@ -366,7 +366,7 @@ Partial Public Class FindIDs_2
 
         For Each upRow As DataRow In InputData.Tables(MainTable).Rows
 
-            If CBool(upRow("AlvoRixField_Use")) Then
+            If CBool(upRow("CRMfusionField_Use")) Then
 
                 matchStepNumber = -1
                 matchCount = 0
@@ -412,7 +412,7 @@ Partial Public Class FindIDs_2
 
             ' Rows with no matches are left out here; they go to the non-match output through the
             ' complementary filter in loadNonMatchDataSet.
-            If CBool(upRow("AlvoRixField_Use")) And CInt(upRow("AlvoRixField_MatchCount")) > 0 Then
+            If CBool(upRow("CRMfusionField_Use")) And CInt(upRow("CRMfusionField_MatchCount")) > 0 Then
 
                 matchStepNumber = -1
                 matchCount = 0
@@ -456,7 +456,7 @@ Partial Public Class FindIDs_2
 
         For Each upRow As DataRow In InputData.Tables(MainTable).Rows
 
-            If CBool(upRow("AlvoRixField_Use")) And CInt(upRow("AlvoRixField_MatchCount")) > 0 Then
+            If CBool(upRow("CRMfusionField_Use")) And CInt(upRow("CRMfusionField_MatchCount")) > 0 Then
 
                 matchStepNumber = -1
                 matchCount = 0
@@ -486,9 +486,9 @@ Partial Public Class FindIDs_2
     Private Sub loadNonMatchDataSet(ByRef inDS As DataSet, tabName As String)
 
         Dim subRow As DataRow
-        ' This is a DataColumn filter expression that uses AlvoRixField_Use directly as a
+        ' This is a DataColumn filter expression that uses CRMfusionField_Use directly as a
         ' condition, so that column must be Boolean.
-        For Each upRow As DataRow In InputData.Tables(MainTable).Select("AlvoRixField_Use AND AlvoRixField_MatchCount = 0")
+        For Each upRow As DataRow In InputData.Tables(MainTable).Select("CRMfusionField_Use AND CRMfusionField_MatchCount = 0")
             subRow = inDS.Tables(tabName).NewRow
             copyTopRow(upRow, subRow)
             inDS.Tables(tabName).Rows.Add(subRow)
@@ -550,9 +550,9 @@ Partial Public Class FindIDs_2
 
         tbl = outDS.Tables.Add(tabName)
         For Each col As DataColumn In InputData.Tables(MainTable).Columns
-            ' The case-insensitive prefix test drops every column starting with "alvorix",
+            ' The case-insensitive prefix test drops every column starting with "crmfusion",
             ' including both match count columns.
-            If Not col.ColumnName.ToLower.StartsWith("alvorix") Then
+            If Not col.ColumnName.ToLower.StartsWith("crmfusion") Then
                 newCol = New DataColumn(col.ColumnName, col.DataType)
                 tbl.Columns.Add(newCol)
             End If
@@ -573,15 +573,15 @@ Partial Public Class FindIDs_2
         For Each col As DataColumn In InputData.Tables(MainTable).Columns
 
             ' Main fields keep the two match count columns. The non-match header built alongside
-            ' excludes every "alvorix" column, counts included.
-            If Not col.ColumnName.ToLower.StartsWith("alvorix") Or col.ColumnName.ToLower.Equals("alvorixfield_matchcount") Or col.ColumnName.ToLower.Equals("alvorixfield_uniquematchcount") Then
+            ' excludes every "crmfusion" column, counts included.
+            If Not col.ColumnName.ToLower.StartsWith("crmfusion") Or col.ColumnName.ToLower.Equals("crmfusionfield_matchcount") Or col.ColumnName.ToLower.Equals("crmfusionfield_uniquematchcount") Then
                 ReDim Preserve csvHeader(colCount)
                 csvHeader(colCount) = col.ColumnName
                 ' The header and mainFields grow in step, so each main field's header position
                 ' equals its position in mainFields, which CopyRowsToCsv relies on.
                 colCount += 1
                 mainFields.Add(col.ColumnName)
-                If Not col.ColumnName.ToLower.StartsWith("alvorix") Then
+                If Not col.ColumnName.ToLower.StartsWith("crmfusion") Then
                     ReDim Preserve nonMatchHeader(nonMatchColCount)
                     nonMatchHeader(nonMatchColCount) = col.ColumnName
                     nonMatchColCount += 1
@@ -604,7 +604,7 @@ Partial Public Class FindIDs_2
 
         Dim colCount As Integer = 0
         For Each col As DataColumn In InputData.Tables(MainTable).Columns
-            If Not col.ColumnName.ToLower.StartsWith("alvorix") Or col.ColumnName.ToLower.Equals("alvorixfield_matchcount") Or col.ColumnName.ToLower.Equals("alvorixfield_uniquematchcount") Then
+            If Not col.ColumnName.ToLower.StartsWith("crmfusion") Or col.ColumnName.ToLower.Equals("crmfusionfield_matchcount") Or col.ColumnName.ToLower.Equals("crmfusionfield_uniquematchcount") Then
                 ReDim Preserve csvHeader(colCount)
                 csvHeader(colCount) = col.ColumnName
                 colCount += 1

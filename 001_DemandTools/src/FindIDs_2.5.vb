@@ -151,7 +151,7 @@ Partial Public Class FindIDs_2
       ' other extension builds a full DataSet first and hands it to DataTableExporter.
       If exWriter.FileName.ToLower.EndsWith(".csv") Then
 
-        Dim exFile As DataStreams.Csv.CsvWriter = New DataStreams.Csv.CsvWriter(exWriter.FileName, DTGlobalPrims.CSV_Delimeter, DTGlobalPrims.CSV_Encoding)
+        Dim exFile As DataStreams.Csv.CsvWriter = New DataStreams.Csv.CsvWriter(exWriter.FileName, exWriter.CSVcomma, DTGlobalPrims.CSV_Encoding)
 
         exFile.Settings.TextQualifier = DTGlobalPrims.CSV_TextQualifier
         exFile.Settings.ForceQualifier = DTGlobalPrims.WrapCSVtextInDoubleQuotes
@@ -178,7 +178,7 @@ Partial Public Class FindIDs_2
           ' "C:\out\res_NonMatch_.csv". Repeated exports to one name target the same non-match
           ' path unless date or time is appended.
           NonFname = getUniqueNonMatchFileName(exWriter.FileName)
-          Dim nfExFile As DataStreams.Csv.CsvWriter = New DataStreams.Csv.CsvWriter(NonFname, DTGlobalPrims.CSV_Delimeter, DTGlobalPrims.CSV_Encoding)
+          Dim nfExFile As DataStreams.Csv.CsvWriter = New DataStreams.Csv.CsvWriter(NonFname, exWriter.CSVcomma, DTGlobalPrims.CSV_Encoding)
           nfExFile.Settings.TextQualifier = DTGlobalPrims.CSV_TextQualifier
           nfExFile.Settings.ForceQualifier = DTGlobalPrims.WrapCSVtextInDoubleQuotes
 
@@ -250,7 +250,7 @@ Partial Public Class FindIDs_2
       If exWriter.FileName.ToLower.EndsWith(".csv") Then
 
         Dim exFile As DataStreams.Csv.CsvWriter
-        exFile = New DataStreams.Csv.CsvWriter(exWriter.FileName, DTGlobalPrims.CSV_Delimeter, DTGlobalPrims.CSV_Encoding)
+        exFile = New DataStreams.Csv.CsvWriter(exWriter.FileName, exWriter.CSVcomma, DTGlobalPrims.CSV_Encoding)
 
 
         exFile.Settings.TextQualifier = DTGlobalPrims.CSV_TextQualifier

@@ -14,7 +14,9 @@ namespace VistaDB
         {
             if (mustExist && !File.Exists(fileName)) throw new FileNotFoundException("Database file not found.", fileName);
             var builder = new SqliteConnectionStringBuilder { DataSource = fileName, Version = 3 };
-            var conn = new SqliteConnection(builder.ConnectionString);
+            // Mono.Data.Sqlite's Open sets the journal mode of this key (its default, Delete, needs
+            // the file to itself); the builder knows no WAL value, so the key is appended.
+            var conn = new SqliteConnection(builder.ConnectionString + ";Journal Mode=WAL");
             conn.Open();
             Execute(conn, "PRAGMA journal_mode=WAL; PRAGMA synchronous=OFF; PRAGMA busy_timeout=60000;");
             return conn;

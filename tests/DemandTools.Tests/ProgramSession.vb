@@ -17,6 +17,9 @@ Public Module ProgramSession
         StartupGlobals.DTGlobalLogFile = New DTGlobals.LogFile
         StartupGlobals.DTGlobalFentaLio = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
         StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
+        ' The stand-in's endpoint, as stubs/start.sh writes it to the settings.
+        StartupGlobals.DTGlobalPrims.EndpointURL = "http://localhost:8780/services/Soap/u/44.0"
+        StartupGlobals.DTGlobalPrims.UseEndpointURL = True
         StartupGlobals.DTGlobalUserVars.CurrentUser = UserName
         StartupGlobals.DTGlobalUserVars.CurrentPassword = Password
         Dim login As New DT_Login
