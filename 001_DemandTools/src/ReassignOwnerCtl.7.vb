@@ -10,10 +10,10 @@ Partial Public Class ReassignOwnerCtl
     ''' </summary>
     Private Function subCount(ByVal q As RoQueue) As String
         Try
-            Return CStr(Me.MainDataSet.Tables("Sub__" & q.tableName).Select("Parent(Rel__Sub__" & q.tableName & "__" & q.inField & ").CRMfusion_Use AND " & _
-                                                                    "(Parent(Rel__Sub__" & q.tableName & "__" & q.inField & ").CRMfusion__NewUser <> 'No Match') AND " & _
+            Return CStr(Me.MainDataSet.Tables("Sub__" & q.tableName).Select("Parent(Rel__Sub__" & q.tableName & "__" & q.inField & ").AlvoRix_Use AND " & _
+                                                                    "(Parent(Rel__Sub__" & q.tableName & "__" & q.inField & ").AlvoRix__NewUser <> 'No Match') AND " & _
                                                                     "(OwnerID <> " & _
-                                                                    "Parent(Rel__Sub__" & q.tableName & "__" & q.inField & ").CRMfusion__NewUser)").Length)
+                                                                    "Parent(Rel__Sub__" & q.tableName & "__" & q.inField & ").AlvoRix__NewUser)").Length)
         Catch ex As Exception
             ' Any failure, such as a missing table, relation or column, reports zero instead of
             ' raising.

@@ -750,8 +750,9 @@ namespace Janus.Windows.GridEX
         private void MoveCurrent(int row, int slot, bool select)
         {
             if (row < 0 || row >= base.RowCount || base.Columns.Count == 0) return;
-            CommitEdit();
             slot = Math.Min(Math.Max(0, slot), base.Columns.Count - 1);
+            // Setting the current cell to itself (e.g. Col from a DropDown handler) keeps its editor open.
+            if (CurrentCellAddress.Y != row || CurrentCellAddress.X != slot) CommitEdit();
             _selecting = true;
             try
             {

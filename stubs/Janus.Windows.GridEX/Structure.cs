@@ -117,7 +117,7 @@ namespace Janus.Windows.GridEX
 
         public string Key { get; set; }
         public string Caption { get => _caption ?? Key; set => _caption = value; }
-        public string DataMember { get; set; }
+        public string DataMember { get; set; } = "";
         public GridEXTable Table => _table;
         public int Index => _table == null ? -1 : _table.Columns.IndexOf(this);
         public bool Visible { get => _visible; set { _visible = value; Changed(); } }
