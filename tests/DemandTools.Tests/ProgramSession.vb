@@ -15,7 +15,7 @@ Public Module ProgramSession
         ' The install folder is this test's output folder, not the test host's.
         StartupGlobals.DTGlobalFiles.baseDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
         StartupGlobals.DTGlobalLogFile = New DTGlobals.LogFile
-        StartupGlobals.DTGlobalPrims.commandLineParse = New DemandTools.Utility.CommandParser(New String() {})
+        StartupGlobals.DTGlobalPrims.commandLineParse = New DemandTools.Utility.CommandParser({"DemandTools.exe"})
         StartupGlobals.DTGlobalFentaLio = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
         StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
         ' The stand-in's endpoint, as stubs/start.sh writes it to the settings.
