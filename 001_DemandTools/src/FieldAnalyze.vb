@@ -563,7 +563,7 @@ Public Class FieldAnalyze
 
         ' A top step of 1 shows the single top value. {10, 11} gives "11" and {10, 15} gives "10 -
         ' 15".
-        If irf.RangeArray(irf.RangeArray.Length - 1) - irf.RangeArray(irf.RangeArray.Length - 2) = 1 Then
+        If irf.RangeArray.Length = 1 OrElse irf.RangeArray(irf.RangeArray.Length - 1) - irf.RangeArray(irf.RangeArray.Length - 2) = 1 Then
             rangestring = irf.RangeArray(irf.RangeArray.Length - 1).ToString("N0")
         Else
             rangestring = irf.RangeArray(irf.RangeArray.Length - 2).ToString("N0") + " - " + irf.RangeArray(irf.RangeArray.Length - 1).ToString()
@@ -575,8 +575,8 @@ Public Class FieldAnalyze
         dr("Colour") = SubTableRowColour.Blue
         dr("Order") = tempOrder
         dr("Description") = rangestring
-        dr("NumberValue") = irf.RangeCounts(irf.RangeArray.Length - 1)
-        dr("PercentValue") = irf.RangeCounts(irf.RangeArray.Length - 1) / irf.PopulatedValues
+        dr("NumberValue") = irf.RangeCounts(irf.RangeCounts.Length - 1)
+        dr("PercentValue") = irf.RangeCounts(irf.RangeCounts.Length - 1) / irf.PopulatedValues
         dr("GraphData") = True
         dr("GraphData") = True
         _mFieldDataSet.Tables(_mSfdcObject + "_extra").Rows.Add(dr)

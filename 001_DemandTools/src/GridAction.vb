@@ -212,7 +212,7 @@ Public Class GridAction
       cellChange = m_cellChangeData.Item(id)
       ' Ids with no matching cellChange are skipped and do not count as errors.
       If Not IsNothing(cellChange) Then
-        success = bDelete.deleteResults(id)
+        success = bDelete.deleteResults.DeleteSuccessful(id)
         cellChange.success = success
         If Not success Then
           m_cellChangeData.errorCount += 1
@@ -351,7 +351,7 @@ Public Class GridAction
     Dim csvWriter As New CsvWriter(Filename)
     ' set some values, loop counters etc...
     Dim recIndex As Integer = 1
-    Dim fields() As String = m_cellChangeData(False)
+    Dim fields() As String = m_cellChangeData.SaveFields(False)
 
     SaveFileName = Filename
 

@@ -74,7 +74,7 @@ Public Class JunkFilterUI
             For Each table As DataTable In JunkFilterDataSet.Tables
                 ' The meta table holds bookkeeping rows, not filter rules, so it is never offered
                 ' as a filter.
-                If Not table.TableName.ToLower.Equals("crmfusion__meta") Then 'Sanity check, report generated metatable and CDI
+                If Not table.TableName.ToLower.Equals("alvorix__meta") Then 'Sanity check, report generated metatable and CDI
                     strReturn(i) = table.TableName
                     i += 1
                 End If
@@ -100,7 +100,7 @@ Public Class JunkFilterUI
     Private Function getBaseJunkFilterDataSet(ByVal TableName As String) As DataSet
         Dim dsreturn As New DataSet()
         ' Builds the schema used when no saved file can be read: one filter table named TableName
-        ' plus the CRMfusion__Meta table.
+        ' plus the AlvoRix__Meta table.
         Dim tbl As DataTable = dsreturn.Tables.Add(TableName)
         Dim junkColumn As New DataColumn("Active", GetType(Boolean))
         junkColumn.DefaultValue = True
@@ -130,7 +130,7 @@ Public Class JunkFilterUI
         tbl.Columns.Add(junkColumn)
         dsreturn.AcceptChanges()
 
-        Dim tblmeta As DataTable = dsreturn.Tables.Add("CRMfusion__Meta")
+        Dim tblmeta As DataTable = dsreturn.Tables.Add("AlvoRix__Meta")
         junkColumn = New DataColumn("TableName", GetType(String))
         junkColumn.DefaultValue = ""
         tblmeta.Columns.Add(junkColumn)
@@ -160,7 +160,7 @@ Public Class JunkFilterUI
     Public Sub LoadAvailableFilters()
         UiComboBoxFilterName.Items.Clear()
         For Each table As DataTable In JunkFilterDataSet.Tables
-            If Not table.TableName.ToLower.Equals("crmfusion__meta") Then 'Sanity check, report generated metatable and CDI
+            If Not table.TableName.ToLower.Equals("alvorix__meta") Then 'Sanity check, report generated metatable and CDI
                 UiComboBoxFilterName.Items.Add(table.TableName)
             End If
         Next

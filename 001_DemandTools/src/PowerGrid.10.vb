@@ -157,7 +157,7 @@ Partial Public Class PowerGrid
     End Sub
 
     ''' <summary>
-    ''' Sorting always uses CRMfusion__Index as the only grid sort key. The chosen fields are kept
+    ''' Sorting always uses AlvoRix__Index as the only grid sort key. The chosen fields are kept
     ''' in CurrentSortOrder and CurrentSortAscending, which are set before
     ''' ReOrderAlvorixIndexColumn runs. Passing Nothing for the fields clears the sort.
     ''' </summary>
@@ -175,7 +175,7 @@ Partial Public Class PowerGrid
                 Next
             End If
             pGrid.RootTable.SortKeys.Clear()
-            pGrid.RootTable.SortKeys.Add("CRMfusion__Index")
+            pGrid.RootTable.SortKeys.Add("AlvoRix__Index")
             CurrentSortOrder = sortFields
             CurrentSortAscending = sortAscDesc
 
@@ -371,7 +371,7 @@ Partial Public Class PowerGrid
 #Region "  Data Preview Actions"
 
     ''' <summary>
-    ''' Checked sets {1,3} give the filter "CRMfusion__SelectionSet IN (1,3)". Search results are
+    ''' Checked sets {1,3} give the filter "AlvoRix__SelectionSet IN (1,3)". Search results are
     ''' cleared first because the new row filter replaces them. SelectionSetFoundRowsUsed is True
     ''' only when the view shows fewer rows than the table holds.
     ''' </summary>
@@ -392,7 +392,7 @@ Partial Public Class PowerGrid
             Limstr += ")"
 
             SuspendGridExBinding()
-            GRIDdataView.RowFilter = "CRMfusion__SelectionSet IN " & Limstr
+            GRIDdataView.RowFilter = "AlvoRix__SelectionSet IN " & Limstr
             GRIDdataView.RowStateFilter = DataViewRowState.CurrentRows
             ResumeGridExBinding()
             SelectionSetFoundRowsUsed = GRIDdataView.Count < GRIDdataSet.Tables(m_Object).Rows.Count
@@ -408,7 +408,7 @@ Partial Public Class PowerGrid
     ''' <summary>
     ''' The trailing -1 keeps the IN list valid when nothing is unselected, and it also brings in
     ''' rows whose selection set was cleared to -1. Unselected sets {2,5} give the filter
-    ''' "CRMfusion__SelectionSet IN (2,5,-1)".
+    ''' "AlvoRix__SelectionSet IN (2,5,-1)".
     ''' </summary>
     Private Sub SelectionSet1_LimitRecordsUnChecked() Handles SelectionSet1.LimitRecordsUnChecked
 
@@ -430,7 +430,7 @@ Partial Public Class PowerGrid
             LimUnstr += ")"
 
             SuspendGridExBinding()
-            GRIDdataView.RowFilter = "CRMfusion__SelectionSet IN " & LimUnstr
+            GRIDdataView.RowFilter = "AlvoRix__SelectionSet IN " & LimUnstr
             GRIDdataView.RowStateFilter = DataViewRowState.CurrentRows
             ResumeGridExBinding()
             SelectionSetFoundRowsUsed = GRIDdataView.Count < GRIDdataSet.Tables(m_Object).Rows.Count
@@ -469,9 +469,9 @@ Partial Public Class PowerGrid
             Clnum = Clnum.Substring(0, Clnum.Length - 1)
             Clnum += ")"
 
-            For Each row As System.Data.DataRow In GRIDdataSet.Tables(m_Object).Select("CRMfusion__SelectionSet IN " & Clnum)
+            For Each row As System.Data.DataRow In GRIDdataSet.Tables(m_Object).Select("AlvoRix__SelectionSet IN " & Clnum)
                 Dim T As DataRowState = row.RowState
-                row("CRMfusion__SelectionSet") = -1
+                row("AlvoRix__SelectionSet") = -1
                 If T = DataRowState.Unchanged Then row.AcceptChanges()
             Next
 
@@ -497,7 +497,7 @@ Partial Public Class PowerGrid
         SuspendGridExBinding()
         For Each row As System.Data.DataRow In GRIDdataSet.Tables(m_Object).Rows
             Dim T As DataRowState = row.RowState
-            row("CRMfusion__SelectionSet") = -1
+            row("AlvoRix__SelectionSet") = -1
             ' Same rule as clearing checked sets: only rows that were Unchanged are accepted, so a
             ' reset alone never shows up as a pending change.
             If T = DataRowState.Unchanged Then row.AcceptChanges()

@@ -403,7 +403,7 @@ Partial Public Class PowerGrid
         colGrid0.DefaultValue = False
         dtGrid0.Columns.Add(colGrid0)
 
-        colGrid0 = New DataColumn("CRMfusionField", GetType(System.Boolean))
+        colGrid0 = New DataColumn("AlvoRixField", GetType(System.Boolean))
         dtGrid0.Columns.Add(colGrid0)
 
         colGrid0 = New DataColumn("SoapType", GetType(System.Int32))
@@ -425,15 +425,15 @@ Partial Public Class PowerGrid
                 dtGridRow0.Item("Visible") = tmpColumn.Visible
                 dtGridRow0.Item("Width") = tmpColumn.Width
                 dtGridRow0.Item("ReadOnly") = tmpColumn.EditType.Equals(EditType.NoEdit)
-                If tmpColumn.DataMember.ToLower.StartsWith("crmfusion__") Then
-                    dtGridRow0.Item("CRMfusionField") = True
+                If tmpColumn.DataMember.ToLower.StartsWith("alvorix__") Then
+                    dtGridRow0.Item("AlvoRixField") = True
                 Else
-                    dtGridRow0.Item("CRMfusionField") = False
+                    dtGridRow0.Item("AlvoRixField") = False
                 End If
 
                 ' The metadata lookup is skipped for prefixed fields and the score column, so
                 ' their SoapType and DisplayType stay DBNull.
-                If Not dtGridRow0.Item("CRMfusionField") AndAlso Not tmpColumn.DataMember.ToLower.Equals("pg_score") Then
+                If Not dtGridRow0.Item("AlvoRixField") AndAlso Not tmpColumn.DataMember.ToLower.Equals("pg_score") Then
                     dtGridRow0.Item("SoapType") = util.DbVarAsInteger(util.getMetaFieldVariableExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), tmpColumn.DataMember, "soapType"))
                     dtGridRow0.Item("DisplayType") = util.getMetaFieldVariableExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), tmpColumn.DataMember, "displayType")
                 End If
@@ -547,11 +547,11 @@ Partial Public Class PowerGrid
                 newGridColumnRow.Item("Width") = Me.defaultWidth
                 newGridColumnRow.Item("ReadOnly") = Not sfUtility.getFieldUpdateable(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), tmpDataColumn.ColumnName)
                 ' Prefixed fields and the score column start hidden.
-                If tmpDataColumn.ColumnName.ToLower.StartsWith("crmfusion__") Or tmpDataColumn.ColumnName.ToLower.Equals("pg_score") Then
-                    newGridColumnRow.Item("CRMfusionField") = True
+                If tmpDataColumn.ColumnName.ToLower.StartsWith("alvorix__") Or tmpDataColumn.ColumnName.ToLower.Equals("pg_score") Then
+                    newGridColumnRow.Item("AlvoRixField") = True
                     newGridColumnRow.Item("Visible") = False
                 Else
-                    newGridColumnRow.Item("CRMfusionField") = False
+                    newGridColumnRow.Item("AlvoRixField") = False
                     newGridColumnRow.Item("Visible") = True
                 End If
 
@@ -626,10 +626,10 @@ Partial Public Class PowerGrid
     Private Sub GridSetup_UpdateCurrentLayoutToMatchData()
 
         Dim DataOriginalLayout As DTdataStore.GridLayout = GridSetup_BuildCurrentLayoutFromData()
-        ' Only rows with CRMfusionField false pass this filter. Their widths carry over, and every
+        ' Only rows with AlvoRixField false pass this filter. Their widths carry over, and every
         ' other setting, including the width of hidden prefixed columns, comes from the fresh
         ' layout.
-        Dim tmpRowArray() As DataRow = CurrentLayout.ColumnDataSet.Tables(m_Object).Select("NOT CRMfusionField")
+        Dim tmpRowArray() As DataRow = CurrentLayout.ColumnDataSet.Tables(m_Object).Select("NOT AlvoRixField")
 
         Dim newWidth As DataRow()
 
@@ -671,17 +671,17 @@ Partial Public Class PowerGrid
             tmpRow.Item("Index") = tmpColumn.Ordinal
             tmpRow.Item("Width") = Me.defaultWidth
             tmpRow.Item("ReadOnly") = Not sfUtility.getFieldUpdateable(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), tmpColumn.ColumnName)
-            If tmpColumn.ColumnName.ToLower.StartsWith("crmfusion__") Or tmpColumn.ColumnName.ToLower.Equals("pg_score") Then
-                tmpRow.Item("CRMfusionField") = True
+            If tmpColumn.ColumnName.ToLower.StartsWith("alvorix__") Or tmpColumn.ColumnName.ToLower.Equals("pg_score") Then
+                tmpRow.Item("AlvoRixField") = True
                 tmpRow.Item("Visible") = False
             Else
-                tmpRow.Item("CRMfusionField") = False
+                tmpRow.Item("AlvoRixField") = False
                 tmpRow.Item("Visible") = True
             End If
 
-            ' The score column is flagged as CRMfusionField above, so here it also gets no
+            ' The score column is flagged as AlvoRixField above, so here it also gets no
             ' metadata lookup.
-            If Not tmpRow.Item("CRMfusionField") Then
+            If Not tmpRow.Item("AlvoRixField") Then
                 tmpRow.Item("SoapType") = util.DbVarAsInteger(util.getMetaFieldVariableExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), tmpColumn.ColumnName, "soapType"))
                 tmpRow.Item("DisplayType") = util.getMetaFieldVariableExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), tmpColumn.ColumnName, "displayType")
             End If

@@ -14,6 +14,7 @@ Public Module ProgramSession
         If loggedIn And Not again Then Return
         ' The install folder is this test's output folder, not the test host's.
         StartupGlobals.DTGlobalFiles.baseDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
+        StartupGlobals.DTGlobalPrims.TodayScreenURL = ""
         StartupGlobals.DTGlobalLogFile = New DTGlobals.LogFile
         StartupGlobals.DTGlobalPrims.commandLineParse = New DemandTools.Utility.CommandParser({"DemandTools.exe"})
         StartupGlobals.DTGlobalFentaLio = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
