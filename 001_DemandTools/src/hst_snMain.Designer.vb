@@ -27,6 +27,7 @@ Partial Class hst_snMain
         Me.PanelTool = New System.Windows.Forms.Panel()
         Me.ToolStripMain = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonHome = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonFieldAnalyze = New System.Windows.Forms.ToolStripButton()
         Me.UiStatusBarMain = New Janus.Windows.UI.StatusBar.UIStatusBar()
         Me.UiStatusBarPanelUser = New Janus.Windows.UI.StatusBar.UIStatusBarPanel()
         Me.UiStatusBarPanelApi = New Janus.Windows.UI.StatusBar.UIStatusBarPanel()
@@ -50,7 +51,7 @@ Partial Class hst_snMain
         '
         'ToolStripMain
         '
-        Me.ToolStripMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonHome})
+        Me.ToolStripMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonHome, Me.ToolStripButtonFieldAnalyze})
         Me.ToolStripMain.Location = New System.Drawing.Point(0, 0)
         Me.ToolStripMain.Name = "ToolStripMain"
         Me.ToolStripMain.Size = New System.Drawing.Size(1280, 25)
@@ -61,6 +62,12 @@ Partial Class hst_snMain
         Me.ToolStripButtonHome.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripButtonHome.Name = "ToolStripButtonHome"
         Me.ToolStripButtonHome.Text = "Welcome Screen"
+        '
+        'ToolStripButtonFieldAnalyze
+        '
+        Me.ToolStripButtonFieldAnalyze.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonFieldAnalyze.Name = "ToolStripButtonFieldAnalyze"
+        Me.ToolStripButtonFieldAnalyze.Text = "Field Analyze"
         '
         'UiStatusBarMain
         '
@@ -132,6 +139,7 @@ Partial Class hst_snMain
     Friend WithEvents PanelTool As System.Windows.Forms.Panel
     Friend WithEvents ToolStripMain As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButtonHome As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonFieldAnalyze As System.Windows.Forms.ToolStripButton
     Friend WithEvents UiStatusBarMain As Janus.Windows.UI.StatusBar.UIStatusBar
     Friend WithEvents UiStatusBarPanelUser As Janus.Windows.UI.StatusBar.UIStatusBarPanel
     Friend WithEvents UiStatusBarPanelApi As Janus.Windows.UI.StatusBar.UIStatusBarPanel

@@ -18,6 +18,7 @@ Public Class hst_snMain
     Friend leadConverstionCtl1 As LeadConverstionCtl
     Friend FindIDsNewMainControl As FindIDs_2
     Friend EmailConnect1 As EmailConnect
+    Friend FieldAnalyze1 As FieldAnalyze
 
     Private _toolTitle As String = ""
     Private _standardStdImages As Image()
@@ -72,6 +73,10 @@ Public Class hst_snMain
 
     Private Sub ToolStripButtonHome_Click(sender As Object, e As EventArgs) Handles ToolStripButtonHome.Click
         ShowWelcomeScreen()
+    End Sub
+
+    Private Async Sub ToolStripButtonFieldAnalyze_Click(sender As Object, e As EventArgs) Handles ToolStripButtonFieldAnalyze.Click
+        Await ShowFieldAnalyzeAsync()
     End Sub
 
     ''' <summary>
@@ -274,6 +279,16 @@ Public Class hst_snMain
         ShowTool(FindIDsNewMainControl, "Find/Report IDs")
         Await Task.Yield()
         FindIDsNewMainControl.FillDedupeObjects()
+    End Function
+
+    ''' <summary>
+    ''' Field Analyze has no welcome-screen item; the window's toolbar opens it.
+    ''' </summary>
+    Public Async Function ShowFieldAnalyzeAsync() As Task
+        If IsNothing(FieldAnalyze1) Then FieldAnalyze1 = New FieldAnalyze
+        ShowTool(FieldAnalyze1, "Field Analyze")
+        Await Task.Yield()
+        FieldAnalyze1.StartupControl()
     End Function
 
     Public Async Function ShowEmailConnectAsync() As Task
