@@ -12,8 +12,6 @@ Imports Janus.Windows.GridEX
 Partial Public Class MassEffectNew
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents DataImport1 As ZenneNor.DataFileLoader2008
-
     Public WriteOnly Property VisualStyleInfo() As DTGlobals.VisualStyleInformation
         Set(ByVal value As DTGlobals.VisualStyleInformation)
             Me.VisualStyleManagerMain.ColorSchemes(0).VisualStyle = CType(value.VisualStyle, Janus.Windows.Common.VisualStyle)
@@ -150,12 +148,12 @@ Partial Public Class MassEffectNew
 
     Public Sub RunBatch(ByVal fName As String, ByVal tName As String)
         ' The flag is cleared so this call really reads the file.
-        Me.DataImport1.DontLoadData = False
-        Dim success As Boolean = Me.DataImport1.loadBatchData(fName, tName)
+        Me.__DataImport1.DontLoadData = False
+        Dim success As Boolean = Me.__DataImport1.loadBatchData(fName, tName)
         If Not success Then
             ' The failure is forced to the log before the program is ended, so the load error is
             ' recorded for the unattended run.
-            DTGlobalLogFile.QuickWriteLogEntry("MassEffect", "MassEffect Batch Failed", "", DataImport1.LoadErrorMsg)
+            DTGlobalLogFile.QuickWriteLogEntry("MassEffect", "MassEffect Batch Failed", "", __DataImport1.LoadErrorMsg)
             DTGlobalLogFile.ForceWriteLog()
             util.EndDemandTools(False)
         End If
@@ -167,7 +165,7 @@ Partial Public Class MassEffectNew
     ''' </summary>
     Private Sub MassEffectDataLoaded() Handles Me.DataLoaded
         If _batchMode Then
-            DTGlobalLogFile.QuickWriteLogEntry("MassEffect", "MassEffect Data Loaded", "", "Datasource Loaded: " & Me.DataImport1.DataFileName & " with table: " & _massUpdateTable)
+            DTGlobalLogFile.QuickWriteLogEntry("MassEffect", "MassEffect Data Loaded", "", "Datasource Loaded: " & Me.__DataImport1.DataFileName & " with table: " & _massUpdateTable)
             DTGlobalLogFile.ForceWriteLog()
             LoadScenario(_batchScenario)
         End If

@@ -152,9 +152,11 @@ namespace LidorSystems.IntegralUI.Lists.Collections
 
         public void AddRange(object[] nodes) { foreach (object o in nodes) Add((TreeNode)o); }
 
+        /// <summary>A node taken from another collection leaves that collection's shown tree but stays in its list,
+        /// as a caller expects that walks a collection by index while adding its nodes elsewhere.</summary>
         public void Insert(int index, TreeNode node)
         {
-            node.owner?.Remove(node);
+            if (node.owner == this) Remove(node); else node.owner?.Detach(node);
             TreeView tv = Tree;
             if (tv != null && tv.Sorting != SortOrder.None)
             {
@@ -172,14 +174,16 @@ namespace LidorSystems.IntegralUI.Lists.Collections
         {
             if (!_items.Remove(node)) return;
             if (View.Contains(node)) View.Remove(node);
-            node.owner = null;
+            if (node.owner == this) node.owner = null;
         }
+
+        internal void Detach(TreeNode node) { if (View.Contains(node)) View.Remove(node); }
 
         public void RemoveAt(int index) { Remove(_items[index]); }
 
         public void Clear()
         {
-            foreach (TreeNode n in _items) n.owner = null;
+            foreach (TreeNode n in _items) if (n.owner == this) n.owner = null;
             _items.Clear();
             View.Clear();
         }
@@ -195,7 +199,7 @@ namespace LidorSystems.IntegralUI.Lists.Collections
             foreach (TreeNode n in _items)
             {
                 if (n == node) break;
-                if (n.Visible) i++;
+                if (n.Visible && n.owner == this) i++;
             }
             return i;
         }
@@ -225,7 +229,7 @@ namespace LidorSystems.IntegralUI.Lists.Collections
             _items.Clear();
             _items.AddRange(sorted);
             View.Clear();
-            foreach (TreeNode n in _items) if (n.Visible) View.Add(n);
+            foreach (TreeNode n in _items) if (n.Visible && n.owner == this) View.Add(n);
         }
     }
 }
