@@ -69,11 +69,14 @@ curl -sf "http://localhost:$HTTP_PORT/" >/dev/null || { echo "stand-in server do
 # --- point the program at the stand-in: its GetSetting("DemandTools","Globals",...) values under Mono ---
 SETTINGS="$HOME/.mono/registry/CurrentUser/software/vb and vba program settings/demandtools"
 ENDPOINT="http://localhost:$HTTP_PORT/services/Soap/u/44.0"
-# The endpoint, and the login form's user name/password tab rather than its OAuth tab.
-python3 - "$SETTINGS" "$ENDPOINT" <<'PY'
+BRITEVERIFY="http://localhost:$HTTP_PORT/briteverify"
+# The endpoint, EmailConnect's BriteVerify list-job URLs, and the login form's user name/password tab
+# rather than its OAuth tab.
+python3 - "$SETTINGS" "$ENDPOINT" "$BRITEVERIFY" <<'PY'
 import os, sys, xml.etree.ElementTree as ET
-base, endpoint = sys.argv[1], sys.argv[2]
-for section, pairs in (("globals", (("EndPoint", endpoint), ("UseEndpointURL", "True"))), ("login", (("OAuthLogin", "False"),))):
+base, endpoint, bv = sys.argv[1], sys.argv[2], sys.argv[3]
+for section, pairs in (("globals", (("EndPoint", endpoint), ("UseEndpointURL", "True"), ("BVAPI_Old", bv + "/api/list_jobs"),
+                                    ("BVAPI_New", bv + "/api/v1/public/list_jobs"))), ("login", (("OAuthLogin", "False"),))):
     path = os.path.join(base, section, "values.xml")
     os.makedirs(os.path.dirname(path), exist_ok=True)
     root = ET.parse(path).getroot() if os.path.exists(path) and os.path.getsize(path) > 0 else ET.Element("values")
@@ -92,7 +95,8 @@ Stand-ins up (log: $RUN/server.log, pid $(cat "$RUN/server.pid")).
   licence (VesAuth JSON):      http://localhost:$HTTP_PORT/licence/ves
   licence (DemandToolsAuth):   http://localhost:$HTTP_PORT/licence/soap
   BriteVerify single address:  http://localhost:$HTTP_PORT/briteverify/emails.json
-  BriteVerify list jobs:       http://localhost:$HTTP_PORT/briteverify/api/v1/public/list_jobs (and /briteverify/api/list_jobs)
+  BriteVerify list jobs:       http://localhost:$HTTP_PORT/briteverify/api/v1/public/list_jobs (and /briteverify/api/list_jobs;
+                               set as EmailConnect's BVAPI_New and BVAPI_Old)
 EOF
 
 if [[ "${1:-}" == "run" ]]; then

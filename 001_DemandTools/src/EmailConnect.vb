@@ -390,9 +390,9 @@ Public Class EmailConnect
 #Region "update the user on progress"
     ''' <summary>
     ''' Polls both background selects. Cancel stops both and clears IsCancelled so the next run does
-    ''' not start out cancelled. The timer stops only once both selects are done. When the record
-    ''' select finishes, batch mode goes straight to verification if there is something to verify;
-    ''' otherwise it sets BatchDone.
+    ''' not start out cancelled. The timer stops only once both selects are done. Once both are,
+    ''' batch mode goes straight to verification if there is something to verify; otherwise it sets
+    ''' BatchDone and ends the program.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim elapsed As TimeSpan = Date.Now.Subtract(dtGet.IDS_startTime)
@@ -424,12 +424,13 @@ Public Class EmailConnect
             If IsEmailCountValid() And dtGet.IDS_curCount > 0 Then
                 UiButtonVerifyRecords.Enabled = True
                 'Call the  verify button click if batch mode is enabled
-                If BatchMode Then Button2_Click(Nothing, Nothing)
+                If BatchMode And Not Timer1.Enabled Then Button2_Click(Nothing, Nothing)
             Else
                 UiButtonVerifyRecords.Enabled = False
-                If BatchMode Then
+                If BatchMode And Not Timer1.Enabled Then
                     BatchDone = True
                     util.dtBatchMsgBox(ShowPrompts, "0 records downloaded for verification", "EmailConnect")
+                    util.EndDemandTools(False)
                 End If
             End If
 
@@ -751,10 +752,10 @@ Public Class EmailConnect
             ' bVUrl and requestId.
             If StartupGlobals.DTGlobalUserVars.StrikeIronKeyIsApiKey = False Then
                 bvEm.soureceId = BVToken
-                bVUrl = BVAPI_Old
+                bVUrl = GetSetting("DemandTools", "Globals", "BVAPI_Old", BVAPI_Old)
             Else
                 requestId = StartupGlobals.DTGlobalUserVars.StrikeIronKey
-                bVUrl = BVAPI_New
+                bVUrl = GetSetting("DemandTools", "Globals", "BVAPI_New", BVAPI_New)
             End If
 
             bvEm.EmailList = itemDescriptions
