@@ -724,7 +724,7 @@ Partial Class Options
         Me.HelpIcon5.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.HelpIcon5.BackColor = System.Drawing.Color.Transparent
         Me.HelpIcon5.IconHelpText = resources.GetString("HelpIcon5.IconHelpText")
-        Me.HelpIcon5.IconIndex = 136
+        Me.HelpIcon5.IconIndex = 139
         Me.HelpIcon5.IconNumber = 2
         Me.HelpIcon5.Location = New System.Drawing.Point(344, 0)
         Me.HelpIcon5.Name = "HelpIcon5"

@@ -117,7 +117,7 @@ Partial Public Class Options
 
     Private Sub PoxySettings_Click(sender As System.Object, e As System.EventArgs) Handles UiButtonProxyServerSettings.Click
         Dim ProxySetting2 As New ProxySetting()
-        util.SetFormStyle(DTGlobalPrims.VisualStyleInformationDT, My.Forms.ProxySetting, ProxySetting2.officeFormAdornerDT)
+        util.SetFormStyle(DTGlobalPrims.VisualStyleInformationDT, ProxySetting2, ProxySetting2.officeFormAdornerDT)
         ProxySetting2.ShowDialog()
     End Sub
 

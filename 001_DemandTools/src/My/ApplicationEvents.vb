@@ -14,6 +14,7 @@ Namespace My
         End Sub
 
         Private Function StartDemandTools() As Boolean
+            AddHandler Me.UnhandledException, AddressOf MyApplication_UnhandledException
             Dim cmd As New Utility.CommandParser(Environment.GetCommandLineArgs())
             ' The settings file is imported before the globals are created, since they read the
             ' settings when they are.
@@ -113,6 +114,23 @@ Namespace My
             Catch ex As Exception
                 DTGlobalLogFile.QuickWriteLogEntry("DemandTools", "Licence check", "", ex.Message)
             End Try
+        End Sub
+
+        ''' <summary>
+        ''' An error that nothing else caught goes to the log and to ErrForm, which ends the program
+        ''' (its button, or its timer after ten seconds). Handled from the start on, so only in a run
+        ''' of the program.
+        ''' </summary>
+        Private Sub MyApplication_UnhandledException(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs)
+            e.ExitApplication = False
+            ShowError(e.Exception)
+        End Sub
+
+        Friend Shared Sub ShowError(ByVal ex As Exception)
+            If Not IsNothing(DTGlobalLogFile) Then DTGlobalLogFile.WriteException(ex)
+            Dim errorForm As New ErrForm
+            errorForm.Errormsg = ex.Message
+            errorForm.Show()
         End Sub
 
         ''' <summary>
