@@ -290,4 +290,33 @@ Public Class PowerGridTests
         Assert.Equal({"No data to post"}, Post(grid))
     End Sub
 
+    <Fact>
+    Public Sub JunkFilterMarksTheRowsScoringAboveItsThreshold()
+        Dim m = Marker(), ids = NewAccounts(m, 3)
+        Dim grid = OpenGrid()
+        Download(grid, "Account", {"Name", "Phone"}, "Name", "starts with", m)
+        Dim rows = Enumerable.Range(0, 3).Select(Function(i) grid.pGrid.GetRow(i)).OrderBy(Function(r) CStr(r.Cells("Name").Value)).ToArray
+        grid.ExplorerBar1.Groups.Item("256").Expanded = True ' Filters and Scoring
+        rows(0).BeginEdit() : rows(0).Cells("Phone").Value = "555-0100" : rows(0).EndEdit()
+        rows(1).BeginEdit() : rows(1).Cells("Phone").Value = "n/a" : rows(1).EndEdit()
+        ' In the filter editor: a name ending in 1 or 2 (a row filter) and a phone without a digit (a
+        ' pattern; blanks never score) are worth 1 each; rows scoring over 1 are marked.
+        Answering(Sub() grid.JunkFilterUI1.UiButtonEditJunkFilter.PerformClick(),
+                  Function(f)
+                      Dim j = TryCast(f, JunkFilter)
+                      If j Is Nothing Then Return False
+                      Dim t = j.GridDataSet.Tables(j.CurrentFilter)
+                      t.Rows.Clear()
+                      For Each r In {({"Name", "Ends With", "1|2"}), ({"Phone", "Contains No Digit", ""})}
+                          Dim n = t.NewRow : n("sfdcObject") = "Account" : n("Field") = r(0) : n("Filter") = r(1) : n("Value") = r(2) : t.Rows.Add(n)
+                      Next
+                      j.ScoreValue = 1
+                      Answering(Sub() j.UiButtonOK.PerformClick())
+                      Return True
+                  End Function)
+        Assert.Empty(Answering(Sub() grid.JunkFilterUI1.UiButtonApplyJunkFilter.PerformClick()))
+        Assert.Equal({1, 2, 0}, rows.Select(Function(r) CInt(r.DataRow("PG_Score"))).ToArray)
+        Assert.Equal({-1, grid.JunkFilterUI1.SelectionSetIndex, -1}, rows.Select(Function(r) CInt(r.DataRow("AlvoRix__SelectionSet"))).ToArray)
+    End Sub
+
 End Class
