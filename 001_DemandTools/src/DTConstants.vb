@@ -5,13 +5,14 @@ Public Module DTConstants
 
     ''' <summary>
     ''' State of a bulk table load. InProgress is the starting value; Success and Failed end it.
+    ''' The states still running are 2 to 4, the range TableLoadDictionary.LoadDone tests.
     ''' </summary>
     Public Enum BulkLoadTableStatus
-        InProgress
-        LoadingTable
-        BatchDoneHold
-        Success
-        Failed
+        InProgress = 2
+        LoadingTable = 3
+        BatchDoneHold = 4
+        Success = 0
+        Failed = 1
     End Enum
 
     Public Enum ActiveStatus

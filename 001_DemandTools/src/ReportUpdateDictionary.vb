@@ -245,12 +245,12 @@ Public Class SingleReportToUpdate
     End Sub
 
     ''' <summary>
-    ''' True when FullName does not already begin with the target folder, meaning the report must
-    ''' move.
+    ''' True when FullName does not already begin with the target folder and its slash, meaning the
+    ''' report must move (a folder "Sales" does not hold "Sales_Reports/Q1").
     ''' </summary>
     Public ReadOnly Property RenameObject() As Boolean
         Get
-            If Not Me.FullName.StartsWith(NewFolderName) Then
+            If Not Me.FullName.StartsWith(NewFolderName & "/") Then
                 Return True
 
             Else
@@ -265,7 +265,7 @@ Public Class SingleReportToUpdate
     ''' </summary>
     Public ReadOnly Property NewFullName() As String
         Get
-            If Me.FullName.StartsWith(NewFolderName) Then
+            If Me.FullName.StartsWith(NewFolderName & "/") Then
                 Return Me.FullName
             Else
                 Return NewFolderName & Me.FullName.Substring(Me.FullName.IndexOf("/"))

@@ -105,9 +105,9 @@ Module ReportUtility
         Dim retVal As New DataSet
         Dim dataTable As DataTable
         dataTable = retVal.Tables.Add("Report")
-        dataTable.Columns.Add(New DataColumn("AlvoRix__Update", GetType(Boolean)))
-        dataTable.Columns.Add(New DataColumn("AlvoRix__MarkForDeletion", GetType(Boolean)))
-        dataTable.Columns.Add(New DataColumn("AlvoRix__Use", GetType(Boolean)))
+        dataTable.Columns.Add(New DataColumn("CRMfusion__Update", GetType(Boolean)))
+        dataTable.Columns.Add(New DataColumn("CRMfusion__MarkForDeletion", GetType(Boolean)))
+        dataTable.Columns.Add(New DataColumn("CRMfusion__Use", GetType(Boolean)))
         dataTable.Columns.Add(New DataColumn("AlvoRix__Icon", GetType(Short)))
         dataTable.Columns.Add(New DataColumn("AlvoRix__DashBoard", GetType(Short)))
         dataTable.Columns.Add(New DataColumn("Id", GetType(String)))
@@ -146,10 +146,10 @@ Module ReportUtility
         If inZipFile.Length.Equals(0) Then
             For Each metaListItem As MetaListingItem In sfdcReportListing.Items
                 dataRow = dataTable.NewRow
-                dataRow("AlvoRix__Use") = False
-                dataRow("AlvoRix__Update") = False
-                dataRow("AlvoRix__MarkForDeletion") = False
-                dataRow("AlvoRix__Use") = False
+                dataRow("CRMfusion__Use") = False
+                dataRow("CRMfusion__Update") = False
+                dataRow("CRMfusion__MarkForDeletion") = False
+                dataRow("CRMfusion__Use") = False
                 dataRow("AlvoRix__Icon") = 0
                 dataRow("AlvoRix__DashBoard") = 0
                 dataRow("Id") = metaListItem.Id
@@ -185,10 +185,10 @@ Module ReportUtility
                     End If
 
                     dataRow = dataTable.NewRow
-                    dataRow("AlvoRix__Use") = False
-                    dataRow("AlvoRix__Update") = False
-                    dataRow("AlvoRix__MarkForDeletion") = False
-                    dataRow("AlvoRix__Use") = False
+                    dataRow("CRMfusion__Use") = False
+                    dataRow("CRMfusion__Update") = False
+                    dataRow("CRMfusion__MarkForDeletion") = False
+                    dataRow("CRMfusion__Use") = False
                     dataRow("AlvoRix__Icon") = 0
                     dataRow("AlvoRix__DashBoard") = 0
                     dataRow("Id") = metaListItem.Id
@@ -363,7 +363,7 @@ Module ReportUtility
     End Sub
 
     ''' <summary>
-    ''' Sets AlvoRix__Use on every record under this row, recursing through nested group headers.
+    ''' Sets CRMfusion__Use on every record under this row, recursing through nested group headers.
     ''' Other row types are left alone.
     ''' </summary>
     Public Sub CheckRows(ByRef curGridRow As Janus.Windows.GridEX.GridEXRow, ByVal checkSet As Boolean)
@@ -374,7 +374,7 @@ Module ReportUtility
                 CheckRows(dsRow, checkSet)
             End If
             If dsRow.RowType = Janus.Windows.GridEX.RowType.Record Then
-                dsRow.DataRow("AlvoRix__Use") = checkSet
+                dsRow.DataRow("CRMfusion__Use") = checkSet
             End If
         Next
     End Sub

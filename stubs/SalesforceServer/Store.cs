@@ -439,9 +439,11 @@ public sealed class Store
     {
         if (!r.Deleted)
             throw new SfError("UNDELETE_FAILED", "Entity is not in the recycle bin");
+        // Records deleted with no batch (merge losers, deleted metadata) come back one by one.
         var batch = r.GetValueOrDefault("_delBatch");
-        foreach (var x in All.Where(x => x.Deleted && Equals(x.GetValueOrDefault("_delBatch"), batch)).ToList())
-        { x["IsDeleted"] = false; x.Remove("_delBatch"); }
+        if (batch != null)
+            foreach (var x in All.Where(x => x.Deleted && Equals(x.GetValueOrDefault("_delBatch"), batch)).ToList())
+            { x["IsDeleted"] = false; x.Remove("_delBatch"); }
         r["IsDeleted"] = false;
     }
 

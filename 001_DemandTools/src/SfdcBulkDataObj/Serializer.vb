@@ -26,10 +26,10 @@ Public NotInheritable Class Serializer
     End Function
 
     ''' <summary>
-    ''' An empty or missing document, as a failed request returns, gives Nothing.
+    ''' An empty or missing document, as a failed request returns, throws: the callers catch it to
+    ''' mark the request failed and keep the object they had (sfBulkDataJob.CreateJob).
     ''' </summary>
     Public Shared Function FromXml(ByVal xml As String, ByVal objType As Type) As Object
-        If String.IsNullOrEmpty(xml) Then Return Nothing
         Dim ser As New XmlSerializer(objType)
         Using reader As New StringReader(xml)
             Return ser.Deserialize(reader)
