@@ -11,12 +11,17 @@ Public Module ProgramSession
 
     ''' <summary>Logs in once, as the start does for a batch run, and reads the session's data.</summary>
     Public Sub EnsureLoggedIn(Optional ByVal again As Boolean = False)
-        ' Each test starts in the trial state, with a main window: a batch run ends by closing it.
+        ' Each test starts in the trial state.
         StartupGlobals.DTGlobalUserVars.IsTrial = True
-        If StartupGlobals.DTGlobalPrims.ToolsControl Is Nothing OrElse StartupGlobals.DTGlobalPrims.ToolsControl.IsDisposed Then
+        If Not loggedIn Or again Then LogIn()
+        ' And with the main window on screen: a batch run ends by closing it.
+        If StartupGlobals.DTGlobalPrims.ToolsControl.IsDisposed Then
             StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
         End If
-        If loggedIn And Not again Then Return
+        If Not StartupGlobals.DTGlobalPrims.ToolsControl.Visible Then StartupGlobals.DTGlobalPrims.ToolsControl.Show()
+    End Sub
+
+    Private Sub LogIn()
         ' The install folder is this test's output folder, not the test host's.
         StartupGlobals.DTGlobalFiles.baseDir = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
         StartupGlobals.DTGlobalPrims.TodayScreenURL = ""
