@@ -25,7 +25,7 @@ namespace LidorSystems.IntegralUI.Lists
         private string _typed = "";
         private DateTime _lastKey;
 
-        public TreeView() { _nodes = new Collections.TreeNodeCollection(this); }
+        public TreeView() { SetStyle(WF.ControlStyles.SupportsTransparentBackColor, true); _nodes = new Collections.TreeNodeCollection(this); }
 
         public new event ObjectEventHandler AfterCheck;
         public new event ObjectEventHandler AfterSelect;

@@ -100,9 +100,11 @@ namespace Janus.Windows.GridEX.EditControls
 
     /// <summary>A drop-down list bound like a ComboBox (DataSource, DisplayMember, ValueMember); the layout is kept as given.</summary>
     [DesignerCategory("Code")]
-    public class MultiColumnCombo : ComboBox
+    public class MultiColumnCombo : ComboBox, System.ComponentModel.ISupportInitialize
     {
         public MultiColumnCombo() { DropDownStyle = ComboBoxStyle.DropDownList; }
+        public void BeginInit() { }
+        public void EndInit() { }
         public GridEXLayout DesignTimeLayout { get; set; }
         public Janus.Windows.Common.VisualStyleManager VisualStyleManager { get; set; }
         public VisualStyle VisualStyle { get; set; }
