@@ -1,0 +1,31 @@
+' 001's VistaDbUtil over the VistaDB stand-in (stubs/VistaDB, SQLite): a work file and a table
+' built from an object's metadata, filled by retrieving records from the stand-in server.
+Imports DemandTools
+
+Public Class VistaDbUtilTests
+
+    <Fact>
+    Public Sub BuildsFillsIndexesAndQueriesAWorkTable()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".vdb5")
+        Dim err As String = ""
+        Assert.True(VistaDbUtil.BuildVistaDb(file, err), err)
+        Assert.True(VistaDbUtil.BuildVistaTableFromColumns(file, "Account", {"Id", "Name", "NumberOfEmployees"}, err), err)
+        Dim ids = StartupGlobals.globalSforce.query("SELECT Id FROM Account WHERE NumberOfEmployees != null").records.Select(Function(r) r.Id).ToArray
+        Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_pullFields = {"Id", "Name", "NumberOfEmployees"}, .IDS_IDlist = ids}
+        fill.SelectIntoDataSet()
+        Dim stopAt = Now.AddSeconds(30)
+        Do Until fill.IDS_Done OrElse Now > stopAt
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.False(fill.IDS_Error, fill.IDS_ErrorMsg)
+        Assert.True(VistaDbUtil.BuildVistaIndex(file, "Account", "PK_Id", "Id", True, True))
+        Assert.True(VistaDbUtil.VistaIndexExists(file, "Account", "PK_Id"))
+        Assert.Equal(CLng(ids.Length), VistaDbUtil.VistaTableRowCount(file, "Account"))
+        Dim big = StartupGlobals.globalSforce.query("SELECT Id FROM Account WHERE NumberOfEmployees > 500").size
+        Assert.Equal(big, VistaDbUtil.VistaObjectCountFromSql(file, "Account", "NumberOfEmployees > 500"))
+        Dim most = StartupGlobals.globalSforce.query("SELECT NumberOfEmployees FROM Account WHERE NumberOfEmployees != null ORDER BY NumberOfEmployees DESC LIMIT 1").records(0).Any(0).InnerText
+        Assert.Equal(CInt(most), VistaDbUtil.VistaSingleDataFromSql(file, "SELECT MAX(NumberOfEmployees) FROM Account"))
+    End Sub
+
+End Class
