@@ -45,20 +45,20 @@ Public Class MasterSlaveStorage
         Dim prevDupeKey As String = "ZZZZZZZZZZZZZZZZZZZZZZZZ"
         Dim curRecordID As String = String.Empty
         Dim curMasterSlaveSet As MasterSlaveSet = Nothing
-        Dim sSQL As String = "SELECT Id,CRMfusion_Icon,OwnerId,CRMfusion_dupeKey,cast(CRMfusion_dupeKey as varbinary) as CRMfusion_dupeKeySorted "
+        Dim sSQL As String = "SELECT Id,AlvoRix_Icon,OwnerId,AlvoRix_dupeKey,cast(AlvoRix_dupeKey as varbinary) as AlvoRix_dupeKeySorted "
         If setContactParentData Then
             sSQL += ",AccountId"
         End If
-        sSQL += " FROM " + tableName + " WHERE CRMfusion_Use = True"
+        sSQL += " FROM " + tableName + " WHERE AlvoRix_Use = True"
         If Not IsNothing(dupeGroups) Then
             ' Single quotes in each key are doubled before quoting, so a key like O'Neil stays one
             ' literal.
-            sSQL += " AND CRMfusion_dupeKey IN (" + util.strArray2CSV(util.EscapeArray(dupeGroups, "'", "''"), ",", "'", "", "") + ")"
+            sSQL += " AND AlvoRix_dupeKey IN (" + util.strArray2CSV(util.EscapeArray(dupeGroups, "'", "''"), ",", "'", "", "") + ")"
         End If
         ' Sorting on the binary cast keeps byte-identical keys adjacent, which matches the
         ' case-sensitive Equals below. Within a group, the lowest icon and then the highest score
         ' comes first and so becomes master.
-        sSQL += " ORDER BY CRMfusion_DupeKeySorted, CRMfusion_Icon ASC, CRMfusion_Score DESC"
+        sSQL += " ORDER BY AlvoRix_DupeKeySorted, AlvoRix_Icon ASC, AlvoRix_Score DESC"
 
         Using VistaConn As New VistaDBConnection("data source = '" & util.escapeSingleQuotes(dbFileName, False) & "'")
             VistaConn.Open()
@@ -68,7 +68,7 @@ Public Class MasterSlaveStorage
 
                 Using reader As VistaDBDataReader = VistaCommand.ExecuteReader()
                     While reader.Read()
-                        curDupeKey = reader.Item("CRMfusion_DupeKey")
+                        curDupeKey = reader.Item("AlvoRix_DupeKey")
                         curRecordID = reader.Item("Id")
 
                         If Not curDupeKey.Equals(prevDupeKey) Then
@@ -82,7 +82,7 @@ Public Class MasterSlaveStorage
                             curMasterSlaveSet = New MasterSlaveSet
                             curMasterSlaveSet.GroupKey = curDupeKey
                             curMasterSlaveSet.Master = curRecordID
-                            curMasterSlaveSet.CurMasterIcon = reader.Item("CRMfusion_Icon")
+                            curMasterSlaveSet.CurMasterIcon = reader.Item("AlvoRix_Icon")
                             curMasterSlaveSet.MasterOwnerId = reader.Item("OwnerId")
                             prevDupeKey = curDupeKey
                             If setContactParentData Then
@@ -115,7 +115,7 @@ Public Class MasterSlaveStorage
     End Sub
 
     ''' <summary>
-    ''' Same grouping as SetMasterSlavesVista, over rows whose CRMfusion_Use is true. Keys are
+    ''' Same grouping as SetMasterSlavesVista, over rows whose AlvoRix_Use is true. Keys are
     ''' stored here with their original case.
     ''' </summary>
     Public Sub SetMasterSlaves(ByRef mainTable As DataTable, Optional ByVal setContactParentData As Boolean = False)
@@ -124,8 +124,8 @@ Public Class MasterSlaveStorage
         Dim curRecordID As String = String.Empty
         Dim curMasterSlaveSet As MasterSlaveSet = Nothing
 
-        For Each row As DataRow In mainTable.Select("CRMfusion_Use", "CRMfusion_DupeKey, CRMfusion_Icon ASC, CRMfusion_Score DESC")
-            curDupeKey = row.Item("CRMfusion_DupeKey")
+        For Each row As DataRow In mainTable.Select("AlvoRix_Use", "AlvoRix_DupeKey, AlvoRix_Icon ASC, AlvoRix_Score DESC")
+            curDupeKey = row.Item("AlvoRix_DupeKey")
             curRecordID = row.Item("Id")
 
             If Not curDupeKey.Equals(prevDupeKey) Then
@@ -137,7 +137,7 @@ Public Class MasterSlaveStorage
                 curMasterSlaveSet = New MasterSlaveSet
                 curMasterSlaveSet.GroupKey = curDupeKey
                 curMasterSlaveSet.Master = curRecordID
-                curMasterSlaveSet.CurMasterIcon = row.Item("CRMfusion_Icon")
+                curMasterSlaveSet.CurMasterIcon = row.Item("AlvoRix_Icon")
                 curMasterSlaveSet.MasterOwnerId = row.Item("OwnerId")
                 prevDupeKey = curDupeKey
                 If setContactParentData Then

@@ -127,8 +127,8 @@ Partial Public Class SingleTableDedupe26
         ' icon.
         If checkListBoxDT_MasterRules.ItemsChecked Then
             If VistaDbUtil.VistaObjectCountFromSql(_vistaDbFileName, _dedupeObject,
-                                                   "CRMfusion_Use = True AND" &
-                                                   " CRMfusion_Icon = " & DTConstants.ImageIdx.STD_Override) > 0 Then
+                                                   "AlvoRix_Use = True AND" &
+                                                   " AlvoRix_Icon = " & DTConstants.ImageIdx.STD_Override) > 0 Then
                 StatusCtl.Stat_Status = "Accessing additional field information required for master rule"
                 Application.DoEvents()
                 Dim mrname As String = checkListBoxDT_MasterRules.FirstCheckedItemValue
@@ -145,7 +145,7 @@ Partial Public Class SingleTableDedupe26
 
                     ' Reload the table
                     Vista_ADO_Bridge_ReloadDataTableFromVistaData()
-                    If VistaDbUtil.VistaObjectCountFromSql(_vistaDbFileName, _dedupeObject, "CRMfusion_Use = True") <= 0 Then
+                    If VistaDbUtil.VistaObjectCountFromSql(_vistaDbFileName, _dedupeObject, "AlvoRix_Use = True") <= 0 Then
                         MsgBox("No records to merge")
                         StatusCtl.Stat_ResetStatus()
                         StatusCtl.Stat_HideStatus()
@@ -194,7 +194,7 @@ Partial Public Class SingleTableDedupe26
             ' Only groups with more than one used record are queued, since a group of one has
             ' nothing to merge. The key is quote-escaped because it is spliced into the Select
             ' filter.
-            If _vistaLinkedDataSet.Tables(_dedupeObject).Select("CRMfusion_dupeKey = '" & util.escapeSingleQuotes(duplicateSet.Key) & "' AND CRMfusion_Use").Length > 1 Then
+            If _vistaLinkedDataSet.Tables(_dedupeObject).Select("AlvoRix_dupeKey = '" & util.escapeSingleQuotes(duplicateSet.Key) & "' AND AlvoRix_Use").Length > 1 Then
                 ' The array grows by one per queued group, so _mergeGroupsBatchIdx ends up as the
                 ' group count and the progress bar maximum.
                 ReDim Preserve _mergeGroupsBatch(_mergeGroupsBatchIdx)
@@ -312,15 +312,15 @@ Partial Public Class SingleTableDedupe26
                 VistaDbUtil.BuildVistaTableFromColumns(_vistaDbFileName, "tempload", retrieveList, tblCreateString, _dedupeObject)
                 ' tempload also carries the dupe key and icon columns, so later steps can group
                 ' and pick masters from tempload alone.
-                VistaDbUtil.VistaCopyStringField(_vistaDbFileName, _dedupeObject, "tempload", "CRMfusion_dupeKey")
-                VistaDbUtil.VistaCopyIntField(_vistaDbFileName, _dedupeObject, "tempload", "CRMfusion_Icon")
+                VistaDbUtil.VistaCopyStringField(_vistaDbFileName, _dedupeObject, "tempload", "AlvoRix_dupeKey")
+                VistaDbUtil.VistaCopyIntField(_vistaDbFileName, _dedupeObject, "tempload", "AlvoRix_Icon")
 
                 If groupKey.Length > 0 Then
                     ' Limits the load to one group's used records. The key is quote-escaped for
                     ' the SQL filter.
-                    ids = GetIdsFromVisatDb("CRMfusion_Use = True AND CRMfusion_dupeKey = '" & util.escapeSingleQuotes(groupKey) & "'")
+                    ids = GetIdsFromVisatDb("AlvoRix_Use = True AND AlvoRix_dupeKey = '" & util.escapeSingleQuotes(groupKey) & "'")
                 Else
-                    ids = GetIdsFromVisatDb("CRMfusion_Use = True")
+                    ids = GetIdsFromVisatDb("AlvoRix_Use = True")
                 End If
 
                 _mergeData.RetrieveRecords = ids
@@ -343,13 +343,13 @@ Partial Public Class SingleTableDedupe26
                 Loop
 
                 'set-up dupe key. if merging whole list, will allready be set, not if merging by group, do it to be safe
-                VistaDbUtil.RunVistaSql(_vistaDbFileName, "UPDATE tempload SET tempload.CRMfusion_dupeKey = [" & _
-                                        _dedupeObject & "].CRMfusion_dupeKey FROM tempload INNER JOIN [" & _
+                VistaDbUtil.RunVistaSql(_vistaDbFileName, "UPDATE tempload SET tempload.AlvoRix_dupeKey = [" & _
+                                        _dedupeObject & "].AlvoRix_dupeKey FROM tempload INNER JOIN [" & _
                                         _dedupeObject & "] ON tempload.Id = [" & _
                                         _dedupeObject & "].Id")
                 'set master icon
-                VistaDbUtil.RunVistaSql(_vistaDbFileName, "UPDATE tempload SET tempload.CRMfusion_icon = [" & _
-                                        _dedupeObject & "].CRMfusion_Icon FROM tempload INNER JOIN [" & _
+                VistaDbUtil.RunVistaSql(_vistaDbFileName, "UPDATE tempload SET tempload.AlvoRix_icon = [" & _
+                                        _dedupeObject & "].AlvoRix_Icon FROM tempload INNER JOIN [" & _
                                         _dedupeObject & "] ON tempload.Id = [" & _
                                         _dedupeObject & "].Id")
 

@@ -245,7 +245,7 @@ Partial Class SingleTableDedupe26
     ''' </summary>
     Private Function GetFirstGroupIconVista(dupeKey As String) As Integer
         ' The key is quote-escaped. The table name is only bracketed.
-        Dim sel As String = "select top 1 CRMfusion_Icon from [" & _dedupeObject & "] WHERE CRMfusion_Use = True and CRMfusion_dupeKey = '" & escapeSingleQuotes(dupeKey, False) & "'"
+        Dim sel As String = "select top 1 AlvoRix_Icon from [" & _dedupeObject & "] WHERE AlvoRix_Use = True and AlvoRix_dupeKey = '" & escapeSingleQuotes(dupeKey, False) & "'"
 
         Using vistaConn As New VistaDB.Provider.VistaDBConnection("data source = '" & escapeSingleQuotes(_vistaDbFileName, False) & "'")
 

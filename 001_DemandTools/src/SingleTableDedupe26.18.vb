@@ -248,11 +248,11 @@ Partial Public Class SingleTableDedupe26
         ' The group's remaining used rows, normally the master, are marked Rubbish.
         ' RefreshSfDataVista later fetches exactly the Rubbish-marked ids again, so this mark
         ' drives the post-merge refresh.
-        qrySaveMasters.Append(" SET CRMfusion_Icon = ")
+        qrySaveMasters.Append(" SET AlvoRix_Icon = ")
         qrySaveMasters.Append(CInt(Enums.Icon.Rubbish))
-        qrySaveMasters.Append(" WHERE CRMfusion_dupeKey = '")
+        qrySaveMasters.Append(" WHERE AlvoRix_dupeKey = '")
         qrySaveMasters.Append(util.escapeSingleQuotes(key, False))
-        qrySaveMasters.Append("' AND CRMfusion_Use = True")
+        qrySaveMasters.Append("' AND AlvoRix_Use = True")
 
         qryDeleteDupes.Append("Delete FROM [")
         qryDeleteDupes.Append(_dedupeObject)
@@ -400,8 +400,8 @@ Partial Public Class SingleTableDedupe26
         Dim badObjects() As String = Nothing
         ' Sorting on the varbinary cast keeps rows with byte-identical keys next to each other.
         ' The change-of-key test below relies on that adjacency.
-        Dim query As String = "SELECT CRMfusion_dupeKey, CRMfusion_Icon, CRMfusion_Use, cast(CRMfusion_dupeKey as varbinary) as CRMfusion_dupeKeySorted " & _
-                                            " FROM [" & _dedupeObject & "] ORDER BY CRMfusion_dupeKeySorted"
+        Dim query As String = "SELECT AlvoRix_dupeKey, AlvoRix_Icon, AlvoRix_Use, cast(AlvoRix_dupeKey as varbinary) as AlvoRix_dupeKeySorted " & _
+                                            " FROM [" & _dedupeObject & "] ORDER BY AlvoRix_dupeKeySorted"
         Using db As New VistaDB.Provider.VistaDBConnection("data source = '" & util.escapeSingleQuotes(_vistaDbFileName, False) & "'")
             db.Open()
             Using cmd As New VistaDBCommand
@@ -410,7 +410,7 @@ Partial Public Class SingleTableDedupe26
 
                 Using reader As VistaDBDataReader = cmd.ExecuteReader()
                     Do While reader.Read
-                        key = CStr(reader("CRMfusion_dupeKey"))
+                        key = CStr(reader("AlvoRix_dupeKey"))
                         If key.ToString.Equals(currKey) = False Then
                             If sCount > 0 And mCount = 0 Then
                                 ReDim Preserve badObjects(currSize)
@@ -421,10 +421,10 @@ Partial Public Class SingleTableDedupe26
                             sCount = 0
                             currKey = key
                         End If
-                        If CInt(reader("CRMfusion_Icon")) = Enums.Icon.Master And CBool(reader("CRMfusion_Use")) = True Then
+                        If CInt(reader("AlvoRix_Icon")) = Enums.Icon.Master And CBool(reader("AlvoRix_Use")) = True Then
                             mCount += 1
                         End If
-                        If CInt(reader("CRMfusion_Icon")) = Enums.Icon.Slave And CBool(reader("CRMfusion_Use")) = True Then
+                        If CInt(reader("AlvoRix_Icon")) = Enums.Icon.Slave And CBool(reader("AlvoRix_Use")) = True Then
                             sCount += 1
                         End If
                     Loop
@@ -442,8 +442,8 @@ Partial Public Class SingleTableDedupe26
         End If
 
         If currSize > 0 Then
-            x = "UPDATE " & _dedupeObject & " SET CRMfusion_Use = False, CRMfusion_Icon = " & CInt(Enums.Icon.NoMaster) & _
-                " WHERE CRMfusion_dupeKey IN (" & strArray2CSV(badObjects, ",", "'", "", "") & ")"
+            x = "UPDATE " & _dedupeObject & " SET AlvoRix_Use = False, AlvoRix_Icon = " & CInt(Enums.Icon.NoMaster) & _
+                " WHERE AlvoRix_dupeKey IN (" & strArray2CSV(badObjects, ",", "'", "", "") & ")"
             VistaDbUtil.RunVistaSql(_vistaDbFileName, x)
             Vista_ADO_Bridge_ReloadDataTableFromVistaData(False, False, True, False)
             PreCleanMasterSlaveCheckVista = False
@@ -457,7 +457,7 @@ Partial Public Class SingleTableDedupe26
         Dim slavesCount As Integer = 0
         ' Masters sort ahead of slaves, and each set is ordered by descending score. If several
         ' masters are used, the last one read wins.
-        query = "SELECT Id,CRMfusion_Icon FROM [" & _dedupeObject & "] WHERE CRMfusion_Use = True AND CRMfusion_dupeKey = '" & util.escapeSingleQuotes(key, False) & "' ORDER BY CRMfusion_Icon ASC, CRMfusion_Score DESC"
+        query = "SELECT Id,AlvoRix_Icon FROM [" & _dedupeObject & "] WHERE AlvoRix_Use = True AND AlvoRix_dupeKey = '" & util.escapeSingleQuotes(key, False) & "' ORDER BY AlvoRix_Icon ASC, AlvoRix_Score DESC"
         Using db As New VistaDB.Provider.VistaDBConnection("data source = '" & util.escapeSingleQuotes(_vistaDbFileName, False) & "'")
             db.Open()
             Using cmd As New VistaDBCommand
@@ -466,7 +466,7 @@ Partial Public Class SingleTableDedupe26
 
                 Using reader As VistaDBDataReader = cmd.ExecuteReader()
                     Do While reader.Read
-                        If CInt(reader("CRMfusion_icon")).Equals(CInt(Enums.Icon.Master)) Then
+                        If CInt(reader("AlvoRix_icon")).Equals(CInt(Enums.Icon.Master)) Then
                             masterId = CStr(reader("Id"))
                         Else
                             ' Slaves are appended in score order from index 0. If the group has no

@@ -51,7 +51,7 @@ Partial Public Class SingleTableDedupe26
 
 #Region " Merge Object Members "
     'most relevent to merge operation
-    Dim _dtMergeObjs As STD_MergeSubObjects
+    Dim _dtMergeObjs As New STD_MergeSubObjects
     Dim _mergeGroupKey As String
     Dim _mergeGroupSlaves As String()
     Dim _mergeGroupsBatch As String()
@@ -65,7 +65,7 @@ Partial Public Class SingleTableDedupe26
 
 #Region " Status Members "
     Dim _mergeTextAreaSep As String
-    Dim _mergeTimeLeft As MergeTime
+    Dim _mergeTimeLeft As New MergeTime
     Dim _statusTextHolder As String
     ''' <summary>
     ''' Holds DateTime.MinValue until assigned, so an elapsed time measured from it before it is set
@@ -76,11 +76,10 @@ Partial Public Class SingleTableDedupe26
     Dim _mBatchProcess As Boolean
     Dim _mBatchExportFileName As String = ""
     Dim _mFormattedBatchExportFile As Boolean
-    ''' <summary>
-    ''' Nothing until a StringBuilder is created, so calling Append on it before then throws.
-    ''' </summary>
-    Dim _mergeText As StringBuilder
-    Dim _mMergeAfterBatch As Boolean
+    Dim _mergeText As New StringBuilder
+    ' A batch run merges what it finds unless an export file is named or the run was started from
+    ' the Run Scenario button.
+    Dim _mMergeAfterBatch As Boolean = True
     Dim _mBatchError As String
     Dim _mShowHelpIcons As Boolean
     Private _mergeCount As Integer
@@ -100,16 +99,16 @@ Partial Public Class SingleTableDedupe26
     Private WithEvents _getUpdateDataInfo As RetreiveIntoDataSetX_UpdateTableByID
     Private WithEvents _getScoreBasedDupes As PullDuplicateData
 
-    Private _inactiveUserStyle As Janus.Windows.GridEX.GridEXFormatStyle
-    Private _activeUserStyle As Janus.Windows.GridEX.GridEXFormatStyle
-    Private _groupUserStyle As Janus.Windows.GridEX.GridEXFormatStyle
-    Private _unknownStyle As Janus.Windows.GridEX.GridEXFormatStyle
+    Private _inactiveUserStyle As New Janus.Windows.GridEX.GridEXFormatStyle
+    Private _activeUserStyle As New Janus.Windows.GridEX.GridEXFormatStyle
+    Private _groupUserStyle As New Janus.Windows.GridEX.GridEXFormatStyle
+    Private _unknownStyle As New Janus.Windows.GridEX.GridEXFormatStyle
 
     Dim _readyForBatch As Boolean
     Dim _gridExDupesFirstRowDisplay As Integer
 
     Private _foundDupeStorage As FoundDuplicates
-    Private _fileLoadedMasterHash As FileLoadedMasters
+    Private _fileLoadedMasterHash As New FileLoadedMasters
     Public SchedData As ScheduleData
     Dim _circularDependancyList As String()
 #End Region
@@ -117,13 +116,13 @@ Partial Public Class SingleTableDedupe26
 #Region " Turbo Merge Implementation "
     ''' <summary>
     ''' ReadOnly fixes the array reference after construction, but its elements can still be
-    ''' changed. It has no initializer here, so it is Nothing unless a constructor assigns it.
+    ''' changed. These are the objects the Salesforce merge call takes.
     ''' </summary>
-    Private ReadOnly _sfMergeObjects() As String
+    Private ReadOnly _sfMergeObjects() As String = {"Account", "Contact", "Lead"}
     Private _turboMerge As MergeDictionary
     Dim _vistaDbFileName As String
     Private _vistaAdapter As VistaDBDataAdapter
-    Dim _sqlCalls As StringBuilder
+    Dim _sqlCalls As New StringBuilder
     Dim _mergeData As MergeGlobalData
 #End Region
 
@@ -156,10 +155,10 @@ Partial Public Class SingleTableDedupe26
 #Region "Blank Data Logging"
     Dim _IsBlankObjectExists As Boolean
     ''' <summary>
-    ''' This dictionary and the blank and malformed data dictionaries are Nothing until created with
-    ''' New, so adding to any of them first needs an instance.
+    ''' This dictionary is created here; the blank and malformed data dictionaries stay Nothing
+    ''' until a search hands its own over.
     ''' </summary>
-    Dim _sfFieldsDictionary As System.Collections.Generic.Dictionary(Of String, List(Of String))
+    Dim _sfFieldsDictionary As New System.Collections.Generic.Dictionary(Of String, List(Of String))
     Private _BlankDataCollected As Dictionary(Of String, Integer)
 
 #End Region

@@ -81,7 +81,9 @@ static async Task Send(HttpContext ctx, int status, string contentType, string t
         bytes = ms.ToArray();
         ctx.Response.Headers.ContentEncoding = "gzip";
     }
-    ctx.Response.ContentLength = bytes.Length;
+    // A gzip reply goes out chunked, as Salesforce sends it: Mono's asynchronous SOAP calls read
+    // as many bytes as the Content-Length of the packed reply from the unpacked stream.
+    else ctx.Response.ContentLength = bytes.Length;
     await ctx.Response.Body.WriteAsync(bytes);
 }
 

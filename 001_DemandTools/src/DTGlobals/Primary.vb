@@ -171,6 +171,7 @@ Public Class Primary
         DTGlobalDumpFile.WriteSingleLine("Created Primary Globals Class")
         ' The fixed lookup tables ship inside the program (SavedGlobals.xml).
         SavedGlobals.ReadXml(GetType(Primary).Assembly.GetManifestResourceStream("DemandTools.SavedGlobals.xml"))
+        FieldRulesGlobalsData.ReadXml(GetType(Primary).Assembly.GetManifestResourceStream("DemandTools.FieldRulesGlobals.xml"))
 
         Dim Encrypt As New Encryption64
 
