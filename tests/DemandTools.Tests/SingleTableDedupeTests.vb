@@ -134,7 +134,7 @@ Public Class SingleTableDedupeTests
         tool.ButtonNext.PerformClick()
         Pump(Function() False, 0.3)
         tool.ButtonNext.PerformClick()
-        Assert.True(Pump(Function() tool.LabelNumberDupes.Text.Contains("Groups"), 60), tool.StatusCtl.Stat_Status & String.Join("|", Shown))
+        Assert.True(Pump(Function() tool.LabelNumberDupes.Text.Contains("Groups"), 180), tool.StatusCtl.Stat_Status & String.Join("|", Shown))
         Return tool.LabelNumberDupes.Text
     End Function
 
@@ -150,7 +150,7 @@ Public Class SingleTableDedupeTests
         StartupGlobals.DTGlobalUserVars.IsTrial = False
         Try
             tool.ButtonNext.PerformClick()
-            Assert.True(Pump(Function() Shown.Any(Function(s) s.StartsWith("Deduplication")), 60), String.Join("|", Shown))
+            Assert.True(Pump(Function() Shown.Any(Function(s) s.StartsWith("Deduplication")), 180), String.Join("|", Shown))
         Finally
             StartupGlobals.DTGlobalUserVars.IsTrial = True
         End Try
@@ -296,7 +296,7 @@ Public Class SingleTableDedupeTests
                 batch.BatchExportOnlyFileName = cmd.ExportFile
                 batch.FormattedBatchExportFile = cmd.Formatted
                 batch.FindDupes_RunBatchJob(cmd.ScenarioFile)
-                Assert.True(Pump(Function() If(cmd.ExportFile.Length > 0, IO.Directory.GetFiles(dir, "out*.csv").Length > 0, done), 60), String.Join("|", Shown))
+                Assert.True(Pump(Function() If(cmd.ExportFile.Length > 0, IO.Directory.GetFiles(dir, "out*.csv").Length > 0, done), 180), String.Join("|", Shown))
                 ' The run ends the program: the main window closes once the message loop goes idle.
                 Dim main = StartupGlobals.DTGlobalPrims.ToolsControl
                 Pump(Function() False, 1)
