@@ -5,7 +5,7 @@ Imports DemandTools
 
 ''' <summary>Runs the modal dialogs of a tool as a user would (Backup and ReportEdit tests).</summary>
 Friend Module ToolDialogs
-    Friend Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
+    Friend Function Pump(done As Func(Of Boolean), Optional seconds As Double = 20) As Boolean
         Dim stopAt As Date = Now.AddSeconds(seconds)
         Do
             Application.DoEvents()
@@ -66,6 +66,14 @@ Friend Module ToolDialogs
         host.Show()
         Return tool
     End Function
+
+    ''' <summary>A left click on the field's node, as the user picks a field in a field tree.</summary>
+    Friend Sub ClickField(tree As FieldTree, key As String)
+        tree.ft_SelectField(key)
+        Dim b As Drawing.Rectangle = tree.TreeViewField.SelectedNode.Bounds
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
+            tree.TreeViewField, {New MouseEventArgs(MouseButtons.Left, 1, b.X + 2, b.Y + b.Height \ 2, 0)})
+    End Sub
 
     Friend Function NewFolder() As String
         Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, "backup" & Guid.NewGuid.ToString("N"))).FullName

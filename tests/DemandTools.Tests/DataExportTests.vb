@@ -20,16 +20,6 @@ Public Class DataExportTests
         Return export
     End Function
 
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>Three accounts named marker + A/B/C; B is deleted.</summary>
     Private Shared Function Seed() As String
         ProgramSession.EnsureLoggedIn()

@@ -54,16 +54,6 @@ Public Class EmailConnectTests
         Return batch
     End Function
 
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>Runs act answering message boxes (Yes/OK) and file dialogs (fileName); returns the messages.</summary>
     Private Shared Function Answering(act As Action, Optional fileName As String = "") As List(Of String)
         Dim seen As New List(Of String)

@@ -21,7 +21,7 @@ Public Class FieldAnalyzeTests
         Dim msgs As New List(Of String)
         T.Answering(Sub()
                         fa.UiButtonGetFieldData.PerformClick()
-                        T.Pump(Function() fa.gridEXFieldData.RowCount > 0 OrElse msgs.Count > 0)
+                        Pump(Function() fa.gridEXFieldData.RowCount > 0 OrElse msgs.Count > 0)
                     End Sub,
                     Function(f)
                         Dim g = TryCast(f, GetFieldData)
@@ -73,7 +73,7 @@ Public Class FieldAnalyzeTests
         If main.PowerGRID1 IsNot Nothing Then main.PowerGRID1.DataLoaded = False
         T.Answering(Sub()
                         T.MenuCommand(fa, "SendToPowerGrid", "Send to PowerGrid")
-                        T.Pump(Function() main.PowerGRID1.DataLoaded)
+                        Pump(Function() main.PowerGRID1.DataLoaded)
                     End Sub, T.Click(Of DownloadData)(Function(d) d.UiButtonDownload))
         Dim grid = main.PowerGRID1.pGrid
         Assert.Equal({"Banking", "Banking"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRow(i).Cells("Industry").Value)).ToArray)
@@ -90,7 +90,7 @@ Public Class FieldAnalyzeTests
         Dim other = OpenTool()
         T.Answering(Sub()
                         other.UiButtonLoadScenario.PerformClick()
-                        T.Pump(Function() other.gridEXFieldData.RowCount > 0)
+                        Pump(Function() other.gridEXFieldData.RowCount > 0)
                     End Sub, T.FileDialog(file), T.Click(Of GetFieldData)(Function(g) CType(g.AcceptButton, Button)))
         Assert.Contains(other.gridEXFieldData.GetRows(), Function(r) r.DataRow("Field").ToString = "BillingCity")
         ' Field Analyze has no batch run: the command line refuses its scenarios.

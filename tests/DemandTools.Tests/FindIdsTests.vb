@@ -21,16 +21,6 @@ Public Class FindIdsTests
         Return tool
     End Function
 
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>Answers modal windows while act runs: a file dialog gets fileName, others OK. Returns the texts shown.</summary>
     Private Shared Function Answering(fileName As String, act As Action) As List(Of String)
         Dim seen As New List(Of String)

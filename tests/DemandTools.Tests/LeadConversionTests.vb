@@ -36,16 +36,6 @@ Public Class LeadConversionTests
         Return tool
     End Function
 
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>Answers message boxes with the button, a file dialog with the file; returns the texts shown.</summary>
     Private Shared Function Answering(answer As DialogResult, act As Action, Optional file As String = Nothing) As List(Of String)
         Dim seen As New List(Of String)

@@ -23,16 +23,6 @@ Public Class MassEffectTests
         Return tool
     End Function
 
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>Logs in (each test starts here) and gives a name prefix that marks the test's records.</summary>
     Private Shared Function Marker() As String
         ProgramSession.EnsureLoggedIn()

@@ -46,14 +46,6 @@ Public Class MassImpactTests
         sc.UiButtonAddValue.PerformClick()
     End Sub
 
-    ''' <summary>A left click on the field's node, as the user picks a field in a field tree.</summary>
-    Private Shared Sub ClickField(tree As FieldTree, key As String)
-        tree.ft_SelectField(key)
-        Dim b As Drawing.Rectangle = tree.TreeViewField.SelectedNode.Bounds
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
-            tree.TreeViewField, {New MouseEventArgs(MouseButtons.Left, 1, b.X + 2, b.Y + b.Height \ 2, 0)})
-    End Sub
-
     ''' <summary>Step 3: the records download into the grid.</summary>
     Private Shared Sub Review(tool As mc18)
         tool.UiButtonNext.PerformClick()
@@ -66,17 +58,6 @@ Public Class MassImpactTests
                                                                   tool.UiButtonNext.PerformClick()
                                                                   Assert.True(Pump(Function() tool.UiButtonNext.Visible AndAlso Not tool.UiButtonPrev.Visible, 60), "update did not end")
                                                               End Sub))
-    End Function
-
-    ''' <summary>Runs the window's messages until done() or the time is up.</summary>
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return False
     End Function
 
     ''' <summary>

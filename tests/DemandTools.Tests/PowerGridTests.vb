@@ -15,16 +15,6 @@ Public Class PowerGridTests
         Return main.PowerGRID1
     End Function
 
-    Friend Shared Function Pump(done As Func(Of Boolean), Optional seconds As Double = 20) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>
     ''' Runs act while each modal window that opens goes to the first answer that takes it (returns
     ''' True); the others (message boxes) are answered Yes. Returns the texts of the messages. Windows

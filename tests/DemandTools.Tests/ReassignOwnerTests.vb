@@ -23,16 +23,6 @@ Public Class ReassignOwnerTests
         Return tool
     End Function
 
-    Private Shared Function Pump(done As Func(Of Boolean), seconds As Double) As Boolean
-        Dim stopAt As Date = Now.AddSeconds(seconds)
-        Do
-            Application.DoEvents()
-            If done() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Now < stopAt
-        Return done()
-    End Function
-
     ''' <summary>Runs act answering each modal window: a file dialog gets fileName, a dialog of the tool
     ''' goes to onForm, a message box gets OK/Yes; returns the messages shown.</summary>
     Private Shared Function Answering(act As Action, Optional fileName As String = "", Optional onForm As Action(Of Form) = Nothing) As List(Of String)

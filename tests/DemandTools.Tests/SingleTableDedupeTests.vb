@@ -98,14 +98,6 @@ Public Class SingleTableDedupeTests
         Return r.Any.First(Function(e) e.LocalName = name).InnerText
     End Function
 
-    ''' <summary>A left click on the field's node, as the user picks a field in a field tree.</summary>
-    Private Shared Sub ClickField(tree As FieldTree, key As String)
-        tree.ft_SelectField(key)
-        Dim b As Drawing.Rectangle = tree.TreeViewField.SelectedNode.Bounds
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
-            tree.TreeViewField, {New MouseEventArgs(MouseButtons.Left, 1, b.X + 2, b.Y + b.Height \ 2, 0)})
-    End Sub
-
     ''' <summary>Step 1 and 2 as the user fills them: Accounts whose Name starts with the marker,
     ''' matched on Name by the match type, shown with Name and Phone, the oldest-record rule
     ''' checked.</summary>
