@@ -87,7 +87,8 @@ Partial Public Class DataTableExporter
         Return value
     End Function
 
-    ' Row 1 holds the column names. Numbers and booleans keep their type; other values are
+    ' Row 1 holds the column names. Empty values get an empty cell (the streaming xlsx writer
+    ' ends a row at a missing one). Numbers and booleans keep their type; other values are
     ' written as text (dates as yyyy-MM-ddTHH:mm:ss), cut to Excel's 32767 characters.
     Private Sub saveWorkbook(book As NPOI.SS.UserModel.IWorkbook)
         Try
@@ -100,7 +101,7 @@ Partial Public Class DataTableExporter
                 xRow = sheet.CreateRow(r + 1)
                 For c As Integer = 0 To m_dataTable.Columns.Count - 1
                     Dim value As Object = m_dataTable.Rows(r)(c)
-                    If IsDBNull(value) Then Continue For
+                    If IsDBNull(value) Then xRow.CreateCell(c) : Continue For
                     If TypeOf value Is Boolean Then
                         xRow.CreateCell(c).SetCellValue(CBool(value))
                     ElseIf isNumber(value) Then

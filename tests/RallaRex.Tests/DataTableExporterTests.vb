@@ -59,7 +59,7 @@ Public Class DataTableExporterTests
             Assert.Equal(12.5, sheet.GetRow(1).GetCell(2).NumericCellValue)
             Assert.True(sheet.GetRow(1).GetCell(3).BooleanCellValue)
             Assert.Equal("2020-01-31T14:05:09", sheet.GetRow(1).GetCell(4).StringCellValue)
-            Assert.Null(sheet.GetRow(2).GetCell(2))
+            Assert.Equal(NPOI.SS.UserModel.CellType.Blank, sheet.GetRow(2).GetCell(2).CellType)
         End Using
     End Sub
 
@@ -70,6 +70,7 @@ Public Class DataTableExporterTests
             Dim sheet = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheet("Accounts")
             Assert.Equal("Say ""hi""", sheet.GetRow(2).GetCell(1).StringCellValue)
             Assert.Equal(12.5, sheet.GetRow(1).GetCell(2).NumericCellValue)
+            Assert.False(sheet.GetRow(2).GetCell(3).BooleanCellValue)
             Assert.Equal(2, sheet.LastRowNum)
         End Using
     End Sub
