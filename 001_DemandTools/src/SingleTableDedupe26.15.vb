@@ -101,6 +101,14 @@ Partial Public Class SingleTableDedupe26
 
             StatusCtl.Stat_ResetStatus()
             StatusCtl.Stat_HideStatus()
+            _isCurrentlyMerging = False
+            If _mBatchProcess Then
+                DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "Batch Dedupe", _dedupeObject, "The trial version of the tool does not allow you to merge duplicates")
+                DTGlobalLogFile.ForceWriteLog()
+                If SchedData.EndOnBatchDone Then
+                    util.EndDemandTools()
+                End If
+            End If
             Exit Sub
         End If
 

@@ -22,7 +22,7 @@ Public Class SingleTableDedupeTests
     ''' <summary>The tool in a window, set up as the main window opens it (hst_snMain.ShowStdAsync).</summary>
     Private Shared Function OpenTool() As SingleTableDedupe26
         Session()
-        If Not IO.File.Exists(StartupGlobals.DTGlobalFiles.baseDirMasterRulesSubDir("Account") & Rule & ".mrXML") Then SaveOldestRule()
+        If Not IO.File.Exists(StartupGlobals.DTGlobalFiles.baseDirMasterRulesSubDir("Account") & Rule & ".mrXML") Then SaveRule()
         Dim tool As New SingleTableDedupe26
         tool.SchedData = New ScheduleData
         tool.SfImageList = DemandTools.My.MyProject.Forms.hst_snMain.ImageListMain
@@ -59,15 +59,19 @@ Public Class SingleTableDedupeTests
         Watcher.Start()
     End Sub
 
-    ''' <summary>The master rule "oldest record wins", saved through the rule editor's own Save.</summary>
-    Private Shared Sub SaveOldestRule()
+    ''' <summary>An Account master rule saved through the rule editor's own Save, each row
+    ''' "type|field|match|value" scoring 10; by default "oldest record wins".</summary>
+    Private Shared Sub SaveRule(Optional name As String = Rule, Optional rows As String() = Nothing)
         Dim editor As New MasterRules
         editor.mr_ObjectType = "Account"
-        editor.mr_RuleName = Rule
+        editor.mr_RuleName = name
         editor.mr_Initialize()
-        Dim r = editor.MasterRulesTable.NewRow
-        r("type") = "RECORD" : r("field") = "record" : r("match") = "Oldest" : r("Score") = 10
-        editor.MasterRulesTable.Rows.Add(r)
+        For Each row In If(rows, {"RECORD|record|Oldest|"})
+            Dim v = row.Split("|"c)
+            Dim r = editor.MasterRulesTable.NewRow
+            r("type") = v(0) : r("field") = v(1) : r("match") = v(2) : r("Value") = v(3) : r("Score") = 10
+            editor.MasterRulesTable.Rows.Add(r)
+        Next
         editor.Show()
         Hosts.Add(editor)
         editor.UiButtonSaveRule.PerformClick()
@@ -176,6 +180,43 @@ Public Class SingleTableDedupeTests
         Assert.Contains("The trial version of the tool does not allow you to export duplicates.", Shown)
         Assert.Contains("The trial version of the tool does not allow you to merge duplicates.", Shown)
         Assert.NotNull(Field("Account", ids(1), "Name"))
+    End Sub
+
+    <Fact>
+    Public Sub AppliesARuleOfEveryConstraintOfTheShippedScoringTable()
+        Dim m = NewMarker()
+        Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
+        Dim fields As New Dictionary(Of String, String) From {{"Text", "Name"}, {"picklist", "Industry"}, {"boolean", "IsDeleted"},
+            {"Numeric", "NumberOfEmployees"}, {"Date", "CreatedDate"}, {"DateTime", "CreatedDate"}, {"RECORD", "record"}}
+        SaveRule("StdTestEveryScore", StartupGlobals.DTGlobalPrims.SavedGlobals.Tables("Scoring").Rows.Cast(Of DataRow).Select(
+            Function(s) $"{s("Type")}|{fields(s("Type"))}|{s("Match")}|{If(s("Match") = "Most XX Objects", "Contacts", "1")}").ToArray)
+        Dim tool = OpenTool()
+        Choose(tool, m)
+        tool.checkListBoxDT_MasterRules.SetCheckedItemText("StdTestEveryScore")
+        Find(tool)
+        ApplyRule(tool)
+        Assert.DoesNotContain("Could not apply master rule.", Shown)
+        Assert.Contains(28, Icons(tool).Values)
+    End Sub
+
+    <Fact>
+    Public Sub BatchMergeInTrialLogsTheRefusalAndEnds()
+        Dim m = NewMarker()
+        Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "std-" & Guid.NewGuid.ToString("N") & ".STDxml")
+        Dim tool = OpenTool()
+        Choose(tool, m)
+        GetType(SingleTableDedupe26).GetMethod("Scenario_SaveScenario", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tool, {file, "Accounts by name", False})
+        Dim refusals = Function() IO.File.ReadAllText(StartupGlobals.DTGlobalLogFile.LogFileName).Split({"not allow you to merge"}, StringSplitOptions.None).Length
+        Dim before = refusals()
+        Dim main = StartupGlobals.DTGlobalPrims.ToolsControl
+        OpenTool().FindDupes_RunBatchJob(file)
+        ' The run ends the program: the main window closes once the message loop goes idle.
+        Assert.True(Pump(Function()
+                             GetType(Application).GetMethod("RaiseIdle", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static).Invoke(Nothing, {EventArgs.Empty})
+                             Return main.IsDisposed
+                         End Function, 120), String.Join("|", Shown))
+        Assert.Equal(before + 1, refusals())
     End Sub
 
     <Fact>

@@ -170,7 +170,8 @@ Public Class Primary
     Public Sub New()
         DTGlobalDumpFile.WriteSingleLine("Created Primary Globals Class")
         ' The fixed lookup tables ship inside the program (SavedGlobals.xml).
-        SavedGlobals.ReadXml(GetType(Primary).Assembly.GetManifestResourceStream("DemandTools.SavedGlobals.xml"))
+        SavedGlobals.Tables.Add("Scoring").Columns.Add("ScoreID", GetType(Integer))
+        SavedGlobals.ReadXml(GetType(Primary).Assembly.GetManifestResourceStream("DemandTools.SavedGlobals.xml"), XmlReadMode.InferSchema)
         FieldRulesGlobalsData.ReadXml(GetType(Primary).Assembly.GetManifestResourceStream("DemandTools.FieldRulesGlobals.xml"))
 
         Dim Encrypt As New Encryption64
