@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Builds and starts the stand-ins of the hosts the program talks to (stubs/SalesforceServer: Salesforce
 # partner SOAP/Metadata/Bulk/REST APIs, licence server, BriteVerify) on localhost, sets up the HTTPS
-# certificate and makes Mono trust it, and points the program at the stand-in through its own settings.
+# certificate and makes Mono trust it, and points the program at the stand-in through its own settings
+# and, once built, its config's licence address.
 #   stubs/start.sh          start (or restart) the stand-ins and write the settings
 #   stubs/start.sh run ...  the same, then start the program under Xvfb (extra arguments go to it)
 #   stubs/start.sh stop     stop the stand-ins started here
@@ -86,6 +87,10 @@ for section, pairs in (("globals", (("EndPoint", endpoint), ("UseEndpointURL", "
         v = ET.SubElement(root, "value", name=name, type="string"); v.text = value
     ET.ElementTree(root).write(path, encoding="utf-8")
 PY
+
+# The licence service address of the built program (App.config names port 8780).
+CONFIG="$ROOT/001_DemandTools/src/bin/Debug/net48/DemandTools.exe.config"
+if [[ -f "$CONFIG" ]]; then sed -i "s#http://localhost:[0-9]*/licence/#http://localhost:$HTTP_PORT/licence/#" "$CONFIG"; fi
 
 cat <<EOF
 Stand-ins up (log: $RUN/server.log, pid $(cat "$RUN/server.pid")).

@@ -165,14 +165,14 @@ Partial Public Class Options
         DTGlobalPrims.CSV_TextQualifier = UiComboBoxTextQualifier.Text
         SaveSetting("DemandTools", "Globals", "CSV_TextQualifier", DTGlobalPrims.CSV_TextQualifier)
 
-        ' "Comma" and "Tab" (either case) become the actual characters; any other text is used as
-        ' the delimiter exactly as typed, and the registry holds the resulting character, not the
-        ' name.
+        ' "Comma" (either case) becomes the character and "Tab" stays the name, which the exporter
+        ' reads as the tab (the settings store keeps no value of only white space); any other text
+        ' is used as the delimiter exactly as typed.
         Select Case UiComboBoxCSVsep.Text
             Case "Comma", "comma"
                 DTGlobalPrims.CSV_Delimeter = ","
             Case "Tab", "tab"
-                DTGlobalPrims.CSV_Delimeter = vbTab
+                DTGlobalPrims.CSV_Delimeter = "Tab"
             Case Else
                 DTGlobalPrims.CSV_Delimeter = UiComboBoxCSVsep.Text
         End Select

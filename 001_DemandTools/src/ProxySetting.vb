@@ -123,6 +123,15 @@ Public Class ProxySetting
         End If
 
         ' ################################################
+        ApplyProxy()
+
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Sets the proxy of every web call from the proxy globals: by the OK button and by the start.
+    ''' </summary>
+    Friend Shared Sub ApplyProxy()
         If DTGlobalPrims.UseProxy Then
             DTGlobalDumpFile.WriteSingleLine("Using PROXY")
             Try
@@ -163,8 +172,6 @@ Public Class ProxySetting
             ' Nothing means requests go direct, not through the system proxy.
             WebRequest.DefaultWebProxy = Nothing
         End If
-
-        Me.Close()
     End Sub
 
     ' #########################################

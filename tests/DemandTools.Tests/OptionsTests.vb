@@ -243,7 +243,7 @@ Public Class OptionsTests
         Dim endPoint = GetSetting("DemandTools", "Globals", "EndPoint")
         Dim exported = IO.File.ReadAllText(file)
         Assert.Contains("""EndPoint""=""" & endPoint & """", exported)
-        ' A run with a home of its own: the file is loaded before the globals read it, so the log
+        ' A run with a home of its own: the start loads the file, so the log
         ' of the refused scenario goes to the folder the file names.
         IO.File.WriteAllText(file, System.Text.RegularExpressions.Regex.Replace(exported, """LogFileDirectory""=""[^""]*""", """LogFileDirectory""=""" & dir & """"), System.Text.Encoding.Unicode)
         Dim run As New Diagnostics.ProcessStartInfo("mono", String.Join(" ", {"DemandTools.exe", file, dir & "missing.mixml"}.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}

@@ -6,8 +6,8 @@ Namespace My
 
         ''' <summary>
         ''' The start, before the main window: command line (settings file, scenario), log,
-        ''' licence agreement, login, user and organisation data, licence check. A step that fails
-        ''' ends the program here.
+        ''' licence agreement, proxy, login, user and organisation data, licence check. A step that
+        ''' fails ends the program here.
         ''' </summary>
         Private Sub MyApplication_Startup(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             e.Cancel = Not StartDemandTools()
@@ -16,11 +16,13 @@ Namespace My
         Private Function StartDemandTools() As Boolean
             AddHandler Me.UnhandledException, AddressOf MyApplication_UnhandledException
             Dim cmd As New Utility.CommandParser(Environment.GetCommandLineArgs())
-            ' The settings file is imported before the globals are created, since they read the
-            ' settings when they are.
+            ' The globals have read the settings before this runs, so after a settings file is
+            ' imported they read them again.
             If cmd.UseReg Then
                 Dim settingsFile As New RegSaveRestore
                 settingsFile.LoadSaveFile(cmd.Regfile)
+                DTGlobalFiles = New DTGlobals.FileNames
+                DTGlobalPrims = New DTGlobals.Primary
             End If
             DTGlobalDumpFile.UseLog = cmd.UseDumpLog
             DTGlobalPrims.useDumpLog = cmd.UseDumpLog
@@ -42,6 +44,7 @@ Namespace My
                 If Not GetSetting("DemandTools", "Validity_Agreement", "Accept", "").Equals("Yes") Then Return False
             End If
 
+            ProxySetting.ApplyProxy()
             ' The login starts the main window's relogin timer, so the window must exist first.
             DTGlobalPrims.ToolsControl = Global.DemandTools.hst_snMain
             If batch Then
