@@ -989,7 +989,6 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
         ''' error.
         ''' </summary>
         Private Sub fillData_Done() Handles fillData.Done
-            Application.DoEvents()
             sfdcTable.Close()
             sfdcTable.Dispose()
             sfdcTable = Nothing

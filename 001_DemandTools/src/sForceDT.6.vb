@@ -318,7 +318,6 @@ Partial Public Class sForceDT
         ''' after the last fill.
         ''' </summary>
         Private Sub fillData_Done() Handles fillData.Done
-            Application.DoEvents()
             If IDS_AcceptDataSetChanges = True Then
                 ' Accepting changes marks the filled rows as unchanged, so later edits can be told
                 ' apart from downloaded values.
