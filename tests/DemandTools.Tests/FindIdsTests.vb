@@ -151,9 +151,9 @@ Public Class FindIdsTests
         ' As the main window runs "DemandTools.exe find.fidsxml in.xlsx Accounts out.tab".
         Dim cmd As New Utility.CommandParser({"DemandTools.exe", scen, xlsx, "Accounts", Path.Combine(dir, "out.tab")})
         Assert.False(cmd.MIsScenarioError, cmd.MScenarioError)
+        Dim batch = OpenTool()
         StartupGlobals.DTGlobalPrims.commandLineParse = cmd
         Try
-            Dim batch = OpenTool()
             Dim saved = False
             AddHandler batch.BatchFindIDsFinalSave, Sub() saved = True
             batch.schedData.EndOnBatchDone = False

@@ -25,8 +25,8 @@ Public Class LeadConversionTests
     Private Shared Function RunCommandLine(ParamArray args As String()) As LeadConverstionCtl
         Dim cmd As New Utility.CommandParser(args)
         Assert.False(cmd.MIsScenarioError, cmd.MScenarioError)
-        StartupGlobals.DTGlobalPrims.commandLineParse = cmd
         Dim tool = OpenTool()
+        StartupGlobals.DTGlobalPrims.commandLineParse = cmd
         tool.BatchMode = Not cmd.LoadOnly
         tool.ExportFileName = cmd.ExportFile
         tool.ExportFileFormatted = cmd.Formatted
