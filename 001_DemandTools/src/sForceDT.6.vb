@@ -318,6 +318,7 @@ Partial Public Class sForceDT
         ''' after the last fill.
         ''' </summary>
         Private Sub fillData_Done() Handles fillData.Done
+            SyncLock IDS_InDataSet
             If IDS_AcceptDataSetChanges = True Then
                 ' Accepting changes marks the filled rows as unchanged, so later edits can be told
                 ' apart from downloaded values.
@@ -325,6 +326,7 @@ Partial Public Class sForceDT
             End If
 
             IDS_InDataSet.Locale = OriginalLocale
+            End SyncLock
 
             IDS_Done = True
             RaiseEvent Done()
@@ -387,10 +389,12 @@ Partial Public Class sForceDT
             Else
                 retrieveIntoName = IDS_inTable
             End If
+            SyncLock IDS_InDataSet
             OriginalLocale = IDS_InDataSet.Locale
             ' Held at en-US during the fill so text values from the response convert to typed
             ' columns the same way on every machine.
             IDS_InDataSet.Locale = New System.Globalization.CultureInfo("en-US")
+            End SyncLock
             IDS_Done = False
             resultTable = IDS_InDataSet.Tables.Item(retrieveIntoName)
 

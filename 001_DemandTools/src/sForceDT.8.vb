@@ -266,6 +266,7 @@ Partial Public Class sForceDT
             Dim sfRecord As sObject
             Dim sfChildren() As XmlElement
 
+            SyncLock datTable.DataSet
             For i As Integer = 0 To qResults.GetUpperBound(0)
 
                 sfRecord = qResults(i)
@@ -288,6 +289,7 @@ Partial Public Class sForceDT
             Next
 
             datTable.AcceptChanges()
+            End SyncLock
 
             currentFillDone = True
 
