@@ -177,7 +177,7 @@ Public Class OptionsTests
                     dlg.TextBoxEndPoint.Text = ""
                     Assert.Equal({"You have selected to use a custom endpoint but have not provided one"}, Answering(Sub() dlg.uIButtonOK.PerformClick()))
                     Assert.True(dlg.Visible)
-                    dlg.TextBoxEndPoint.Text = "http://login.proxy.test:" & If(Environment.GetEnvironmentVariable("SF_HTTP_PORT"), "8780") & "/services/Soap/u/44.0"
+                    dlg.TextBoxEndPoint.Text = "http://login.proxy.test:" & ProgramSession.StandInPort & "/services/Soap/u/44.0"
                     dlg.uICheckBoxUseProxy.Checked = True
                     dlg.OptionsTbProxyServer.Text = "localhost"
                     dlg.OptionTbPort.Text = CType(proxy.LocalEndpoint, Net.IPEndPoint).Port.ToString

@@ -7,6 +7,8 @@ Imports DemandTools
 Public Module ProgramSession
     Public Const UserName As String = "admin@example.com"
     Public Const Password As String = "Welcome123"
+    ''' <summary>The stand-in's port, as stubs/start.sh takes it (SF_HTTP_PORT).</summary>
+    Friend ReadOnly StandInPort As String = If(Environment.GetEnvironmentVariable("SF_HTTP_PORT"), "8780")
     Private loggedIn As Boolean
 
     ''' <summary>Logs in once, as the start does for a batch run, and reads the session's data.</summary>
@@ -29,8 +31,8 @@ Public Module ProgramSession
         StartupGlobals.DTGlobalPrims.commandLineParse = New DemandTools.Utility.CommandParser({"DemandTools.exe"})
         StartupGlobals.DTGlobalFentaLio = New FentaLio.AlvoRix_keymatch(StartupGlobals.DTGlobalFiles.BaseDirReplaceList(False))
         StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
-        ' The stand-in's endpoint, as stubs/start.sh writes it to the settings (its port in SF_HTTP_PORT).
-        StartupGlobals.DTGlobalPrims.EndpointURL = "http://localhost:" & If(Environment.GetEnvironmentVariable("SF_HTTP_PORT"), "8780") & "/services/Soap/u/44.0"
+        ' The stand-in's endpoint, as stubs/start.sh writes it to the settings.
+        StartupGlobals.DTGlobalPrims.EndpointURL = "http://localhost:" & StandInPort & "/services/Soap/u/44.0"
         StartupGlobals.DTGlobalPrims.UseEndpointURL = True
         StartupGlobals.DTGlobalUserVars.CurrentUser = UserName
         StartupGlobals.DTGlobalUserVars.CurrentPassword = Password
