@@ -75,8 +75,9 @@ namespace PriveNor
                 sw.WriteLine("Address,Account,Domain,Status,Error_code, Error,Role_address, Duration, REST_time");
                 foreach (BrightVerifyReturnJson brvj in Dictionary.Values)
                 {
-                    // A null entry, stored for a failed check, throws here and ends the report
-                    // early.
+                    // A null entry, stored for a failed check, has no row and is skipped.
+                    if (brvj == null)
+                        continue;
                     sw.WriteLine(brvj.address + "," + brvj.account + "," + brvj.domain + "," + brvj.status + "," + brvj.error_code + "," + brvj.error + "," + System.Convert.ToString(brvj.role_address) + "," + System.Convert.ToString(brvj.duration) + "," + System.Convert.ToString(brvj.restTime));
                 }
                 // The optional time line follows one blank line after the rows.
@@ -90,6 +91,7 @@ namespace PriveNor
             }
             catch (Exception ex)
             {
+                throw;
             }
         }
     }
