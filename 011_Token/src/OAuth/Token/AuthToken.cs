@@ -12,17 +12,19 @@ namespace OAuth.Token
     using System.Threading.Tasks;
 
     /// <summary>
-    /// Signs in with one of three flows and keeps the last token; the MSAL client apps are static,
-    /// so every instance shares the first one built.
+    /// Signs in with one of three flows and keeps the last token; the MSAL client apps are static
+    /// and are rebuilt when an instance uses different client settings.
     /// </summary>
     public class AuthToken
     {
         /// <summary>
-        /// Built once on first use with the first instance's ClientId, redirect and tenant; later
-        /// instances with other settings still reuse it.
+        /// Built on first use with the instance's ClientId, redirect and tenant; rebuilt when a
+        /// later instance has other settings.
         /// </summary>
         internal static IPublicClientApplication publicClientApp;
         internal static IConfidentialClientApplication confidentialClientApp;
+        private static string publicClientKey;
+        private static string confidentialClientKey;
         /// <summary>
         /// Static, so HasExpired on every instance serialises on the same lock.
         /// </summary>
@@ -252,7 +254,7 @@ namespace OAuth.Token
 
         internal async Task GenerateTokenUsingClientCredential()
         {
-            if (confidentialClientApp == null)
+            if (confidentialClientApp == null || confidentialClientKey != ClientId + "|" + ClientSecret + "|" + DomainName)
             {
                 var builder = new ConfidentialClientApplicationOptions
                 {
@@ -262,6 +264,7 @@ namespace OAuth.Token
                     TenantId = DomainName
                 };
                 confidentialClientApp = ConfidentialClientApplicationBuilder.CreateWithApplicationOptions(builder).Build();
+                confidentialClientKey = ClientId + "|" + ClientSecret + "|" + DomainName;
             }
             var scopes = new string[] { Resource + "/.default" };
 
@@ -347,7 +350,7 @@ namespace OAuth.Token
                 }
                 else //For Native Apps. Ignores ClientSecret value
                 {
-                    if (publicClientApp == null)
+                    if (publicClientApp == null || publicClientKey != ClientId + "|" + DomainName)
                     {
                         var builder = new PublicClientApplicationOptions
                         {
@@ -356,6 +359,7 @@ namespace OAuth.Token
                             TenantId = DomainName
                         };
                         publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(builder).Build();
+                        publicClientKey = ClientId + "|" + DomainName;
                     }
 
                     // Delegated flows ask for "user_impersonation" so the token acts as the
@@ -440,7 +444,7 @@ namespace OAuth.Token
                 }
                 else //For Native Apps. Ignores ClientSecret value
                 {
-                    if (publicClientApp == null)
+                    if (publicClientApp == null || publicClientKey != ClientId + "|" + DomainName)
                     {
                         var builder = new PublicClientApplicationOptions
                         {
@@ -449,6 +453,7 @@ namespace OAuth.Token
                             TenantId = DomainName
                         };
                         publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(builder).Build();
+                        publicClientKey = ClientId + "|" + DomainName;
                     }
                     AuthenticationResult result = null;
                     var scopes = new string[] { Resource + "/user_impersonation" };
