@@ -229,6 +229,10 @@ namespace WebApi.Helpers
 
                     var responseBody = body;
 
+                    response.Dispose();
+                    outgoingRequest.Dispose();
+                    client.Dispose();
+
                     // Only 204 No Content counts as a successful merge; any other status is
                     // recorded as faulted with the parsed error.
                     if (response.StatusCode == System.Net.HttpStatusCode.NoContent)
@@ -271,8 +275,11 @@ namespace WebApi.Helpers
             // "error" member carries a null Fault and is not counted here.
             Requests.ForEach(r =>
             {
-                // This requires every group to have mergeArgs set, which holds only when the loop
-                // reached every group.
+                // Groups the loop never reached have no mergeArgs and are skipped.
+                if (r.mergeArgs == null)
+                {
+                    return;
+                }
                 List<MergeResponse> responses = r.mergeArgs.Responses;
 
                 responses.ForEach(rp =>
@@ -1091,8 +1098,13 @@ namespace WebApi.Helpers
             }
             else
             {
-                // An ID lookup binds through "<field>@odata.bind" to the entity URL. The alternate
-                // key parts of the reference are not used here.
+                // An ID lookup binds through "<field>@odata.bind" to the entity URL. An alternate
+                // key lookup binds through the alternate key expression instead.
+                if (lookup.AlternateKeyProperty != null)
+                {
+                    this.AddEntityReference(fieldName, lookup.EntitySetName, lookup.AlternateKeyProperty, lookup.AlternateKeyValue, lookup.AlternateKeyDataType);
+                    return;
+                }
                 this.Attributes[(fieldName + "@odata.bind")] = Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + lookup.EntitySetName + "(" + lookup.Id.ToString().Trim(new char[] { '{', '}' }) + ")";
             }
 
@@ -1108,6 +1120,11 @@ namespace WebApi.Helpers
             }
             else
             {
+                if (lookup.AlternateKeyProperty != null)
+                {
+                    this.AddCustomerReference(fieldName, lookup.EntitySetName, lookup.AlternateKeyProperty, lookup.AlternateKeyValue, lookup.AlternateKeyDataType, lookup.CustomerType);
+                    return;
+                }
                 this.Attributes[(fieldName + "_" + lookup.CustomerType.ToString() + "@odata.bind")] = Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + lookup.EntitySetName + "(" + lookup.Id.ToString().Trim(new char[] { '{', '}' }) + ")";
             }
         }
