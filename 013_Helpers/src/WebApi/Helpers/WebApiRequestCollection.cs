@@ -90,9 +90,22 @@ namespace WebApi.Helpers
                 HttpResponseMessage response = await client.SendAsync(request);
 
                 // Blocking on Result inside an async method can deadlock under a synchronization
-                // context. The HTTP status is never checked, and only the body text decides
-                // success.
-                ProcessResponse(response.Content.ReadAsStringAsync().Result, subBatch, i);
+                // context. A non-success status whose body has no error text faults the whole
+                // sub-batch; otherwise the body text decides success.
+                string responseBody = response.Content.ReadAsStringAsync().Result;
+                if (!response.IsSuccessStatusCode && responseBody.IndexOf("\"error\"") == -1)
+                {
+                    FaultedRequests.AddRange(subBatch);
+                    BatchResults.Add(new BatchResult()
+                    {
+                        BatchIndex = i,
+                        Requests = subBatch,
+                        Responses = new List<WebApiResponse>(),
+                        Fault = new WebApiFault(string.Format("Batch request failed with status code: {0}", (int)response.StatusCode))
+                    });
+                    continue;
+                }
+                ProcessResponse(responseBody, subBatch, i);
             }
 
             batchEndtime = DateTime.Now;
@@ -152,15 +165,20 @@ namespace WebApi.Helpers
 
                 // Starts one character before "error" to take in the opening brace and stops
                 // before the last changeset marker, so the slice parses as a JSON object. It
-                // throws if the error JSON has no innererror, message or stacktrace key.
+                // throws if the error JSON has no message key, or an innererror without message
+                // or stacktrace.
                 string result = response.Substring(errorIndex - 1, lastIndex - errorIndex);
 
                 Dictionary<string, object> d = JsonConvert.DeserializeObject<Dictionary<string, object>>(result);
                 JObject err = JObject.Parse(d["error"].ToString());
-                JObject innerError = JObject.Parse(err["innererror"].ToString());
+                JToken innerToken = err["innererror"];
+                JObject innerError = innerToken != null ? JObject.Parse(innerToken.ToString()) : null;
 
-                WebApiFault fault = new WebApiFault(err["message"].ToString(), innerError["message"].ToString());
-                fault.StackTrace = innerError["stacktrace"].ToString();
+                WebApiFault fault = innerError != null ? new WebApiFault(err["message"].ToString(), innerError["message"].ToString()) : new WebApiFault(err["message"].ToString());
+                if (innerError != null)
+                {
+                    fault.StackTrace = innerError["stacktrace"].ToString();
+                }
 
                 batchResult.Fault = fault;
 
@@ -255,10 +273,14 @@ namespace WebApi.Helpers
                 sb.Append(System.Environment.NewLine);
                 sb.Append(System.Environment.NewLine);
 
-                // Every type other than Create, Delete included, is sent as a PATCH update.
+                // Delete is sent as DELETE; every other type than Create is sent as a PATCH update.
                 if (request.Target.RequestType == RequestType.Create)
                 {
                     sb.Append("POST " + Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + request.Target.EntitySetName + " HTTP/1.1");
+                }
+                else if (request.Target.RequestType == RequestType.Delete)
+                {
+                    sb.Append("DELETE " + Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + request.Target.EntitySetName + "(" + request.Target.Id.ToString().Trim(new char[] { '{', '}' }) + ") HTTP/1.1");
                 }
                 else
                 {
