@@ -319,6 +319,7 @@ Public Class LoadRequest
                     _httpResp = CType(_httpReq.GetResponse, Net.HttpWebResponse)
                     gotResponse = True
                 Catch ex As Exception
+                    If TypeOf ex Is Net.WebException AndAlso CType(ex, Net.WebException).Response IsNot Nothing Then CType(ex, Net.WebException).Response.Close()
                     attemptNumber += 1
                 End Try
             End While

@@ -88,6 +88,7 @@ Public Class RestTest
                 reader = New StreamReader(rstream)
                 returnData = reader.ReadToEnd()
             Catch ex As Exception
+                If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                 DTGlobalLogFile.QuickWriteLogEntry("BulkAPI", "Get XML Data", "", "Failed getting URL:" + urlString + "Attempt: " & attempt & " Error:" + ex.Message)
                 returnData = String.Empty
                 Thread.Sleep(500)
@@ -140,6 +141,7 @@ Public Class RestTest
                 resultData = reader.ReadToEnd
 
             Catch ex As Exception
+                If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                 RestError = ex.Message
                 resultData = String.Empty
                 DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Post XML string Data", "", "Post XML Data fail: " + ex.Message)

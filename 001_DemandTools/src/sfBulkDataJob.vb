@@ -326,6 +326,7 @@ Public Class sfBulkDataJob
                             resultRequest = resultRequest2.GetResponse
                             getResults = True
                         Catch ex As Exception
+                            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                             getResultsCount += 1
                         End Try
                     End While
@@ -676,6 +677,7 @@ Public Class sfBulkDataJob
                             resultRequest = resultRequest2.GetResponse
                             getResults = True
                         Catch ex As Exception
+                            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                             DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Accessing CSV results", "", "Batch: " & batchCount.BatchId & " failed to get response on attempt " & getResultsCount)
                             getResultsCount += 1
                         End Try
@@ -1076,6 +1078,7 @@ Public Class sfBulkDataJob
                     attachmentBodyResponse = attachmentBodyRequest.GetResponse
                     getResult = True
                 Catch ex As Exception
+                    If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
 
                     DTGlobalLogFile.QuickWriteLogEntry("BulkTableLoad", "Data Load Fail", _mCurrentJob.object, "Failed to get http response")
                     getResult = False
@@ -1263,6 +1266,7 @@ Public Class sfBulkDataJob
                     attachmentBodyResponse = attachmentBodyRequest.GetResponse
                     getResult = True
                 Catch ex As Exception
+                    If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
 
                     getResult = False
                     waitCnt += 1
@@ -1388,6 +1392,7 @@ Public Class sfBulkDataJob
                     attachmentBodyResponse = attachmentBodyRequest.GetResponse
                     getResult = True
                 Catch ex As Exception
+                    If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
 
                     getResult = False
                     waitCnt += 1
@@ -1616,6 +1621,7 @@ Public Class sfBulkDataJob
                 readStream = New StreamReader(respStream)
                 resp = readStream.ReadToEnd
             Catch ex As Exception
+                If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                 DTGlobalLogFile.QuickWriteLogEntry("BulkAPI", "Get XML Data", "", "Failed getting URL:" & urlString & "Attempt: " & attempt & " Error:" & ex.Message)
                 resp = String.Empty
                 ' The 500 ms pause follows only an exception, and the logged attempt number starts
@@ -1665,6 +1671,7 @@ Public Class sfBulkDataJob
                 readStream = New System.IO.StreamReader(respStream, System.Text.Encoding.UTF8)
                 response = readStream.ReadToEnd
             Catch ex As Exception
+                If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                 BulkError = ex.Message
                 response = String.Empty
                 DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Post XML string Data", "", "Post XML Data fail: " & ex.Message)
@@ -1726,6 +1733,7 @@ Public Class sfBulkDataJob
                     readStream = New System.IO.StreamReader(respStream, System.Text.Encoding.UTF8)
                     response = readStream.ReadToEnd
                 Catch ex As Exception
+                    If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
                     BulkError = ex.Message
                     response = String.Empty
                     DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Post XML byte array Data", "", "Post XML Data fail: " & ex.Message)
