@@ -77,6 +77,26 @@ public class WebApiHelpersTests
     }
 
     [Fact]
+    public async Task Execute_FaultsAnErrorWithoutInnerErrorAndAFailedStatus()
+    {
+        string reply = "--batchresponse_1\r\nHTTP/1.1 400 Bad Request\r\n\r\n{\"error\":{\"code\":\"0x1\",\"message\":\"Bad field\"}}\r\n--changesetresponse_1--\r\n--batchresponse_1--";
+        int status = 200;
+        using (var server = new LocalServer((req, b) => (status, reply)))
+        {
+            Api(server);
+            var requests = Collection(new CreateObject("accounts"));
+            await requests.Execute("token");
+            Assert.Equal("Bad field", requests.BatchResults[0].Fault.Message);
+
+            status = 401;
+            reply = "";
+            requests = Collection(new CreateObject("accounts"));
+            await requests.Execute("token");
+            Assert.Equal("Batch request failed with status code: 401", requests.BatchResults[0].Fault.Message);
+        }
+    }
+
+    [Fact]
     public async Task Execute_RejectsEmptyCollectionAndMissingTarget()
     {
         Constants.OrganizationUrl = "http://localhost/";
@@ -118,6 +138,24 @@ public class WebApiHelpersTests
     }
 
     [Fact]
+    public async Task ExecuteMerge_CancelledRunStillCompletes()
+    {
+        var merge = new MergeRequests();
+        using (var server = new LocalServer((req, b) => { merge.CancelProcess(); return (204, ""); }))
+        {
+            Api(server);
+            merge.Requests.Add(new MergeRequest(MergeEntityType.account) { TargetId = Guid.NewGuid(), SubordinateIds = new List<Guid> { Guid.NewGuid() } });
+            merge.Requests.Add(new MergeRequest(MergeEntityType.account) { TargetId = Guid.NewGuid(), SubordinateIds = new List<Guid> { Guid.NewGuid() } });
+            MergeProcessCompletedEventArgs done = null;
+            merge.OnProcessComplete += (s, e) => done = e;
+
+            await merge.ExecuteMerge("token");
+
+            Assert.Equal(0, done.NumberOfMergeFailed);
+        }
+    }
+
+    [Fact]
     public void AddEntityReference_QuotesOnlyTextAlternateKeys()
     {
         Constants.OrganizationUrl = "http://localhost/";
@@ -130,5 +168,11 @@ public class WebApiHelpersTests
         Assert.Equal("http://localhost/api/data/v9.0/accounts(accountnumber='A-1')", (string)json["parentcustomerid@odata.bind"]);
         Assert.Equal("http://localhost/api/data/v9.0/systemusers(employeeid=42)", (string)json["ownerid@odata.bind"]);
         Assert.Throws<ArgumentException>(() => update.AddEntityReference("x", "accounts", "flag", true, XrmDataType.Boolean));
+
+        update.AddEntityReference("primarycontactid", new LookupReference("emailaddress1", "ann@example.com", XrmDataType.Text, "contacts"));
+        update.AddCustomerReference("customerid", new CustomerReference("accountnumber", "A-1", XrmDataType.Text, "accounts", CustomerType.account));
+        json = JObject.Parse(update.SerializeToJson());
+        Assert.Equal("http://localhost/api/data/v9.0/contacts(emailaddress1='ann@example.com')", (string)json["primarycontactid@odata.bind"]);
+        Assert.Equal("http://localhost/api/data/v9.0/accounts(accountnumber='A-1')", (string)json["customerid_account@odata.bind"]);
     }
 }
