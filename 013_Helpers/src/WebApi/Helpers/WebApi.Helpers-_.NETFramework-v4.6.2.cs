@@ -295,7 +295,7 @@ namespace WebApi.Helpers
 
             // IsCompleted is set whether the loop finished every group or stopped on cancellation.
             IsCompleted = true;
-            if (OnProcessComplete != null && OnProcessComplete != null)
+            if (OnProcessComplete != null)
             {
                 this.OnProcessComplete(this, eventArgs);
             }
