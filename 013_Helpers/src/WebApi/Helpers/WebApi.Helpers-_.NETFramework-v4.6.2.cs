@@ -225,9 +225,7 @@ namespace WebApi.Helpers
 
                     var response = await client.SendAsync(outgoingRequest);
 
-                    var body = await response.Content.ReadAsStringAsync();
-
-                    var responseBody = body;
+                    var responseBody = await response.Content.ReadAsStringAsync();
 
                     response.Dispose();
                     outgoingRequest.Dispose();
