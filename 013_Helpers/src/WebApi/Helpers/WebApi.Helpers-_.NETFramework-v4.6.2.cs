@@ -194,8 +194,6 @@ namespace WebApi.Helpers
                 request.mergeArgs.OperationIndex = i;
                 request.mergeArgs.Responses = new List<MergeResponse>();
 
-                Dictionary<string, object> jSerializedRequest = new Dictionary<string, object>();
-
                 foreach (var subordinateId in request.SubordinateIds)
                 {
                     // SerializeToJson reads the single SubordinateId, so it has to be set to the
