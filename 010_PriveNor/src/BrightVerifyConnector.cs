@@ -196,8 +196,8 @@ namespace PriveNor
                 catch (Exception ex)
                 {
                     bvrs = string.Empty;
-                    if (ex is WebException && ((WebException)ex).Response != null)
-                        ((WebException)ex).Response.Close();
+                    if (ex is WebException webException && webException.Response != null)
+                        webException.Response.Close();
                     // A short pause before the next attempt; it also follows the last failed one.
                     System.Threading.Thread.Sleep(100);
                 }
