@@ -78,7 +78,7 @@ namespace PriveNor
 
             // Sized to the pending count; when nothing is pending this is an empty array and the
             // block below is skipped.
-            BrightVerifyConnector[] BVC_List = new BrightVerifyConnector[sendList.Count - 1 + 1];
+            BrightVerifyConnector[] BVC_List = new BrightVerifyConnector[sendList.Count];
 
             DateTime currentTime = DateTime.Now;
 
@@ -131,7 +131,7 @@ namespace PriveNor
 
             if (emailHt.Count > 0)
             {
-                retArray = new string[emailHt.Count - 1 + 1];
+                retArray = new string[emailHt.Count];
                 foreach (string s in emailHt.Keys)
                 {
                     retArray[i] = s;
