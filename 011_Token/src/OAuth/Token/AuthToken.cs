@@ -541,14 +541,14 @@ namespace OAuth.Token
         {
             // Posts to the v1 token endpoint for the tenant in DomainName, which takes "resource"
             // rather than scopes.
-            var postData = "https://login.microsoftonline.com/" + DomainName + "/oauth2/token";
+            var tokenUrl = "https://login.microsoftonline.com/" + DomainName + "/oauth2/token";
             var secret = WebUtility.UrlEncode(ClientSecret);
             // UserName, Password and secret are URL-encoded because they may hold & or =; ClientId
             // and Resource are sent as given.
             var content = "client_id=" + ClientId + "&username=" + WebUtility.UrlEncode(UserName) + "&password=" + WebUtility.UrlEncode(Password) + "&resource=" + Resource + "&grant_type=password&client_secret=" + secret;
 
             var client = new HttpClient();
-            var request2 = new HttpRequestMessage(HttpMethod.Post, postData);
+            var request2 = new HttpRequestMessage(HttpMethod.Post, tokenUrl);
 
             request2.Content = new StringContent(content, Encoding.UTF8);
 
