@@ -548,18 +548,18 @@ namespace OAuth.Token
             var content = "client_id=" + ClientId + "&username=" + WebUtility.UrlEncode(UserName) + "&password=" + WebUtility.UrlEncode(Password) + "&resource=" + Resource + "&grant_type=password&client_secret=" + secret;
 
             var client = new HttpClient();
-            var request2 = new HttpRequestMessage(HttpMethod.Post, tokenUrl);
+            var request = new HttpRequestMessage(HttpMethod.Post, tokenUrl);
 
-            request2.Content = new StringContent(content, Encoding.UTF8);
+            request.Content = new StringContent(content, Encoding.UTF8);
 
             // StringContent adds a text/plain Content-Type by default, so it is removed before
             // setting the form type the endpoint expects.
-            request2.Content.Headers.Remove("Content-Type");
-            request2.Content.Headers.TryAddWithoutValidation("Content-Type", "application/x-www-form-urlencoded");
+            request.Content.Headers.Remove("Content-Type");
+            request.Content.Headers.TryAddWithoutValidation("Content-Type", "application/x-www-form-urlencoded");
             // Sets TLS 1.2 for the whole process, not only for this request; .NET 4.6.2 may
             // otherwise offer older protocols.
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-            var response = await client.SendAsync(request2);
+            var response = await client.SendAsync(request);
             var responseString = await response.Content.ReadAsStringAsync();
             return responseString;
         }
