@@ -256,14 +256,14 @@ namespace OAuth.Token
         {
             if (confidentialClientApp == null || confidentialClientKey != ClientId + "|" + ClientSecret + "|" + DomainName)
             {
-                var builder = new ConfidentialClientApplicationOptions
+                var options = new ConfidentialClientApplicationOptions
                 {
                     ClientId = ClientId,
                     ClientSecret = ClientSecret, 
                     RedirectUri = RedirectUri, 
                     TenantId = DomainName
                 };
-                confidentialClientApp = ConfidentialClientApplicationBuilder.CreateWithApplicationOptions(builder).Build();
+                confidentialClientApp = ConfidentialClientApplicationBuilder.CreateWithApplicationOptions(options).Build();
                 confidentialClientKey = ClientId + "|" + ClientSecret + "|" + DomainName;
             }
             var scopes = new string[] { Resource + "/.default" };
@@ -352,13 +352,13 @@ namespace OAuth.Token
                 {
                     if (publicClientApp == null || publicClientKey != ClientId + "|" + DomainName)
                     {
-                        var builder = new PublicClientApplicationOptions
+                        var options = new PublicClientApplicationOptions
                         {
                             ClientId = ClientId,
                             RedirectUri = RedirectUri,
                             TenantId = DomainName
                         };
-                        publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(builder).Build();
+                        publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(options).Build();
                         publicClientKey = ClientId + "|" + DomainName;
                     }
 
@@ -446,13 +446,13 @@ namespace OAuth.Token
                 {
                     if (publicClientApp == null || publicClientKey != ClientId + "|" + DomainName)
                     {
-                        var builder = new PublicClientApplicationOptions
+                        var options = new PublicClientApplicationOptions
                         {
                             ClientId = ClientId,
                             RedirectUri = RedirectUri,
                             TenantId = DomainName
                         };
-                        publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(builder).Build();
+                        publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(options).Build();
                         publicClientKey = ClientId + "|" + DomainName;
                     }
                     AuthenticationResult result = null;
