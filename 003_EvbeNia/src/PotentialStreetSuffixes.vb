@@ -70,7 +70,7 @@ Public Class PotentialStreetSuffixes
             ' result. Any other exception is swallowed the same way.
             Try
                 ' Key is lowercased again inside Item; doing it twice gives the same key.
-                Return CType(Item(Key.ToLower).Suffix, String)
+                Return Item(Key.ToLower).Suffix
             Catch ex As Exception
                 Return Nothing
                 'only suffix will be null if SuffixKey is not in the dictionary
