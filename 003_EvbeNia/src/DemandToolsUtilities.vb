@@ -82,8 +82,6 @@ Public Class FixNumberRepresentation
                 Else
                     If fixNumRegEx.IsMatch(strElements(intCounter)) Then
                         ReDim Preserve tmpArray(0 To arrayPos)
-                        tmpArray(arrayPos) = strElements(intCounter)
-
                         'numeric value e.g. "1st", "3rd", etc..
                         tmpArray(arrayPos) = fixNumRegEx.Replace(strElements(intCounter), "")
                         arrayPos += 1
