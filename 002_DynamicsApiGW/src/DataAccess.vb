@@ -296,7 +296,6 @@ Public Class DataAccess
     End Function
     Public Function GenerateDynamicsAllAttributesRetrieveXml(ByVal fetchEntityName As String, ByVal idList() As String) As FetchType
         Dim xmlDoc As New FetchType
-        Dim selectContainer As New SelectObjectContainer
 
         xmlDoc.AddLogicalMappingTrue()
         xmlDoc.AddGetRecordCountTrue()
