@@ -756,12 +756,12 @@ Public Class DataAccess
     Public Function GetDecodedPagingCookie(ByVal returnJson As JObject) As String
         Try
 
-            Dim pageingCookie As Object = returnJson("@Microsoft.Dynamics.CRM.fetchxmlpagingcookie")
+            Dim pagingCookie As Object = returnJson("@Microsoft.Dynamics.CRM.fetchxmlpagingcookie")
 
-            If String.IsNullOrEmpty(pageingCookie) Then Return String.Empty
+            If String.IsNullOrEmpty(pagingCookie) Then Return String.Empty
 
             Dim xmlDoc As New Xml.XmlDocument()
-            xmlDoc.LoadXml(pageingCookie.Value)
+            xmlDoc.LoadXml(pagingCookie.Value)
             ' A missing pagingcookie attribute throws here and ends in the Catch, which returns
             ' empty, so the load stops with isError set.
             Dim pagingXml As String = xmlDoc.FirstChild.Attributes.GetNamedItem("pagingcookie").Value
