@@ -51,10 +51,10 @@ Public Class AlvoRix_keymatch
 
     Public Function GenerateMapValueExtended() As AlvoRix_keymatch
         Try
-            Dim m_OutputValue As String = Utility_Functions.DbVarAsString(par_InputValue).Trim()
+            Dim outputValue As String = Utility_Functions.DbVarAsString(par_InputValue).Trim()
 
             ' if blank, return a blank so we can skip creating a UK
-            If m_OutputValue.Length = 0 Then
+            If outputValue.Length = 0 Then
                 ' With par_MatchBlank set, blank input gives an empty key even when
                 ' par_BlankReturn is not empty.
                 If par_MatchBlank Then
@@ -68,88 +68,88 @@ Public Class AlvoRix_keymatch
 
             ' Run AlphaClean Function
             If par_AlphaClean Then
-                m_OutputValue = f_AlphaClean(m_OutputValue)
+                outputValue = f_AlphaClean(outputValue)
             End If
 
             ' perform matching selected in dialog.
             Select Case par_MatchType.ToLower ' case of m_matchtype doesn't match case of options. Make proper case.
                 Case "exact"
-                    m_OutputValue = m_OutputValue.ToLower()
+                    outputValue = outputValue.ToLower()
                 Case "firstname"
-                    m_OutputValue = f_FirstNameMatch(m_OutputValue).ToLower()
+                    outputValue = f_FirstNameMatch(outputValue).ToLower()
                 Case "cleaned account name"
-                    m_OutputValue = f_CleanNameMatch(m_OutputValue).ToLower()
+                    outputValue = f_CleanNameMatch(outputValue).ToLower()
                 Case "relaxed address match" 'Added 2.12.3.0, 8/3/2010
-                    m_OutputValue = f_RelaxedAddressMatch(m_OutputValue).ToLower()
+                    outputValue = f_RelaxedAddressMatch(outputValue).ToLower()
                 Case "address match", "street address match"
-                    m_OutputValue = f_AddressMatch(m_OutputValue).ToLower()
+                    outputValue = f_AddressMatch(outputValue).ToLower()
                 Case "salesforce.com id match"
                     ' This result is not lowercased here, but the final ToLower still runs; IDs
                     ' that differ only in case keep distinct keys because their suffixes differ.
-                    m_OutputValue = f_SalesforceID(m_OutputValue)
+                    outputValue = f_SalesforceID(outputValue)
                 Case "zip 5 and 9"
-                    m_OutputValue = f_Zip5and9(m_OutputValue)
+                    outputValue = f_Zip5and9(outputValue)
                 Case "country match"
-                    m_OutputValue = f_Countrymatch(m_OutputValue)
+                    outputValue = f_Countrymatch(outputValue)
                 Case "state match"
-                    m_OutputValue = f_Statematch(m_OutputValue)
+                    outputValue = f_Statematch(outputValue)
                 Case "domain"
-                    m_OutputValue = f_DomainValue(m_OutputValue)
+                    outputValue = f_DomainValue(outputValue)
                 Case "relaxed domain" 'Added 2.12.16.0, 8/15/2013
-                    m_OutputValue = f_relaxedDomainMatch(m_OutputValue)
+                    outputValue = f_relaxedDomainMatch(outputValue)
                 Case "numeric"
-                    m_OutputValue = f_NumericMatch(m_OutputValue)
+                    outputValue = f_NumericMatch(outputValue)
                 Case "relaxed na phone match"
-                    m_OutputValue = f_RelaxedNAPhoneMatch(m_OutputValue)
+                    outputValue = f_RelaxedNAPhoneMatch(outputValue)
                 Case "acronym"
-                    m_OutputValue = f_Acronym(m_OutputValue, par_Transpose, False).ToLower()
+                    outputValue = f_Acronym(outputValue, par_Transpose, False).ToLower()
                 Case "acronym (cleaned name)"
-                    m_OutputValue = f_Acronym(m_OutputValue, par_Transpose, True)
+                    outputValue = f_Acronym(outputValue, par_Transpose, True)
                 Case "date"
-                    m_OutputValue = f_DateMatch(m_OutputValue)
+                    outputValue = f_DateMatch(outputValue)
                 Case Else
                     ' The letters and words checks share par_FirstLetters as the count; zero or
                     ' less leaves the value unchanged.
                     If par_MatchType.ToLower.StartsWith("first ") And par_MatchType.ToLower.EndsWith(" letters") Then
                         If par_FirstLetters > 0 Then
-                            m_OutputValue = f_FirstXXLetters(m_OutputValue, par_FirstLetters)
+                            outputValue = f_FirstXXLetters(outputValue, par_FirstLetters)
                         End If
                     End If
                     If par_MatchType.ToLower.StartsWith("first ") And par_MatchType.ToLower.EndsWith(" words") Then
                         If par_FirstLetters > 0 Then
-                            m_OutputValue = f_FirstXXWords(m_OutputValue, par_FirstLetters)
+                            outputValue = f_FirstXXWords(outputValue, par_FirstLetters)
                         End If
                     End If
                     ' "regular expression y/n" must be tested before the plain prefix, since it
                     ' also starts with "regular expression".
                     If par_MatchType.ToLower.StartsWith("regular expression y/n") Then
-                        m_OutputValue = f_RegularExpressionYesNo(m_OutputValue, par_RegExText)
+                        outputValue = f_RegularExpressionYesNo(outputValue, par_RegExText)
                     ElseIf par_MatchType.ToLower.StartsWith("regular expression") Then
-                        m_OutputValue = f_RegularExpression(m_OutputValue, par_RegExText)
+                        outputValue = f_RegularExpression(outputValue, par_RegExText)
                     End If
             End Select
-            m_OutputValue = m_OutputValue.Trim()
+            outputValue = outputValue.Trim()
 
             ' Run Transpose Function
             If par_Transpose Then
                 ' Transpose runs before the blank check below, so an empty key here becomes "_"
                 ' (see f_Transpose) and is not replaced by par_BlankReturn.
-                m_OutputValue = f_Transpose(m_OutputValue)
+                outputValue = f_Transpose(outputValue)
             End If
 
             ' Run Fuzzy Function
             If par_Fuzzy Then
-                m_OutputValue = f_Fuzzy(m_OutputValue)
+                outputValue = f_Fuzzy(outputValue)
             End If
             ' Only a result that is empty after every step takes par_BlankReturn, which is then
             ' lowercased with the rest.
-            If m_OutputValue.Length = 0 Then
-                m_OutputValue = par_BlankReturn
+            If outputValue.Length = 0 Then
+                outputValue = par_BlankReturn
             End If
 
             ' The catch path skips this ToLower, so a failed conversion, such as an unparseable
             ' date, keeps the input's case.
-            par_ResultValue = m_OutputValue.ToLower()
+            par_ResultValue = outputValue.ToLower()
         Catch ex As Exception
             ' When in doubt, return the original value
             par_ResultValue = Utility_Functions.DbVarAsString(par_InputValue).Trim()
@@ -164,8 +164,8 @@ Public Class AlvoRix_keymatch
     Public Sub New(inReplaceListDir As String)
         ' The XML must be embedded under exactly this resource name. If it is missing,
         ' GetManifestResourceStream returns Nothing and ReadXml fails, so construction fails.
-        Dim M_dataFile As Stream = Assembly.GetExecutingAssembly().GetManifestResourceStream("FentaLio.DedupeMatchTypes.xml")
-        m_DedupeMatchTypesDataSet.ReadXml(M_dataFile)
+        Dim dataFile As Stream = Assembly.GetExecutingAssembly().GetManifestResourceStream("FentaLio.DedupeMatchTypes.xml")
+        m_DedupeMatchTypesDataSet.ReadXml(dataFile)
 
         m_GlobalNameReplaceList = New NameReplaceList(inReplaceListDir, False)
         m_GlobalReplaceList = New CleanCompanyName(inReplaceListDir)
@@ -831,83 +831,83 @@ Public Class AlvoRix_keymatch
     Public ReadOnly Property getMapValueExtended(ByVal InObj As Object, ByVal MatchType As String, Optional ByVal Transpose As Boolean = False, Optional ByVal Fuzzy As Boolean = False, Optional ByVal AlphaClean As Boolean = False, Optional ByVal FirstLetters As Integer = -1, Optional ByVal BlankReturn As String = "", Optional ByVal RegExText As String = "") As String
         Get
             Try
-                Dim m_OutputValue As String = Utility_Functions.DbVarAsString(InObj).Trim()
+                Dim outputValue As String = Utility_Functions.DbVarAsString(InObj).Trim()
 
                 ' if blank, return a blank so we can skip creating a UK
-                If m_OutputValue.Length = 0 Then Return ""
+                If outputValue.Length = 0 Then Return ""
 
                 ' Run AlphaClean Function
                 If AlphaClean Then
-                    m_OutputValue = f_AlphaClean(m_OutputValue)
+                    outputValue = f_AlphaClean(outputValue)
                 End If
 
                 ' perform matching selected in dialog.
                 Select Case MatchType.ToLower
                     Case "exact"
-                        m_OutputValue = m_OutputValue.ToLower()
+                        outputValue = outputValue.ToLower()
                     Case "firstname"
-                        m_OutputValue = f_FirstNameMatch(m_OutputValue).ToLower()
+                        outputValue = f_FirstNameMatch(outputValue).ToLower()
                     Case "cleaned account name"
-                        m_OutputValue = f_CleanNameMatch(m_OutputValue).ToLower()
+                        outputValue = f_CleanNameMatch(outputValue).ToLower()
                     Case "relaxed address match"
-                        m_OutputValue = f_RelaxedAddressMatch(m_OutputValue).ToLower()
+                        outputValue = f_RelaxedAddressMatch(outputValue).ToLower()
                     Case "address match", "street address match"
-                        m_OutputValue = f_AddressMatch(m_OutputValue).ToLower()
+                        outputValue = f_AddressMatch(outputValue).ToLower()
                     Case "salesforce.com id match"
-                        m_OutputValue = f_SalesforceID(m_OutputValue)
+                        outputValue = f_SalesforceID(outputValue)
                     Case "zip 5 and 9"
-                        m_OutputValue = f_Zip5and9(m_OutputValue)
+                        outputValue = f_Zip5and9(outputValue)
                     Case "country match"
-                        m_OutputValue = f_Countrymatch(m_OutputValue)
+                        outputValue = f_Countrymatch(outputValue)
                     Case "state match"
-                        m_OutputValue = f_Statematch(m_OutputValue)
+                        outputValue = f_Statematch(outputValue)
                     Case "domain"
-                        m_OutputValue = f_DomainValue(m_OutputValue)
+                        outputValue = f_DomainValue(outputValue)
                     Case "relaxed domain"
-                        m_OutputValue = f_relaxedDomainMatch(m_OutputValue)
+                        outputValue = f_relaxedDomainMatch(outputValue)
                     Case "numeric"
-                        m_OutputValue = f_NumericMatch(m_OutputValue)
+                        outputValue = f_NumericMatch(outputValue)
                     Case "relaxed na phone match"
-                        m_OutputValue = f_RelaxedNAPhoneMatch(m_OutputValue)
+                        outputValue = f_RelaxedNAPhoneMatch(outputValue)
                     Case "acronym"
-                        m_OutputValue = f_Acronym(m_OutputValue, CStr(Transpose), False).ToLower()
+                        outputValue = f_Acronym(outputValue, CStr(Transpose), False).ToLower()
                     Case "acronym (cleaned name)"
-                        m_OutputValue = f_Acronym(m_OutputValue, CStr(Transpose), True)
+                        outputValue = f_Acronym(outputValue, CStr(Transpose), True)
                     Case "date"
-                        m_OutputValue = f_DateMatch(m_OutputValue)
+                        outputValue = f_DateMatch(outputValue)
                     Case Else
                         If MatchType.ToLower.StartsWith("first ") And MatchType.ToLower.EndsWith(" letters") Then
                             If FirstLetters > 0 Then
-                                m_OutputValue = f_FirstXXLetters(m_OutputValue, FirstLetters)
+                                outputValue = f_FirstXXLetters(outputValue, FirstLetters)
                             End If
                         End If
                         If MatchType.ToLower.StartsWith("first ") And MatchType.ToLower.EndsWith(" words") Then
                             If FirstLetters > 0 Then
-                                m_OutputValue = f_FirstXXWords(m_OutputValue, FirstLetters)
+                                outputValue = f_FirstXXWords(outputValue, FirstLetters)
                             End If
                         End If
                         If MatchType.ToLower.StartsWith("regular expression y/n") Then
-                            m_OutputValue = f_RegularExpressionYesNo(m_OutputValue, RegExText)
+                            outputValue = f_RegularExpressionYesNo(outputValue, RegExText)
                         ElseIf MatchType.ToLower.StartsWith("regular expression") Then
-                            m_OutputValue = f_RegularExpression(m_OutputValue, RegExText)
+                            outputValue = f_RegularExpression(outputValue, RegExText)
                         End If
                 End Select
-                m_OutputValue = m_OutputValue.Trim()
+                outputValue = outputValue.Trim()
 
                 ' Run Transpose Function
                 If Transpose Then
-                    m_OutputValue = f_Transpose(m_OutputValue)
+                    outputValue = f_Transpose(outputValue)
                 End If
 
                 ' Run Fuzzy Function
                 If Fuzzy Then
-                    m_OutputValue = f_Fuzzy(m_OutputValue)
+                    outputValue = f_Fuzzy(outputValue)
                 End If
-                If m_OutputValue.Length = 0 Then
-                    m_OutputValue = BlankReturn
+                If outputValue.Length = 0 Then
+                    outputValue = BlankReturn
                 End If
 
-                Return m_OutputValue.ToLower()
+                Return outputValue.ToLower()
             Catch ex As Exception
                 ' When in doubt, return the original value
                 Return Utility_Functions.DbVarAsString(InObj).Trim()
