@@ -82,7 +82,7 @@ Imports System.Data.OleDb
     Sub Load(ByVal FileName As String, Optional ByVal TableName As String = "ReplaceVal", Optional ByVal ReplaceDir As String = "")
 
         Dim ds As New DataSet()
-        Dim portal As NickName
+        Dim nameEntry As NickName
         'Collect the data
         If ReplaceDir.Length > 0 Then
             ' This only changes the directory for later reloads; this read still uses FileName.
@@ -95,16 +95,16 @@ Imports System.Data.OleDb
             If m_CaseSensitive Then
                 For Each Dr As DataRow In ds.Tables(TableName).Rows
                     ' Add to dictionary
-                    portal = New NickName(Utility_Functions.DbvarAsString(Dr("Original")).Trim, Utility_Functions.DbvarAsString(Dr("Update")).Trim)
+                    nameEntry = New NickName(Utility_Functions.DbvarAsString(Dr("Original")).Trim, Utility_Functions.DbvarAsString(Dr("Update")).Trim)
                     ' A duplicate Original makes Add throw; the message box shows it and later
                     ' rows are not loaded.
-                    Add(portal.Original, portal)
+                    Add(nameEntry.Original, nameEntry)
                 Next
             Else
                 For Each Dr As DataRow In ds.Tables(TableName).Rows
                     ' Add to dictionary
-                    portal = New NickName(Utility_Functions.DbvarAsString(Dr("Original")).Trim.ToLower, Utility_Functions.DbvarAsString(Dr("Update")).Trim.ToLower)
-                    Add(portal.Original, portal)
+                    nameEntry = New NickName(Utility_Functions.DbvarAsString(Dr("Original")).Trim.ToLower, Utility_Functions.DbvarAsString(Dr("Update")).Trim.ToLower)
+                    Add(nameEntry.Original, nameEntry)
                 Next
 
             End If
