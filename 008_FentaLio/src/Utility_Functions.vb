@@ -69,7 +69,6 @@ Module Utility_Functions
         Array.Sort(cdataSections)
         Try
             xmlValidatingReader = New System.Xml.XmlValidatingReader(ds.GetXml(), System.Xml.XmlNodeType.Document, Nothing)
-            Dim memStream As New System.IO.StringWriter
             xmlTextWriter = New System.Xml.XmlTextWriter(OutFile, Nothing)
             xmlTextWriter.Formatting = System.Xml.Formatting.Indented
             xmlValidatingReader.ValidationType = Xml.ValidationType.None
