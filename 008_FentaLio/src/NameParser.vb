@@ -232,12 +232,12 @@ Public Class NameParser
         'Create a new reference to the assembly this object lives in
         Dim thisAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
         Dim loadStream As System.IO.Stream
-        Dim paraseDataSet As New DataSet
+        Dim parseDataSet As New DataSet
         ' Must equal the root namespace plus the embedded file name. If no resource matches, the
         ' stream is Nothing and the tables cannot be loaded.
         loadStream = thisAssembly.GetManifestResourceStream("FentaLio.NameParserData.xml")
-        paraseDataSet.ReadXml(loadStream)
-        loadData(paraseDataSet)
+        parseDataSet.ReadXml(loadStream)
+        loadData(parseDataSet)
     End Sub
 
     ''' <summary>
