@@ -70,7 +70,6 @@ Public Class GetSystemDSN
         Dim whatDSN As DsnDataObj
         Dim kp As RegistryKey
         Dim ValueName As String
-        Dim cleanDSNname As String
         ' The characters in this class are removed from both the DSN names and the driver names,
         ' so the names shown can differ from the registry names.
         Dim sReg As New System.Text.RegularExpressions.Regex("[\x00\x21\x22\x28\x29\x2A\x2C\x3B\x3D\x3F\x40\x5B\x5D\x7B\x7D]")
@@ -89,8 +88,7 @@ Public Class GetSystemDSN
                             valueList = kp.GetValueNames
                             For Each ValueName In valueList
                                 whatDSN = New DsnDataObj
-                                cleanDSNname = sReg.Replace(ValueName, "") 'replace non-use system character by "" for safely VQL usage
-                                whatDSN.DSNName = cleanDSNname
+                                whatDSN.DSNName = sReg.Replace(ValueName, "") 'replace non-use system character by "" for safely VQL usage
                                 whatDSN.DriverName = sReg.Replace(CStr(My.Computer.Registry.GetValue(kp.Name, ValueName, Nothing)), "")
                                 ' The array grows by one per registry value, so it stays Nothing
                                 ' when the key has no values.
