@@ -243,10 +243,10 @@ Public Class DataFileLoader2008
     ''' Loads rows once even in no-load mode, then restores the flag.
     ''' </summary>
     Public Sub ForceLoadData()
-        Dim loadSwitche As Boolean = m_DontLoadData
+        Dim savedDontLoadData As Boolean = m_DontLoadData
         DontLoadData = False
         UseWorkSheet()
-        m_DontLoadData = loadSwitche
+        m_DontLoadData = savedDontLoadData
     End Sub
 
 
