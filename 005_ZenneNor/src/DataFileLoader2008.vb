@@ -284,7 +284,7 @@ Public Class DataFileLoader2008
     ''' as blank. For example, 10 rows whose last 2 are empty leave 8.
     ''' </summary>
     Public Sub CleanEmptyRows()
-        Dim blanc As Boolean = True
+        Dim isBlank As Boolean = True
         Dim tval As Object
         Dim tcol As DataColumn
         Dim rowCtr As Integer
@@ -294,11 +294,11 @@ Public Class DataFileLoader2008
                 tval = DataImportDataSet.Tables(DataImportTable).Rows(rowCtr).Item(tcol.ColumnName)
                 If Not (IsDBNull(tval)) Then
                     If tval.ToString.Trim.Length > 0 Then
-                        blanc = False
+                        isBlank = False
                     End If
                 End If
             Next
-            If blanc Then
+            If isBlank Then
                 DataImportDataSet.Tables(DataImportTable).Rows(rowCtr).Delete()
             Else
                 Exit For
