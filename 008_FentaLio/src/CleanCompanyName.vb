@@ -76,8 +76,8 @@ Public Class CleanCompanyName
         Dim BF As New BinaryFormatter
         BF.Serialize(stmData, Me)
         stmData.Position = 0
-        Dim mySettings As CleanCompanyName = BF.Deserialize(stmData)
-        Return mySettings
+        Dim copy As CleanCompanyName = BF.Deserialize(stmData)
+        Return copy
     End Function
     Private Function l_CleanName(ByVal baseVal As String, Optional ByVal justStartEnd As Boolean = False) As String
         If justStartEnd Then
