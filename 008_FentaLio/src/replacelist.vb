@@ -380,7 +380,7 @@ Public Class replacelist
         Dim datTable As DataTable = Nothing
         Dim X As Integer
         Dim holder As Object
-        Dim junk As String = ""
+        Dim rowText As String = ""
         Dim datRow As DataRow
 
         ' After this, every row is Unchanged, so Delete only marks a row and nothing is removed
@@ -392,14 +392,14 @@ Public Class replacelist
             ' get removed.
             For X = datTable.Rows.Count - 1 To 0 Step -1
 
-                junk = ""
+                rowText = ""
                 datRow = datTable.Rows.Item(X)
                 ' DBNull.ToString gives "", so null cells count as blank. A row is dropped only
                 ' when all its cells join to an empty string. A row holding only spaces is kept.
                 For Each holder In datRow.ItemArray
-                    junk = junk & holder.ToString
+                    rowText = rowText & holder.ToString
                 Next
-                If junk.Length = 0 Then
+                If rowText.Length = 0 Then
                     datRow.Delete()
                 End If
 
