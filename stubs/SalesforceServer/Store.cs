@@ -357,7 +357,7 @@ public sealed class Store
 
     void CheckUnique(Rec r)
     {
-        foreach (var f in r.Obj.Fields.Where(f => f.Unique || f.ExternalId && f.Unique))
+        foreach (var f in r.Obj.Fields.Where(f => f.Unique))
         {
             var v = r.Str(f.Name);
             if (string.IsNullOrEmpty(v)) continue;
