@@ -91,7 +91,7 @@ public sealed class PartnerApi
         catch (XmlException ex) { return (500, Fault(new SfError("UNKNOWN_EXCEPTION", "Invalid XML: " + ex.Message))); }
         catch (SfError ex) { return (500, Fault(ex)); }
 
-        string H(string header1, string field) => header?.Elements().FirstOrDefault(e => e.Name.LocalName == header1)
+        string H(string headerName, string field) => header?.Elements().FirstOrDefault(e => e.Name.LocalName == headerName)
             ?.Elements().FirstOrDefault(e => e.Name.LocalName == field)?.Value;
         try
         {
