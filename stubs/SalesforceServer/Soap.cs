@@ -655,9 +655,8 @@ public sealed class PartnerApi
             string accountId = null, contactId = null, oppId = null; SfError err = null;
             try
             {
-                var converted = Converter.Convert(st, c.User, leadId, A("accountId"), A("contactId"), A("convertedStatus"),
+                (accountId, contactId, oppId) = Converter.Convert(st, c.User, leadId, A("accountId"), A("contactId"), A("convertedStatus"),
                     A("doNotCreateOpportunity") == "true", A("opportunityName"), A("overwriteLeadSource") == "true", A("ownerId"));
-                (accountId, contactId, oppId) = converted;
             }
             catch (SfError ex) { err = ex; }
             var w = c.W;
