@@ -387,27 +387,26 @@ public sealed class MetadataApi
                     problem = $"Cannot find folder:{fp[0]}";
                 comps.Add((path, fullName, type, problem));
                 if (problem != null) continue;
-                var capturedRoot = root; var capturedType = type; var capturedFull = fullName; var capturedKind = kind;
                 changes.Add((folder, () =>
                 {
-                    var r = Find(capturedType, capturedFull);
+                    var r = Find(type, fullName);
                     if (r == null)
                     {
-                        var objName = capturedType.EndsWith("Folder") ? "Folder" : capturedKind.Type;
+                        var objName = type.EndsWith("Folder") ? "Folder" : kind.Type;
                         var o = st.Obj(objName);
                         r = st.NewRecord(o, userId);
-                        var parts = capturedFull.Split('/');
+                        var parts = fullName.Split('/');
                         r["DeveloperName"] = parts[^1];
-                        if (objName == "Folder") r["Type"] = capturedKind.Type;
+                        if (objName == "Folder") r["Type"] = kind.Type;
                         else
                         {
-                            var f = parts[0] == "unfiled$public" ? null : Folders(capturedKind.Type).FirstOrDefault(x => x.Str("DeveloperName") == parts[0]);
+                            var f = parts[0] == "unfiled$public" ? null : Folders(kind.Type).FirstOrDefault(x => x.Str("DeveloperName") == parts[0]);
                             r[objName == "Dashboard" ? "FolderId" : "OwnerId"] = f?.Id ?? st.Org.Id;
                             r["FolderName"] = f?.Str("Name") ?? "Unfiled Public Reports";
                         }
                     }
-                    Absorb(r, capturedType, capturedRoot.Elements(), userId);
-                    touched.Add((r, capturedType));
+                    Absorb(r, type, root.Elements(), userId);
+                    touched.Add((r, type));
                 }));
             }
         }
