@@ -290,10 +290,10 @@ public sealed class MetadataApi
                 pkg.Add(t);
             }
             pkg.Add(new XElement(MN + "version", "43.0"));
-            void Put(string path, XElement root)
+            void Put(string path, XElement element)
             {
                 using var s = new StreamWriter(zip.CreateEntry(path).Open(), new UTF8Encoding(false));
-                s.Write("<?xml version=\"1.0\" encoding=\"UTF-8\"?>\n" + root);
+                s.Write("<?xml version=\"1.0\" encoding=\"UTF-8\"?>\n" + element);
             }
             Put(root + "package.xml", pkg);
             foreach (var (r, type) in items)
