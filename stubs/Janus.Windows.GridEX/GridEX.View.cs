@@ -419,7 +419,7 @@ namespace Janus.Windows.GridEX
         {
             var r = RowAt(e.RowIndex);
             var col = r == null ? null : ColumnAtSlot(r.Table, e.ColumnIndex);
-            e.Value = r == null || col == null || r._type == RowType.GroupHeader ? (object)(r == null ? null : r.GroupCaption) : r.Cells[col].Text;
+            e.Value = r == null || col == null || r._type == RowType.GroupHeader ? (r == null ? null : r.GroupCaption) : r.Cells[col].Text;
             base.OnCellValueNeeded(e);
         }
 
