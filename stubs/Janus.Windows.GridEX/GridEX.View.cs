@@ -63,9 +63,8 @@ namespace Janus.Windows.GridEX
             foreach (var g in _ranges)
                 for (int p = Math.Max(0, g.r1); p <= g.r2 && p < _display.Count; p++) rows[p] = _display[p];
             var items = new List<GridEXSelectedItem>(rows.Count);
-            foreach (var r in rows.Values)
+            foreach (var row in rows.Values)
             {
-                var row = r;
                 items.Add(new GridEXSelectedItem(row, () =>
                 {
                     var cells = new List<GridEXCell>();
