@@ -158,10 +158,10 @@ namespace Janus.Windows.GridEX
         }
         public IEnumerator<GridEXCell> GetEnumerator()
         {
-            if (_row != null) foreach (var col in _row.Table.Columns) Make0(col);
+            if (_row != null) foreach (var col in _row.Table.Columns) EnsureCell(col);
             return _cells.GetEnumerator();
         }
-        private void Make0(GridEXColumn col) { if (!_cells.Exists(c => c.Column == col)) Make(col); }
+        private void EnsureCell(GridEXColumn col) { if (!_cells.Exists(c => c.Column == col)) Make(col); }
         IEnumerator IEnumerable.GetEnumerator() => GetEnumerator();
     }
 
