@@ -92,9 +92,8 @@ namespace Janus.Windows.UI.CommandBars
         protected override void OnOpening(CancelEventArgs e)
         {
             Items.Clear();
-            foreach (var c in Commands)
+            foreach (var cmd in Commands)
             {
-                var cmd = c;
                 Items.Add(new ToolStripMenuItem(cmd.Text.Length > 0 ? cmd.Text : cmd.Key, null, (s, a) => OnCommandClick(new CommandEventArgs(cmd))));
             }
             base.OnOpening(e);
