@@ -489,7 +489,7 @@ namespace VistaDB.DDA
 
         public IVistaDBValue Get(string columnName)
         {
-            return (IVistaDBValue)CurrentRow[columnName];
+            return CurrentRow[columnName];
         }
 
         private void Put(string columnName, object value)
