@@ -433,7 +433,7 @@ Partial Public Class SingleTableDedupe26
     End Sub
 
     Private Sub RemoveCheckNoMasterVista()
-        Dim vistaQuery As String = "UPDATE " & _dedupeObject & " SET AlvoRix_Use = False WHERE (AlvoRix_Use = True) AND (AlvoRix_Icon = " & 31 & ")"
+        Dim vistaQuery As String = "UPDATE " & _dedupeObject & " SET AlvoRix_Use = False WHERE (AlvoRix_Use = True) AND (AlvoRix_Icon = " & CInt(Enums.Icon.NoMaster) & ")"
         VistaDbUtil.RunVistaSql(_vistaDbFileName, vistaQuery)
     End Sub
 
