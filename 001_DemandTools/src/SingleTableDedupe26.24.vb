@@ -238,9 +238,9 @@ Partial Public Class SingleTableDedupe26
                                     Exit Function
                                 End If
                             End If
-                            ' Rows checked for use whose icon value is 31. The prompt below treats
-                            ' these as checked rows with no assigned master.
-                            Dim dataRows As DataRow() = _vistaLinkedDataSet.Tables(_dedupeObject).Select("AlvoRix_Use And AlvoRix_Icon = " & 31)
+                            ' Rows checked for use whose icon value is NoMaster. The prompt below
+                            ' treats these as checked rows with no assigned master.
+                            Dim dataRows As DataRow() = _vistaLinkedDataSet.Tables(_dedupeObject).Select("AlvoRix_Use And AlvoRix_Icon = " & CInt(Enums.Icon.NoMaster))
                             If dataRows.Length > 0 Then
 
                                 Dim question As String = "You have some objects checked for merging that have not been assigned a master.  In this case the default master rules will be applied to these objects." & vbCrLf & vbCrLf &
