@@ -253,7 +253,7 @@ Partial Public Class SingleTableDedupe26
             Using dt = vistaDatabase.OpenTable(_dedupeObject, False, False)
                 dt.First()
                 While Not dt.EndOfTable
-                    dt.PutInt64("AlvoRix_Icon", 31)
+                    dt.PutInt64("AlvoRix_Icon", DTConstants.ImageIdx.STD_Auto)
                     dt.PutInt64("AlvoRix_Score", 0)
                     dt.PutBoolean("AlvoRix_Use", False)
                     dt.Post()
