@@ -257,14 +257,14 @@ Partial Public Class SingleTableDedupe26
                 For Each ao As SingleObjectPotentalMatches In _getScoreBasedDupes.PotentialDupesDictionary.Values
 
                     dupeObject.Find("Id:'" & ao.ObjectId & "'", "PK_Id", False, False)
-                    dupeObject.PutInt64("AlvoRix_Icon", 28)
+                    dupeObject.PutInt64("AlvoRix_Icon", DTConstants.ImageIdx.STD_Master)
                     dupeObject.PutInt64("AlvoRix_Score", _getScoreBasedDupes.TotalScore)
 
                     dupeObject.Post()
 
                     For Each child As DictionaryEntry In ao.PotentialMatches
                         dupeObject.Find("Id:'" & child.Key.ToString & "'", "PK_Id", False, False)
-                        dupeObject.PutInt64("AlvoRix_Icon", 29)
+                        dupeObject.PutInt64("AlvoRix_Icon", DTConstants.ImageIdx.STD_Slave)
                         dupeObject.PutInt64("AlvoRix_Score", child.Value)
                         dupeObject.Post()
                     Next
