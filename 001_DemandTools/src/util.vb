@@ -1914,12 +1914,10 @@ Partial Module util
         Try
             Dim fieldPart As Integer = 0
             Dim rootTable As DataTable = metaTable
-            Dim tempTable As DataTable
             Dim fieldStruct() As String = fName.Split("."c)
             While (fieldPart < fieldStruct.Length - 1)
                 Dim nextTable As String = rootTable.Select("relationship = '" & fieldStruct(fieldPart) & "'")(0).Item("reference")
-                tempTable = DTGlobalMetaData.MetaDataTable(nextTable)
-                rootTable = tempTable
+                rootTable = DTGlobalMetaData.MetaDataTable(nextTable)
                 fieldPart += 1
             End While
             Return rootTable.Select("field = '" & fieldStruct(fieldPart) & "'")(0).Item("Soaptype")
@@ -1939,7 +1937,6 @@ Partial Module util
             fieldName = Replace(fieldName, "whatid.", "MasterRecord.", , , CompareMethod.Text)
             Dim fieldPart As Integer = 0
             Dim rootTable As DataTable = metaTable
-            Dim tempTable As DataTable
             Dim fieldStruct() As String = fieldName.Split("."c)
             If fieldStruct(0).ToLower.Equals("who") Or fieldStruct(0).ToLower.Equals("what") Then
                 fieldStruct(0) = metaTable.TableName
@@ -1948,8 +1945,7 @@ Partial Module util
             While (fieldPart < fieldStruct.Length - 1)
                 Dim nextTable As String = rootTable.Select("relationship = '" & fieldStruct(fieldPart) & "'")(0).Item("reference")
                 getParent = rootTable.Select("relationship = '" & fieldStruct(fieldPart) & "'")(0).Item("reference2").trim("|")
-                tempTable = DTGlobalMetaData.MetaDataTable(nextTable)
-                rootTable = tempTable
+                rootTable = DTGlobalMetaData.MetaDataTable(nextTable)
                 fieldPart += 1
             End While
             Dim sr As DataRow() = rootTable.Select("field = '" & fieldStruct(fieldPart) & "'")
@@ -1975,7 +1971,6 @@ Partial Module util
             fieldName = Replace(fieldName, "whatid.", "MasterRecord.", , , CompareMethod.Text)
             Dim fieldPart As Integer = 0
             Dim rootTable As DataTable = metaTable
-            Dim tempTable As DataTable
             Dim fieldStruct() As String = fieldName.Split("."c)
             If fieldStruct(0).ToLower.Equals("who") Or fieldStruct(0).ToLower.Equals("what") Then
                 fieldStruct(0) = metaTable.TableName
@@ -1987,8 +1982,7 @@ Partial Module util
                 Else
                     nextTable = rootTable.Select("relationship = '" & fieldStruct(fieldPart) & "'")(0).Item("reference")
                 End If
-                tempTable = DTGlobalMetaData.MetaDataTable(nextTable)
-                rootTable = tempTable
+                rootTable = DTGlobalMetaData.MetaDataTable(nextTable)
                 fieldPart += 1
             End While
             Return rootTable.Select("field = '" & fieldStruct(fieldPart) & "'")(0).Item(metaColumn)
