@@ -760,8 +760,7 @@ Public Class EmailConnect
 
             bvEm.EmailList = itemDescriptions
             status.Text = "Preparing Emails for Verification"
-            Dim resp As PostResponseBV = Await BriteVerify.PostEmails(bVUrl, requestId, bvEm)
-            postResp = resp
+            postResp = Await BriteVerify.PostEmails(bVUrl, requestId, bvEm)
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("EmailConnect", "Verification Started", m_Object, "Verifying email with BV")
             StartupGlobals.DTGlobalLogFile.ForceWriteLog()
 
@@ -773,9 +772,7 @@ Public Class EmailConnect
                 status.Text = "Verifying Emails"
                 percentCompleted.Text = String.Concat(CStr(getResp.percent_complete), "%")
                 nProcessed.Text = getResp.total_verifieds.ToString("N0")
-                Dim getRef As PostResponseBV
-                getRef = Await BriteVerify.GetEmailStatus(bVUrl, postResp.id, BVToken, requestId, StartupGlobals.DTGlobalUserVars.CurrentUserID, StartupGlobals.DTGlobalUserVars.OrganizationID)
-                getResp = getRef
+                getResp = Await BriteVerify.GetEmailStatus(bVUrl, postResp.id, BVToken, requestId, StartupGlobals.DTGlobalUserVars.CurrentUserID, StartupGlobals.DTGlobalUserVars.OrganizationID)
                 Await Task.Delay(StartupGlobals.DTGlobalUserVars.BVCheckStatusDelay)
             End While
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("EmailConnect", "Results from BV complete", m_Object, "Got the results from BV")
