@@ -411,7 +411,7 @@ Partial Public Class SingleTableDedupe26
                 Using reader As VistaDBDataReader = cmd.ExecuteReader()
                     Do While reader.Read
                         key = CStr(reader("AlvoRix_dupeKey"))
-                        If key.ToString.Equals(currKey) = False Then
+                        If key.Equals(currKey) = False Then
                             If sCount > 0 And mCount = 0 Then
                                 ReDim Preserve badObjects(currSize)
                                 badObjects(currSize) = util.escapeSingleQuotes(currKey, False)
