@@ -314,7 +314,7 @@ Public Class EvalFunctions
 		If IsDBNull(StringValue) Then Return ""
 
 		Dim input As String = CStr(StringValue)
-		Dim default_Renamed As String = input
+		Dim originalText As String = input
 
 		Try
 			Dim digitsOnly As New Regex("\D")
@@ -342,16 +342,16 @@ Public Class EvalFunctions
 			If input.Length >= 14 Then
 				Return input
 			Else
-				Return default_Renamed
+				Return originalText
 			End If
 		Catch
-			Return default_Renamed
+			Return originalText
 		End Try
 	End Function
 
 
 	Public Function IntlPhoneFix(PhoneField As Object, CountryField As Object) As String
-		Dim default_Renamed As String = ""
+		Dim originalText As String = ""
 		Dim sIn As String = ""
 
         Dim digitsOnly As New System.Text.RegularExpressions.Regex("\D")
@@ -365,18 +365,18 @@ Public Class EvalFunctions
 
 			If IsDBNull(PhoneField) Then Return ""
 			sIn = CStr(PhoneField).Trim()
-			default_Renamed = sIn
+			originalText = sIn
 
-			If IsDBNull(CountryField) Then Return default_Renamed
+			If IsDBNull(CountryField) Then Return originalText
 
 			sCountryCode = CStr(CountryField).Trim()
 
-			If sIn = "" Then Return default_Renamed
-			If sIn.Length < 2 Then Return default_Renamed
+			If sIn = "" Then Return originalText
+			If sIn.Length < 2 Then Return originalText
 
 			' A leading "+" carries its own country code, so a blank country is accepted only in
 			' that case.
-			If sCountryCode = "" And Not sIn.StartsWith("+") Then Return default_Renamed
+			If sCountryCode = "" And Not sIn.StartsWith("+") Then Return originalText
 
 
 			' Only a lowercase "x" marks an extension. Everything from it onward is reduced to
@@ -410,7 +410,7 @@ Public Class EvalFunctions
 			Return sIn
 		Catch ex As Exception
             ' Any failure to look up or parse the number returns the trimmed input.
-            Return default_Renamed
+            Return originalText
         End Try
     End Function
 
@@ -445,7 +445,7 @@ Public Class EvalFunctions
 		' else comes back unchanged.
 		If Not retExPrimaryCheck.Match(CStr(StringValue)).Success Then Return CStr(StringValue)
 		Dim input As String = CStr(StringValue)
-		Dim default_Renamed As String = input
+		Dim originalText As String = input
 		Try
 
 			Dim changeToOnlyDigits As New Regex("[^-\d]")
@@ -478,7 +478,7 @@ Public Class EvalFunctions
 				End Select
 			End If
 		Catch
-			Return default_Renamed
+			Return originalText
 		End Try
 	End Function
 
