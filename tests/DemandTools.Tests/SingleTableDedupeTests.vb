@@ -171,8 +171,8 @@ Public Class SingleTableDedupeTests
         Assert.Equal(1, tool.GridEXDupes.GetRows.Length)
         ApplyRule(tool)
         Dim ic = Icons(tool)
-        Assert.Equal(28, ic(ids(0)))
-        Assert.Equal(29, ic(ids(1)))
+        Assert.Equal(CInt(DTConstants.ImageIdx.STD_Master), ic(ids(0)))
+        Assert.Equal(CInt(DTConstants.ImageIdx.STD_Slave), ic(ids(1)))
         Assert.False(ic.ContainsKey(ids(2)))
         tool.UiButtonExportData.PerformClick()
         tool.ButtonNext.PerformClick()
@@ -196,7 +196,7 @@ Public Class SingleTableDedupeTests
         Find(tool)
         ApplyRule(tool)
         Assert.DoesNotContain("Could not apply master rule.", Shown)
-        Assert.Contains(28, Icons(tool).Values)
+        Assert.Contains(CInt(DTConstants.ImageIdx.STD_Master), Icons(tool).Values)
     End Sub
 
     <Fact>
