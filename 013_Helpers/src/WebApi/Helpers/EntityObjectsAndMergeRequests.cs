@@ -237,7 +237,7 @@ namespace WebApi.Helpers
                     }
                     else
                     {
-                        MergeResponse res = new MergeResponse { OperationStatus = OperationStaus.Faulted, Fault = this.ProcessError(responseBody), SubordinateId = subordinateId };
+                        MergeResponse res = new MergeResponse { OperationStatus = OperationStaus.Faulted, Fault = ProcessError(responseBody), SubordinateId = subordinateId };
                         request.mergeArgs.Responses.Add(res);
                     }
 
@@ -333,7 +333,7 @@ namespace WebApi.Helpers
         /// Returns null when the body has no "error" member. When it has one, it reads
         /// error.message and, if there is an innererror, its message and stacktrace too.
         /// </summary>
-        private WebApiFault ProcessError(string response)
+        internal static WebApiFault ProcessError(string response)
         {
             WebApiFault faultException = null;
 

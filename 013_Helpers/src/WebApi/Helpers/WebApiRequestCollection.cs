@@ -169,18 +169,7 @@ namespace WebApi.Helpers
                 // or stacktrace.
                 string result = response.Substring(errorIndex - 1, lastIndex - errorIndex);
 
-                Dictionary<string, object> d = JsonConvert.DeserializeObject<Dictionary<string, object>>(result);
-                JObject err = JObject.Parse(d["error"].ToString());
-                JToken innerToken = err["innererror"];
-                JObject innerError = innerToken != null ? JObject.Parse(innerToken.ToString()) : null;
-
-                WebApiFault fault = innerError != null ? new WebApiFault(err["message"].ToString(), innerError["message"].ToString()) : new WebApiFault(err["message"].ToString());
-                if (innerError != null)
-                {
-                    fault.StackTrace = innerError["stacktrace"].ToString();
-                }
-
-                batchResult.Fault = fault;
+                batchResult.Fault = MergeRequests.ProcessError(result);
 
                 FaultedRequests.AddRange(subBatch);
 
