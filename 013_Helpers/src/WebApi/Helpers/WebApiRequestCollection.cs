@@ -267,15 +267,11 @@ namespace WebApi.Helpers
                 {
                     sb.Append("POST " + Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + request.Target.EntitySetName + " HTTP/1.1");
                 }
-                else if (request.Target.RequestType == RequestType.Delete)
-                {
-                    sb.Append("DELETE " + Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + request.Target.EntitySetName + "(" + request.Target.Id.ToString().Trim(new char[] { '{', '}' }) + ") HTTP/1.1");
-                }
                 else
                 {
                     // Braces are trimmed so a braced Guid string becomes the bare form the URL key
                     // needs.
-                    sb.Append("PATCH " + Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + request.Target.EntitySetName + "(" + request.Target.Id.ToString().Trim(new char[] { '{', '}' }) + ") HTTP/1.1");
+                    sb.Append((request.Target.RequestType == RequestType.Delete ? "DELETE " : "PATCH ") + Constants.OrganizationUrl + "/api/data/" + Constants.WebApiVersion + "/" + request.Target.EntitySetName + "(" + request.Target.Id.ToString().Trim(new char[] { '{', '}' }) + ") HTTP/1.1");
                 }
 
                 sb.Append(System.Environment.NewLine);
