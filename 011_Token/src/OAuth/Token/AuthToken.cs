@@ -25,6 +25,8 @@ namespace OAuth.Token
         internal static IConfidentialClientApplication confidentialClientApp;
         private static string publicClientKey;
         private static string confidentialClientKey;
+        private string PublicClientSettings => ClientId + "|" + DomainName;
+        private string ConfidentialClientSettings => ClientId + "|" + ClientSecret + "|" + DomainName;
         /// <summary>
         /// Static, so HasExpired on every instance serialises on the same lock.
         /// </summary>
@@ -254,7 +256,7 @@ namespace OAuth.Token
 
         internal async Task GenerateTokenUsingClientCredential()
         {
-            if (confidentialClientApp == null || confidentialClientKey != ClientId + "|" + ClientSecret + "|" + DomainName)
+            if (confidentialClientApp == null || confidentialClientKey != ConfidentialClientSettings)
             {
                 var options = new ConfidentialClientApplicationOptions
                 {
@@ -264,7 +266,7 @@ namespace OAuth.Token
                     TenantId = DomainName
                 };
                 confidentialClientApp = ConfidentialClientApplicationBuilder.CreateWithApplicationOptions(options).Build();
-                confidentialClientKey = ClientId + "|" + ClientSecret + "|" + DomainName;
+                confidentialClientKey = ConfidentialClientSettings;
             }
             var scopes = new string[] { Resource + "/.default" };
 
@@ -350,7 +352,7 @@ namespace OAuth.Token
                 }
                 else //For Native Apps. Ignores ClientSecret value
                 {
-                    if (publicClientApp == null || publicClientKey != ClientId + "|" + DomainName)
+                    if (publicClientApp == null || publicClientKey != PublicClientSettings)
                     {
                         var options = new PublicClientApplicationOptions
                         {
@@ -359,7 +361,7 @@ namespace OAuth.Token
                             TenantId = DomainName
                         };
                         publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(options).Build();
-                        publicClientKey = ClientId + "|" + DomainName;
+                        publicClientKey = PublicClientSettings;
                     }
 
                     // Delegated flows ask for "user_impersonation" so the token acts as the
@@ -444,7 +446,7 @@ namespace OAuth.Token
                 }
                 else //For Native Apps. Ignores ClientSecret value
                 {
-                    if (publicClientApp == null || publicClientKey != ClientId + "|" + DomainName)
+                    if (publicClientApp == null || publicClientKey != PublicClientSettings)
                     {
                         var options = new PublicClientApplicationOptions
                         {
@@ -453,7 +455,7 @@ namespace OAuth.Token
                             TenantId = DomainName
                         };
                         publicClientApp = PublicClientApplicationBuilder.CreateWithApplicationOptions(options).Build();
-                        publicClientKey = ClientId + "|" + DomainName;
+                        publicClientKey = PublicClientSettings;
                     }
                     AuthenticationResult result = null;
                     var scopes = new string[] { Resource + "/user_impersonation" };
