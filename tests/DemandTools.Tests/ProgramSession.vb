@@ -16,6 +16,9 @@ Public Module ProgramSession
         ' Each test starts in the trial state.
         StartupGlobals.DTGlobalUserVars.IsTrial = True
         If Not loggedIn Or again Then LogIn()
+        ' A batch run of an earlier test ends the program once the message loop idles (a modal box
+        ' of this test would do that): the main window closes here, before this test uses it.
+        GetType(Application).GetMethod("RaiseIdle", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static).Invoke(Nothing, {EventArgs.Empty})
         ' And with the main window on screen: a batch run ends by closing it.
         If StartupGlobals.DTGlobalPrims.ToolsControl.IsDisposed Then
             StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
