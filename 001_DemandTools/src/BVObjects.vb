@@ -147,7 +147,7 @@ Public Class BulkEffect
         End If
 
         _bulkCsvWriter.WriteRecord(rowVals)
-        _sentCsvData.WriteRecord(rowVals)
+        If Not IsNothing(_sentCsvData) Then _sentCsvData.WriteRecord(rowVals)
         _bulkBatchRowCount += 1
         _mTotalRowCount += 1
 
@@ -178,10 +178,12 @@ Public Class BulkEffect
             GC.Collect()
 
             ' A missing batch means the send failed. The job is aborted and the local copy closed.
-            ' The row count is not reset, so the counter still holds the unsent rows.
+            ' The row count is reset, as the unsent rows went with the cleared stream.
             If IsNothing(_currentBatch) Then
                 Me.BulkJob.AbortJob()
                 If Not IsNothing(_sentCsvData) Then _sentCsvData.Close()
+                _sentCsvData = Nothing
+                _bulkBatchRowCount = 0
                 If Not IsNothing(_bulkCsvWriter) Then Me._bulkCsvWriter.Close()
                 _mErrorMsg = "Error sending batch"
                 _mHasError = True
@@ -200,7 +202,7 @@ Public Class BulkEffect
     ''' </summary>
     Public Sub DoneSendingData()
         ForceBulkWrite()
-        _sentCsvData.Close()
+        If Not IsNothing(_sentCsvData) Then _sentCsvData.Close()
         Me.BulkJob.StartBatchTimer()
     End Sub
 
@@ -305,7 +307,7 @@ Public Class LoadRequest
             While (Not gotResponse) And (attemptNumber <= MaxGetAttempts)
                 Try
                     _httpReq = CType(Net.WebRequest.Create(statusUrl), Net.HttpWebRequest)
-                    _httpReq.Timeout = 10000
+                    _httpReq.Timeout = Timeout
                     _httpReq.Method = "GET"
                     _httpReq.Headers.Add("X-SFDC-Session", SessionId)
                     _httpReq.ContentType = ContentType
