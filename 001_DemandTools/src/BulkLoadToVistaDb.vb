@@ -463,7 +463,9 @@ Public Class BulkLoadToVistaDb
             Application.DoEvents()
             DTGlobalLogFile.QuickWriteLogEntry("FindID's Bulk", "Determining match counts", "", "")
             If Me.populateMatchCountsOnInputTable(_mDbName) = False Then
+                _mError = True
                 _mErrorMsg = "Cound not set match counts on lookup table"
+                m_LoadStatus = DTConstants.BulkLoadTableStatus.Failed
                 LoadDone = True
                 Exit Sub
             End If
@@ -474,11 +476,12 @@ Public Class BulkLoadToVistaDb
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("BulkAPI", "BulkLoadTable", _mSfdcObject, "Bulk load failed.  Check output database or CSV file to see if all records loaded")
             StartupGlobals.DTGlobalLogFile.IncrementErrorCount()
 
-            _mError = False
+            _mError = True
             _mErrorMsg = "Batch job failed. Check Salesforce Bulk Job Monitor"
             BulkJob.CloseJob()
             m_LoadStatus = DTConstants.BulkLoadTableStatus.Failed
             LoadDone = True
+            Exit Sub
         End If
 
         m_CurrentStatus = "Closing Bulk Job"
@@ -503,7 +506,14 @@ Public Class BulkLoadToVistaDb
             _mFinalMsg = "Found matches have been saved as file://" & _mExportCSVFileName.Replace(" ", "~")
         End If
         If CheckCancelProcess() Then Exit Sub
+        If _mError Then
+            _mFinalMsg = _mErrorMsg
+            m_LoadStatus = DTConstants.BulkLoadTableStatus.Failed
+            LoadDone = True
+            Exit Sub
+        End If
         m_CurrentStatus = "Done"
+        m_LoadStatus = DTConstants.BulkLoadTableStatus.Success
         LoadDone = True
         DTGlobalLogFile.ForceWriteLog()
     End Sub
@@ -710,6 +720,15 @@ Public Class BulkLoadToVistaDb
         Catch ex As Exception
             DTGlobalLogFile.QuickWriteLogEntry("FindID's Bulk", "Fail", "", ex.Message)
             Return False
+        Finally
+            If vt IsNot Nothing Then
+                vt.Close()
+                vt.Dispose()
+            End If
+            If datab IsNot Nothing Then
+                datab.Close()
+                datab.Dispose()
+            End If
         End Try
         Return True
     End Function
@@ -859,6 +878,8 @@ Public Class BulkLoadToVistaDb
             End Using
         Catch ex As Exception
             DTGlobalLogFile.QuickWriteLogEntry("FindID's Bulk", "Fail", "", ex.Message)
+            _mError = True
+            _mErrorMsg = "Could not write export file: " & ex.Message
         Finally
             If writer IsNot Nothing Then writer.Close()
             reader.Close()
@@ -1027,7 +1048,10 @@ Public Class BulkLoadToVistaDb
                     End Using
                 End Using
             End Using
-        Catch
+        Catch ex As Exception
+            DTGlobalLogFile.QuickWriteLogEntry("FindID's Bulk", "Fail", "", ex.Message)
+            _mError = True
+            _mErrorMsg = "Could not write non-match file: " & ex.Message
         Finally
             If writer IsNot Nothing Then writer.Close()
             reader.Close()
@@ -1374,6 +1398,8 @@ Public Class BulkLoadToVistaDb
             _mError = True
             _mErrorMsg = "Key creation failed msg: " & ex.Message
             Return False
+        Finally
+            reader.Close()
         End Try
         Return True
     End Function
@@ -1491,10 +1517,11 @@ Public Class BulkLoadToVistaDb
 
         Dim sMatchValue As String = String.Empty
         Dim sMatchHold As String = String.Empty
+        Dim rxdInput As CsvReader = Nothing
         Try
             datab = VistaDB.DDA.VistaDBEngine.Connections.OpenDDA().OpenDatabase(dbFile, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
             inTable = datab.OpenTable(tableName, True, False)
-            Dim rxdInput As New CsvReader(_mInputCSVFile, _mInputCSVSep, _mInputCSVEncoding)
+            rxdInput = New CsvReader(_mInputCSVFile, _mInputCSVSep, _mInputCSVEncoding)
 
             rxdInput.Settings.CaseSensitive = False
             rxdInput.ReadHeaders()
@@ -1599,6 +1626,16 @@ Public Class BulkLoadToVistaDb
             _mError = True
             _mErrorMsg = "Key creation failed msg: " & ex.Message
             Return False
+        Finally
+            If rxdInput IsNot Nothing Then rxdInput.Close()
+            If inTable IsNot Nothing Then
+                inTable.Close()
+                inTable.Dispose()
+            End If
+            If datab IsNot Nothing Then
+                datab.Close()
+                datab.Dispose()
+            End If
         End Try
         Return True
     End Function
