@@ -24,7 +24,7 @@ Public Class CSM_Helper
             DTGlobalPrims.OrganizationType = "BulkApiEnabledProfessional"
         Else
             DTGlobalPrims.AllowBulkApiInPeOrgs = False
-            DTGlobalPrims.OrganizationType = "Professional"
+            If DTGlobalPrims.OrganizationType = "BulkApiEnabledProfessional" Then DTGlobalPrims.OrganizationType = "Professional"
         End If
 
         SaveSetting("DemandTools", "Globals", "AllowBulkApiInPeOrgs", DTGlobalPrims.AllowBulkApiInPeOrgs.ToString)
