@@ -400,16 +400,22 @@ Public Class CheckListBoxDT_Tree : Inherits LidorSystems.IntegralUI.Lists.TreeVi
                             Dim FoundMatch As Boolean = False
                             ro = System.Text.RegularExpressions.RegexOptions.IgnoreCase
                             SuspendUpdate()
-                            For Each c_tn As CheckListBoxDT_Tree_Item In Me.Nodes
-                                LimitRegex = New System.Text.RegularExpressions.Regex(LimitString, ro)
-                                TagMatch = LimitRegex.Match(c_tn.Text)
-                                If TagMatch.Success Then
-                                    c_tn.Visible = True
-                                    FoundMatch = True
-                                Else
-                                    c_tn.Visible = False
-                                End If
-                            Next
+                            Try
+                                For Each c_tn As CheckListBoxDT_Tree_Item In Me.Nodes
+                                    LimitRegex = New System.Text.RegularExpressions.Regex(LimitString, ro)
+                                    TagMatch = LimitRegex.Match(c_tn.Text)
+                                    If TagMatch.Success Then
+                                        c_tn.Visible = True
+                                        FoundMatch = True
+                                    Else
+                                        c_tn.Visible = False
+                                    End If
+                                Next
+                            Catch ex As ArgumentException
+                                ResumeUpdate()
+                                MsgBox(ex.Message)
+                                Exit Sub
+                            End Try
                             ResumeUpdate()
                             If Not FoundMatch Then MsgBox("No matches found")
                             Exit Sub
