@@ -31,7 +31,7 @@ Public Class CheckLoadIdFile
         Get
             ' A MatchField starting with "select " is treated as the unset placeholder, so no
             ' Contact rows are reported and the table is never queried.
-            If MatchField.ToLower.StartsWith("select ") Then
+            If MatchField.Length = 0 OrElse MatchField.ToLower.StartsWith("select ") Then
                 Return False
             Else
                 Dim rows As DataRow() = dTable.Select("[" + MatchField + "] Like '003%'")
@@ -42,7 +42,7 @@ Public Class CheckLoadIdFile
     Public ReadOnly Property AccountsUsed() As Boolean
         Get
             ' The same placeholder rule as ContactsUsed applies here, for Account IDs.
-            If MatchField.ToLower.StartsWith("select ") Then
+            If MatchField.Length = 0 OrElse MatchField.ToLower.StartsWith("select ") Then
                 Return False
             Else
                 Dim rows As DataRow() = dTable.Select("[" + MatchField + "] Like '001%'")
