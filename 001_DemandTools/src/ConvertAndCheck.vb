@@ -334,14 +334,14 @@ Public Class ConvertAndCheck
         InitialSearch()
     End Sub
 
-    Private m_location As System.Drawing.Point
+    Private m_location As System.Drawing.Point?
     Private m_matchedName As String = String.Empty
 
     Private Sub ConvertAndCheck_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim Ctl As Control = Me
         setHelpIconVisibility(Ctl, DTGlobalPrims.ShowHelpIcons)
-        If Not IsNothing(m_location) Then
-            Me.Location = m_location
+        If m_location.HasValue Then
+            Me.Location = m_location.Value
         End If
         ' If the status list cannot be filled, the exception is swallowed so the form still runs
         ' InitialSearch.
