@@ -79,7 +79,7 @@ Public Class CrmApi
     End Property
     Public ReadOnly Property ServiceUri() As String
         Get
-            Return _mBaseCompanyUrl.TrimEnd("/") + "/api/data/v9.0/"
+            Return _mBaseCompanyUrl.TrimEnd("/") + "/api/data/v" + _mApiVersion + "/"
         End Get
     End Property
     Public ReadOnly Property ViewRecordUri() As String
@@ -136,8 +136,8 @@ Public Class CrmApi
     Public ReadOnly Property UserMetaDataSet As DataSet
         Get
             ' The set is built once and then reused. _mUserMetaDataSet is assigned before the
-            ' fetch, so if anything below throws, the exception is swallowed and the partly filled
-            ' set is kept. Later reads do not fetch again.
+            ' fetch; if anything below throws, the exception is swallowed and the set is cleared,
+            ' so a later read fetches again.
             If IsNothing(_mUserMetaDataSet) Then
                 Dim objComparer As New caseInsensitiveComparer
                 Dim lgRow As New ListDictionary(objComparer)
@@ -186,6 +186,7 @@ Public Class CrmApi
                     ' edits.
                     _mUserMetaDataSet.AcceptChanges()
                 Catch ex As Exception
+                    _mUserMetaDataSet = Nothing
                 End Try
             End If
             Return _mUserMetaDataSet
@@ -335,7 +336,7 @@ Public Class CrmApi
                             FldType = DbVarAsString(f.Item("AttributeType"))
                             createField = CBool(f.Item("IsValidForCreate"))
                             updateField = CBool(f.Item("IsValidForUpdate"))
-                            FldNullable = CBool(f.Item("IsValidForUpdate"))
+                            FldNullable = IsNothing(f.Item("RequiredLevel")) OrElse Not DbVarAsString(f.Item("RequiredLevel").Item("Value")).ToLower.EndsWith("required")
                             FldSoapType = ConvertSoapToInt(DbVarAsString(f.Item("@odata.type")))
                             FldDisplayValue = DbVarAsString(f.Item("LogicalName"))
                             FldLabel = ""
@@ -687,7 +688,7 @@ Public Class CrmApi
     End Function
 
     ''' <summary>
-    ''' An exception thrown here is discarded and sets neither LoginHasError nor LoginError.
+    ''' An exception thrown here sets LoginHasError and LoginError and raises LoginDone.
     ''' TokenLoginDone handles LoginAPI.TokenReturn.
     ''' </summary>
     Public Sub LoginViaPassword()
@@ -702,11 +703,14 @@ Public Class CrmApi
                 .LoginViaUserPassword()
             End With
         Catch ex As Exception
+            LoginHasError = True
+            LoginError = ex.Message
+            RaiseEvent LoginDone()
         End Try
     End Sub
 
     ''' <summary>
-    ''' An exception thrown here is discarded and sets neither LoginHasError nor LoginError.
+    ''' An exception thrown here sets LoginHasError and LoginError and raises LoginDone.
     ''' TokenLoginDone handles LoginAPI.TokenReturn.
     ''' </summary>
     Public Sub LoginViaClientId()
@@ -720,6 +724,9 @@ Public Class CrmApi
                 .LoginViaClientId()
             End With
         Catch ex As Exception
+            LoginHasError = True
+            LoginError = ex.Message
+            RaiseEvent LoginDone()
         End Try
     End Sub
     ''' <summary>
