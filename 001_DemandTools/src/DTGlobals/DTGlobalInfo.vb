@@ -32,8 +32,8 @@ Namespace DTGlobals
             DeleteableEntities = New List(Of String)
         End Sub
         Public Sub Add(key As String, addItem As SingleEntityDefinintion)
-            ' Keys are lower-cased here, but Remove and Item use the key as given, so callers must
-            ' pass lower-case keys. A duplicate key throws before any permission list is updated.
+            ' Keys are lower-cased here and in Remove and Item. A duplicate key throws before any
+            ' permission list is updated.
             MyBase.Dictionary.Add(key.ToLower, addItem)
             ' The permission lists hold LogicalName, not the key. They are filled only when an
             ' entry is added, so flags changed later are not reflected.
@@ -51,8 +51,15 @@ Namespace DTGlobals
             End If
         End Sub
         Public Sub Remove(key As String)
-            ' Only the dictionary entry goes; its name stays in the permission lists.
-            MyBase.Dictionary.Remove(key)
+            ' The entry's name is also taken out of the permission lists.
+            Dim removeItem As SingleEntityDefinintion = DirectCast(MyBase.Dictionary.Item(key.ToLower), SingleEntityDefinintion)
+            If removeItem IsNot Nothing Then
+                CreateableEntities.Remove(removeItem.LogicalName)
+                ReadableEntities.Remove(removeItem.LogicalName)
+                WriteableEntities.Remove(removeItem.LogicalName)
+                DeleteableEntities.Remove(removeItem.LogicalName)
+            End If
+            MyBase.Dictionary.Remove(key.ToLower)
         End Sub
         Public ReadOnly Property EntityCount As Integer
             Get
@@ -66,7 +73,7 @@ Namespace DTGlobals
         Default Public ReadOnly Property Item(key As String) As SingleEntityDefinintion
             Get
                 ' A missing key returns Nothing.
-                Return MyBase.Dictionary.item(key)
+                Return MyBase.Dictionary.item(key.ToLower)
             End Get
         End Property
 
