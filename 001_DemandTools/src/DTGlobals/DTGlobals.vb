@@ -581,13 +581,13 @@ Public Class DumpDataLog
                               ByRef slaveRows() As VistaDB.DDA.IVistaDBRow, ByVal fName As String)
         If UseLog Then
             Try
-                Dim fs As New IO.FileStream(LogFileName, IO.FileMode.Append)
-                Dim stmWriter As New IO.StreamWriter(fs)
                 ' Single quotes in the field name are doubled so that the name stays one literal
                 ' inside the DataTable filter expression.
                 Dim r = fieldData.Select("Field = '" & fName.Replace("'", "''") & "'")(0)
                 Dim ruleID As Integer = CInt(r.Item("RuleId"))
                 Dim rule As String = CStr(StartupGlobals.DTGlobalPrims.FieldRulesGlobalsData.Tables("FieldData").Select("Id = " & CStr(ruleID))(0).Item("Rule"))
+                Dim fs As New IO.FileStream(LogFileName, IO.FileMode.Append)
+                Dim stmWriter As New IO.StreamWriter(fs)
                 stmWriter.WriteLine("===================================================")
                 stmWriter.WriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") & " Rule: " & rule)
                 stmWriter.WriteLine(getFieldRuleRowTxt(fieldData, fName))
