@@ -18,7 +18,7 @@ Public Class FileNames
         m_oldBaseDirReplaceList = GetSetting("DemandTools", "Globals", "ReplaceList", "")
         m_oldBaseDirMassImpactScenario = GetSetting("DemandTools", "Globals", "MassImpactScenario", "")
         m_oldBaseDirROScenario = GetSetting("DemandTools", "Globals", "RoScenario", "")
-        m_oldBaseDirLeadReassignScenario = GetSetting("DemandTools", "Globals", "LeadReassignScenario", "")
+        m_oldBaseDirLeadReassignScenario = GetSetting("DemandTools", "Globals", "LeadConversionScenario", "")
         ' Defaults to the process's working directory at construction time, which need not be the
         ' install folder.
         ScheduleL2C_defaultDirectory = GetSetting("DemandTools", "Globals", "ScheduleL2C_defaultDirectory", System.Environment.CurrentDirectory.ToString)
@@ -108,43 +108,43 @@ Public Class FileNames
             ' listed here, such as CacheDirectory, go straight to the My Documents location.
             Select Case regKey.ToLower
                 Case "leadconversionscenario"
-                    defDirFull = baseDir & "Lead Conversion Scenarios"
+                    defDirFull = addTrailingSlash(baseDir & "Lead Conversion Scenarios")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
                     End If
                 Case "roscenario"
-                    defDirFull = baseDir & "Reassign Ownership Scenarios"
+                    defDirFull = addTrailingSlash(baseDir & "Reassign Ownership Scenarios")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
                     End If
                 Case "massimpactscenario"
-                    defDirFull = baseDir & "Massimpact Scenarios"
+                    defDirFull = addTrailingSlash(baseDir & "Massimpact Scenarios")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
                     End If
                 Case "scenariofiledirectory"
-                    defDirFull = baseDir & "Scenarios"
+                    defDirFull = addTrailingSlash(baseDir & "Scenarios")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
                     End If
                 Case "masterrulesdirectory"
-                    defDirFull = baseDir & "MasterRules"
+                    defDirFull = addTrailingSlash(baseDir & "MasterRules")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
                     End If
                 Case "restorefiledirectory"
-                    defDirFull = baseDir & "Restore"
+                    defDirFull = addTrailingSlash(baseDir & "Restore")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
                     End If
                 Case "logfiledirectory"
-                    defDirFull = baseDir & "LogFiles"
+                    defDirFull = addTrailingSlash(baseDir & "LogFiles")
                     If util.isWriteDirectory(defDirFull) Then
                         SaveSetting("DemandTools", "Globals", regKey, defDirFull)
                         Return defDirFull
@@ -266,6 +266,7 @@ Public Class FileNames
                 If copyFiles And (m_oldBaseDirROScenario.Trim("\") <> m_baseDirROScenario.Trim("\")) Then
                     My.Computer.FileSystem.CopyDirectory(m_oldBaseDirROScenario, m_baseDirROScenario, True)
                 End If
+                m_oldBaseDirROScenario = m_baseDirROScenario
             End If
             Return m_baseDirROScenario
         End Get
