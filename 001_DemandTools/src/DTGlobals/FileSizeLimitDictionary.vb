@@ -48,6 +48,7 @@ Public Class FileSizeLimitDictionary
 
         ' The first row is a header. Columns are read by position: object name, bulk, compressed
         ' bulk, WSDL file, WSDL batch, UI.
+        Try
         csvReader.ReadHeaders()
         Do While csvReader.ReadRecord
             Try
@@ -60,11 +61,15 @@ Public Class FileSizeLimitDictionary
                 singleFileLimit.MaxUISize = csvReader(5) * multiplyFileLimitConstant
             Catch ex As Exception
                 StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("FileSizeLimit", "Loading data", "", "Failed to load csv file size list entry")
+                Continue Do
             End Try
             ' A repeated object name, in any letter case, makes Add throw. This call is outside
             ' the Try, so loading stops with that exception.
             Add(singleFileLimit)
         Loop
+        Finally
+            csvReader.Close()
+        End Try
 
 
     End Sub
