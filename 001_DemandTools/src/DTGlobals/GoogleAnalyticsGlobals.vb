@@ -28,6 +28,7 @@ Public Class GoogleAnalyticsGlobals
             Dim eventLabel As New Parameters.EventTracking.EventLabel(Me.ReqId)
 
             If Type = "View" Then
+                m_Srequest = m_Factory.CreateRequest("screenview", Nothing)
                 m_Srequest.Parameters.Add(m_PappName)
                 m_Srequest.Parameters.Add(m_PappVer)
                 m_Srequest.Parameters.Add(ContScreenName)
@@ -36,6 +37,7 @@ Public Class GoogleAnalyticsGlobals
             End If
 
             'Required Type+Screen+Event
+            m_Erequest = m_Factory.CreateRequest("event", Nothing)
             m_Erequest.Parameters.Add(m_PappName)
             m_Erequest.Parameters.Add(m_PappVer)
             m_Erequest.Parameters.Add(ContScreenName)
