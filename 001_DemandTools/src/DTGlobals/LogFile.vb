@@ -76,7 +76,7 @@ Public Class LogFile
             Return Me.m_CustomFieldName
         End Get
         Set(ByVal value As String)
-            Me.m_CustomFieldName = ""
+            Me.m_CustomFieldName = value
         End Set
     End Property
 
@@ -136,8 +136,9 @@ Public Class LogFile
             ' Checked at flush time, so the header is also written when the file was removed after
             ' the constructor ran.
             doHeader = Not File.Exists(Me.LogFileName)
+            Dim fs As FileStream = Nothing
             Try
-                Dim fs As FileStream = New FileStream(Me.LogFileName, FileMode.Append)
+                fs = New FileStream(Me.LogFileName, FileMode.Append)
                 Dim w As StreamWriter = New StreamWriter(fs)
                 If doHeader Then w.WriteLine(Me.HeaderString())
 
@@ -153,6 +154,10 @@ Public Class LogFile
                 w.Close()
                 fs.Close()
             Catch ex As Exception
+                Try
+                    If Not IsNothing(fs) Then fs.Close()
+                Catch
+                End Try
             End Try
         End If
     End Sub
