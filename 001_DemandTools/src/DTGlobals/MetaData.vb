@@ -74,6 +74,7 @@ Public Class MetaData
     Public Property LeadStatus As String()
         Get
             If IsNothing(m_LeadStatus) Then
+                LeadStatusCount = 0
                 ' Only converted statuses are read, in the order the query returns them.
                 Dim leadStatusQuery As String = "SELECT Id,masterlabel FROM LeadStatus WHERE isconverted = true ORDER BY IsDefault, SortOrder"
 
@@ -772,7 +773,7 @@ Public Class MetaData
             If aField.createable = True Then
                 custFieldsString = custFieldsString & aField.name & ","
             End If
-            If Not IsNothing(aField.referenceTo(0)) Then
+            If Not IsNothing(aField.referenceTo) AndAlso aField.referenceTo.Length > 0 AndAlso Not IsNothing(aField.referenceTo(0)) Then
                 ' Only the first reference target is checked. When several fields point to the
                 ' same object, the last one in describe order wins.
                 Select Case aField.referenceTo(0).ToLower
@@ -804,8 +805,7 @@ Public Class MetaData
         Try
             singleChar(0) = CChar(pickSep)
             ' The table is replaced inside the shared set before the describe call. If anything
-            ' below fails, the swallowed error leaves an empty or partly filled table in place,
-            ' and tabExists then stops later reads from retrying.
+            ' below fails, the table is removed again, so later reads retry.
             dMetaDataDatatable = l_BuildMetaDataTable(ObjDataSet, ObjTableName)
 
             If m_SfMetaStore.Exists(ObjTableName) = False Then
@@ -871,7 +871,9 @@ Public Class MetaData
             dMetaDataDatatable.AcceptChanges()
             ObjDataSet.AcceptChanges()
         Catch ex As Exception
-
+            If tabExists(ObjDataSet, ObjTableName) Then
+                ObjDataSet.Tables.Remove(ObjTableName)
+            End If
         End Try
 
     End Sub
@@ -1758,6 +1760,8 @@ Public Class MetaData
             QueueDataSet.AcceptChanges()
         Catch ex As Exception
             QueueDataSet.AcceptChanges()
+            QueueDataSet = Nothing
+            Throw
         End Try
     End Sub
     Private Sub l_getGroupMetadata(ByRef GroupDataSet As DataSet)
