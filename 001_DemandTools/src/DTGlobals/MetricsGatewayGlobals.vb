@@ -14,11 +14,11 @@ Public Class MetricsGatewayGlobals
     Public Async Function postDataAsync(dictData As Dictionary(Of String, Object)) As Task
 
         Try
-            Dim wcMetrics As New WebClient
+            Using wcMetrics As New WebClient
             wcMetrics.Headers("content-type") = "application/json"
-            Dim bytesSerialized = System.Text.Encoding.Default.GetBytes(JsonConvert.SerializeObject(dictData, Formatting.Indented))
+            Dim bytesSerialized = System.Text.Encoding.UTF8.GetBytes(JsonConvert.SerializeObject(dictData, Formatting.Indented))
             Await wcMetrics.UploadDataTaskAsync(m_uriToPost, "post", bytesSerialized)
-            wcMetrics.Dispose()
+            End Using
         Catch
             ' If the internet is down or we can't contact the gateway for any reason, just return silently.
         End Try
