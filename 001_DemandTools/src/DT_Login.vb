@@ -24,7 +24,7 @@ Public Class DT_Login
     End Function
 
     Private Sub ddwButtonLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButtonLogin.Click
-        ' The Enter-key path in ddwTextBoxPassword_KeyUp calls goLogin without this trim.
+        ' The Enter-key path in ddwTextBoxPassword_KeyUp applies the same trim before goLogin.
         ddwTextBoxUserName.Text = ddwTextBoxUserName.Text.Trim
 
         goLogin()
@@ -162,6 +162,7 @@ Public Class DT_Login
 
     Private Sub ddwTextBoxPassword_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ddwTextBoxPassword.KeyUp
         If e.KeyCode = Keys.Return Then
+            ddwTextBoxUserName.Text = ddwTextBoxUserName.Text.Trim
             goLogin()
         End If
     End Sub
