@@ -115,7 +115,7 @@ Public Class DTdataStore
         Dim XmlString As String = String.Empty
 
         Try
-            fs = New FileStream(FileName, FileMode.Open)
+            fs = New FileStream(FileName, FileMode.Open, FileAccess.Read)
             sr = New StreamReader(fs)
             ' Takes only the first ShortDescription element, across line breaks, without parsing
             ' the whole file. Text-level matching means XML entities such as &amp; are returned
@@ -319,7 +319,7 @@ Public Class DTdataStore
                 Case "account"
                     Conditions = Me.AccountFieldsToShow
             End Select
-            ReDim ObjectFields(Conditions.Tables(0).Rows.Count - 1)
+            ReDim ObjectFields(Conditions.Tables(0).Select("Field <> ''").Length - 1)
             ReDim ObjectTypes(UBound(ObjectFields))
 
             ' Rows are taken in Order column order, and rows with an empty Field are skipped.
