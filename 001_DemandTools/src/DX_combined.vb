@@ -119,7 +119,7 @@ Public Class FolderInformation
 
     Public ReadOnly Property getFRI(folderType As String, nameSpacePrefix As String, developerName As String) As Global.DemandTools.FolderItem
         Get
-            Dim NewFolder As Global.DemandTools.FolderItem = _mfrCollection.Item(nameSpacePrefix, developerName)
+            Dim NewFolder As Global.DemandTools.FolderItem = _mfrCollection.Item((folderType + "__" + nameSpacePrefix + "__" + developerName).Trim("_"))
             If IsNothing(NewFolder) Then
                 NewFolder = New Global.DemandTools.FolderItem()
                 ' This builds the same untrimmed layout as LoadFolders, so with empty parts it can
@@ -312,9 +312,11 @@ Public Class MetaListing39
         ' character at Path.GetFileName, ends the loop. Entries already added stay, and nothing is
         ' reported.
         Try
-            ' Only the item collection is cleared. The name hashes keep entries from earlier
-            ' loads, and the ContainsKey checks then keep the first id stored for a name.
+            ' The item collection and the name hashes are cleared, and the ContainsKey checks
+            ' then keep the first id stored for a name within this load.
             m_rlc.Clear()
+            _mNameIdHash.Clear()
+            _mUniqueNameHash.Clear()
             Dim mef As Global.DemandTools.MetaListingItem
             For Each fileProp As Global.DemandTools.SalesforceMetaData_39.FileProperties In metaProps
                 mef = New Global.DemandTools.MetaListingItem
