@@ -698,7 +698,7 @@ Public Class DataExport
         End If
     End Sub
     Private Sub UiCheckBoxSaveBodyCheckedChanged(sender As Object, e As EventArgs) Handles UiCheckBoxSaveBody.CheckedChanged
-        UiButtonSelectDir.Enabled = UiCheckBoxSaveBody.Enabled
+        UiButtonSelectDir.Enabled = UiCheckBoxSaveBody.Checked
         LabelDirectory.Enabled = UiCheckBoxSaveBody.Checked
     End Sub
     Private Sub UiButtonSelectDirClick(sender As Object, e As EventArgs) Handles UiButtonSelectDir.Click
