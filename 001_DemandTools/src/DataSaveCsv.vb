@@ -104,8 +104,10 @@ Public Class DataSaveCsv
         End Get
     End Property
     Public Sub ExportData()
-        ' The writer stays open across all pages and is closed only after the last one.
+        ' The writer stays open across all pages and is closed after the last one, or when an
+        ' exception is thrown.
         writer = New CsvWriter(In_FileName, CType(In_CsvSep, Char), Encoding)
+        Try
         writer.Settings.TextQualifier = CType(StartupGlobals.DTGlobalPrims.CSV_TextQualifier, Char)
         writer.Settings.ForceQualifier = StartupGlobals.DTGlobalPrims.WrapCsVtextInDoubleQuotes
 
@@ -133,12 +135,24 @@ Public Class DataSaveCsv
         gwCRM.FetchXmlObject = gwCRM.GenerateDynamicsFetchXml(In_CrmEntity, In_FieldSelectDataTable, In_FilterTable, False)
         Out_StartTime = Now
         gwCRM.GetEntityRecords()
+        Catch
+            CloseWriter()
+            Throw
+        End Try
+    End Sub
+
+    Private Sub CloseWriter()
+        If writer IsNot Nothing Then
+            writer.Close()
+            writer = Nothing
+        End If
     End Sub
 
     Private Sub gwCRM_fetchDone() Handles gwCRM.GetEntityRecordsWithFetchXml_Done
 
         ' The header is written once, after the formatted and logical names are appended, so it
         ' lines up with every data line.
+        Try
         If _firstPass Then
             For Each tName As String In gwCRM.FormattedFields
                 ReDim Preserve In_FieldSelectFields(In_FieldSelectFields.Length)
@@ -173,6 +187,10 @@ Public Class DataSaveCsv
             Me.Out_Done = True
             RaiseEvent Done()
         End If
+        Catch
+            CloseWriter()
+            Throw
+        End Try
 
 
 
