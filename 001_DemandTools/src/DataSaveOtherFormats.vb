@@ -126,7 +126,8 @@ Public Class DataSaveOtherFormats
 
             Next singleEnt
         Catch ex As Exception
-
+            Me.Out_HasError = True
+            Me.Out_ErrorMsg = ex.Message
         End Try
 
 
@@ -164,7 +165,7 @@ Public Class DataSaveOtherFormats
                 If wValString.Length > 0 AndAlso Not wValString.ToLower.Equals("error") Then
 
                     ' The encoded binary field goes to its own file and is not stored in the row.
-                    If Me.In_ExportField.Length > 0 AndAlso currentPullField.ToLower.Equals(Me.In_ExportField) Then
+                    If Me.In_ExportField.Length > 0 AndAlso currentPullField.ToLower.Equals(Me.In_ExportField.ToLower) Then
                         '  Save a binary
                         Dim arr() As Byte = System.Convert.FromBase64String(wValString)
                         ' The file name is taken from another field of the same record.
@@ -179,7 +180,8 @@ Public Class DataSaveOtherFormats
 
                 End If
             Catch ex As Exception
-
+                Me.Out_HasError = True
+                Me.Out_ErrorMsg = ex.Message
             End Try
 
         Next iCol
