@@ -20,7 +20,7 @@ Public Class DateRangeFinder
     Public Sub New(useCSV As Boolean, fieldName As String, inputFileName As String, tableName As String)
         Try
             If useCSV Then
-                Dim valueCsv As New CsvReader(inputFileName)
+                Using valueCsv As New CsvReader(inputFileName)
                 valueCsv.Settings.CaseSensitive = False
                 valueCsv.ReadHeaders()
                 While valueCsv.ReadRecord()
@@ -33,8 +33,9 @@ Public Class DateRangeFinder
                     End If
 
                 End While
+                End Using
             Else
-                Dim ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
+                Using ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
                 Using ddaDatabase As IVistaDBDatabase = ddaConnection.OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                     Using ddaTable As IVistaDBTable = ddaDatabase.OpenTable(tableName, True, False)
                         ddaTable.First()
@@ -48,6 +49,7 @@ Public Class DateRangeFinder
                             ddaTable.Next()
                         End While
                     End Using
+                End Using
                 End Using
             End If
 
