@@ -70,15 +70,28 @@ Public Class DeleteMetaData39
             If IsNothing(_delMetaFullNameArray) Then
                 Exit Sub
             End If
-            ' If this call throws, the queued names and _deleteIndex are kept, so the next flush
-            ' sends them again.
+            ' If this call throws, each queued name is recorded as a failed DeleteResult and the
+            ' queue is cleared.
             For Each deleteResult As SalesforceMetaData_39.DeleteResult In metaBinding.deleteMetadata("Report", _delMetaFullNameArray)
                 DeleteErrors.Add(deleteResult)
             Next
             _deleteIndex = 0
-            ReDim _delMetaFullNameArray(0)
+            _delMetaFullNameArray = Nothing
         Catch ex As Exception
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("Report Edit", "Delete Reports", "Report", ex.Message)
+            If Not IsNothing(_delMetaFullNameArray) Then
+                For Each failedName As String In _delMetaFullNameArray
+                    Dim failedResult As New SalesforceMetaData_39.DeleteResult
+                    failedResult.fullName = failedName
+                    failedResult.success = False
+                    Dim failedError As New SalesforceMetaData_39.Error
+                    failedError.message = ex.Message
+                    failedResult.errors = New SalesforceMetaData_39.Error() {failedError}
+                    DeleteErrors.Add(failedResult)
+                Next
+            End If
+            _deleteIndex = 0
+            _delMetaFullNameArray = Nothing
         End Try
     End Sub
 
