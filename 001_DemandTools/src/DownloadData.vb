@@ -24,7 +24,7 @@ Public Class DownloadData
             Return m_DownloadObject
         End Get
         Set(ByVal value As String)
-            m_DownloadObject = value
+            m_DownloadObject = String.Empty
             Me.UiComboBoxChangeObject.Text = value
             ' Setting this property runs the same path as the Use Object button, so the same
             ' validation messages appear and the field and criteria controls are rebuilt for the
