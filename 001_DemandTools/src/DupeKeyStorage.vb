@@ -154,9 +154,9 @@ Public Class DupeKeyStorage
     ''' put 40 first.
     ''' </summary>
     Public Function CompareTo(other As DupeKeyStorage) As Integer Implements IComparable(Of DupeKeyStorage).CompareTo
-        If Me.Multiplier.Equals(0) = True Then
+        If Me.Multiplier.Equals(0) = True AndAlso Not other.Multiplier.Equals(0) Then
             Return -1
-        ElseIf other.Multiplier.Equals(0) Then
+        ElseIf other.Multiplier.Equals(0) AndAlso Not Me.Multiplier.Equals(0) Then
             Return 1
         End If
         If Me.Multiplier < other.Multiplier Then
