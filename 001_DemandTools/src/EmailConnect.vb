@@ -414,7 +414,7 @@ Public Class EmailConnect
         If dtGetCount.IDS_Done Then
             nRecords.Text = dtGetCount.IDS_totalCount.ToString("N0")
         End If
-        If dtGet.IDS_Done Then
+        If dtGetCount.IDS_Done And dtGet.IDS_Done Then
             DownloadStatus.Visible = False
             DownloadStatus.SendToBack()
             timeLabel.Text = CalculateTime()
@@ -471,8 +471,8 @@ Public Class EmailConnect
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButtonProcessRecords.Click
         Try
             If CheckObjects() Then
-                getDataCount()
-                getReqData()
+                getDataCount().GetAwaiter().GetResult()
+                getReqData().GetAwaiter().GetResult()
 
                 If CheckProcessRecords() = True Then
 
@@ -596,6 +596,11 @@ Public Class EmailConnect
 
         dds.DeSerializeFromFile(fName, loadedStore, whereSerialize.GetType())
         whereSerialize = CType(loadedStore, DTdataStore.EmailConnectStore)
+        If whereSerialize Is Nothing Then
+            util.dtBatchMsgBox(ShowPrompts, "Scenario cannot be loaded - Error loading scenario", "EmailConnect", "Load Scenario")
+            If BatchMode Then util.EndDemandTools(False)
+            Return
+        End If
 
         ' Any ObjectType other than "lead" (case ignored), including an empty one, loads as
         ' Contact.
@@ -1066,6 +1071,9 @@ Public Class EmailConnect
             End If
         Catch ex As Exception
             StartupGlobals.DTGlobalLogFile.WriteException(ex)
+            UiButtonVerifyRecords.Enabled = True
+            UiButtonBack.Enabled = True
+            util.dtBatchMsgBox(ShowPrompts, "EmailConnect could not complete the verification: " & ex.Message, "EmailConnect")
         Finally
             If BatchMode Then util.EndDemandTools(False)
         End Try
