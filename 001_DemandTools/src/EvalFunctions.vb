@@ -38,14 +38,22 @@ Public Class EvalFunctions
 		Return DateAndTime.Today
 	End Function
 
+	Private randomSeeded As Boolean = False
+
 	Public Function random_0to1() As Double
-		' Randomize reseeds from the system timer on every call.
-		Randomize()
+		' Randomize seeds from the system timer on the first call only.
+		If Not randomSeeded Then
+			Randomize()
+			randomSeeded = True
+		End If
 		Return util.Convert2Double(Rnd())
 	End Function
 
 	Public Function random_0to100() As Integer
-		Randomize()
+		If Not randomSeeded Then
+			Randomize()
+			randomSeeded = True
+		End If
 		' CInt rounds, so results run from 0 to 100 inclusive, and 0 and 100 each come up about
 		' half as often as the other values.
 		Return CInt(Rnd() * 100)
@@ -267,11 +275,11 @@ Public Class EvalFunctions
 			' Only these DateAdd interval codes are passed on to DateAdd.
 			Dim ValidIntervals() As String = {"d", "h", "m", "n", "q", "s", "ww", "yyyy"}
 			If Not util.InListArray(IntervalString, ValidIntervals, True) Then
-				Return CDate("")
+				Return DateTime.MinValue
 			End If
 			Return DateAdd(IntervalString, ValueToAdd, DateToEffect)
 		Catch ex As Exception
-			Return CDate("")
+			Return DateTime.MinValue
 		End Try
 	End Function
 
