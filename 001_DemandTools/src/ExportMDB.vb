@@ -18,6 +18,7 @@ Public Class ExportMDB
     Private tableIdx As Integer = 0
     Private dtGet As New sForceDT
     Private WithEvents StatTimer As Timers.Timer = New Timers.Timer
+    Private statLock As New Object
 
     Public Sub New()
         'interval and enabled
@@ -113,6 +114,10 @@ Public Class ExportMDB
         'Do the main work
         Me.Status = "Building base MDB file"
         BuildDB()
+        If Not String.IsNullOrEmpty(Me.errorStatus) Then
+            Me.Done = True
+            Exit Sub
+        End If
 
         Me.Status = "Opening base MDB file"
         ''Open Connection
@@ -126,6 +131,7 @@ Public Class ExportMDB
             Next
             oConn.Close()
         Catch ex As Exception
+            Me.errorStatus = ex.Message
             oConn.Close()
         End Try
         Me.Done = True
@@ -184,8 +190,10 @@ Public Class ExportMDB
         logEntry.DemandToolsComponent = "DataExport"
         logEntry.SalesforceObject = tabName
         DTGlobalLogFile.WriteLog(logEntry)
-        m_PercentDone = 100
-        StatTimer.Enabled = False
+        SyncLock statLock
+            m_PercentDone = 100
+            StatTimer.Enabled = False
+        End SyncLock
 
         ' Marks the downloaded rows as unchanged before they are copied into the file.
         myDS.Tables(tabName).AcceptChanges()
@@ -226,7 +234,7 @@ Public Class ExportMDB
                                 ' locale.
                                 valSql.Append("#" & dink.ToString("yyyy-MM-dd HH:mm:ss") & "#")
                             Case Else
-                                valSql.Append(dr(thisCol))
+                                valSql.Append(Convert.ToString(dr(thisCol), System.Globalization.CultureInfo.InvariantCulture))
                         End Select
                         valSql.Append(",")
                     End If
@@ -244,6 +252,9 @@ Public Class ExportMDB
                 Next
                 cmdIns.ExecuteNonQuery()
             Catch ex As Exception
+                DTGlobalLogFile.QuickWriteLogEntry("DataExport", "Error inserting row", tabName, ex.Message)
+                DTGlobalLogFile.IncrementErrorCount()
+                Me.errorStatus = ex.Message
             End Try
             ' This counts every row tried, including rows whose insert failed, so the log below
             ' reports cCount - 1 rows.
@@ -261,14 +272,16 @@ Public Class ExportMDB
     ''' Raised on a thread pool thread while a download is running.
     ''' </summary>
     Private Sub TimerExport_Tick(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles StatTimer.Elapsed
-        Me.PercentDone = dtGet.PercentDone
+        SyncLock statLock
+            If StatTimer.Enabled Then Me.PercentDone = dtGet.PercentDone
+        End SyncLock
     End Sub
     Private Sub BuildDB()
         Dim newCat As ADOX.Catalog = New ADOX.Catalog()
 
-        ' Any existing file at this path is deleted before the name is checked.
-        If Dir(m_dbName).Length > 0 Then Kill(m_dbName)
         Me.errorStatus = ""
+        createTable = Nothing
+        tableIdx = 0
 
         ' The name must end in ".mdb", in any case, and be at least five characters long, e.g.
         ' "a.mdb".
@@ -281,6 +294,9 @@ Public Class ExportMDB
             Me.errorStatus = "Invalid export tables"
             Exit Sub
         End If
+
+        ' Any existing file at this path is deleted once the name has been checked.
+        If Dir(m_dbName).Length > 0 Then Kill(m_dbName)
 
         Try
             Me.Status = ("Building database")
@@ -307,6 +323,7 @@ Public Class ExportMDB
             'Release the catalog
             newCat = Nothing
         Catch excep As Exception
+            Me.errorStatus = excep.Message
             MsgBox("Error")
         End Try
 
