@@ -23,6 +23,7 @@ Public Class FIDS_CompareSFDCtoInputData
         Dim comparer As New caseInsensitiveComparer()
         Dim singleEnt As New Collections.Specialized.ListDictionary(comparer)
         Try
+            If qResults.records IsNot Nothing Then
             For RECidx As Integer = 0 To qResults.records.GetUpperBound(0)
 
                 sObj = qResults.records(RECidx)
@@ -39,6 +40,7 @@ Public Class FIDS_CompareSFDCtoInputData
                 'now we need to compare data in entity with each match rule to see if there is an existing record match
                 checkSingleObject(singleEnt)
             Next
+            End If
 
             ' FillDone is set after every batch, but Done is raised only after the last one.
             FillDone = True
@@ -48,7 +50,11 @@ Public Class FIDS_CompareSFDCtoInputData
 
 
         Catch ex As Exception
-
+            ' As after a good batch, Done is raised only after the last one, and only once.
+            If Not FillDone Then
+                FillDone = True
+                If IsNothing(qResults) OrElse qResults.done Then RaiseEvent Done()
+            End If
         End Try
     End Sub
 
