@@ -134,9 +134,10 @@ Public Class FIDS_SelectIntoMatchSet
                 ' The next batch is fetched while the previous batch is still being filled. The
                 ' wait that follows keeps to one fill at a time, in order.
                 IDS_outSet = globalSforce.queryMore(IDS_outSet.queryLocator)
-                While (fillDataContainer.FillDone = False)
+                While (fillDataContainer.FillDone = False) And Not IDS_Cancelled
                     System.Threading.Thread.Sleep(100)
                 End While
+                If IDS_Cancelled Then Exit While
 
 
                 ' Assigning to the WithEvents field moves the Done handler to the new container.
@@ -208,13 +209,18 @@ Public Class FillFindIdsContainer
                 End If
                 checkSingleObject(singEnt)
             Next
-            ' FillDone is set only after every record in the batch has been processed.
+            ' FillDone is set after every record in the batch has been processed, or when the batch fails.
             FillDone = True
             If QResults.done Then
                 RaiseEvent Done()
             End If
         Catch ex As Exception
             'catch any errors
+            DTGlobalLogFile.WriteException(ex, "FoundMatches")
+            If Not FillDone Then
+                FillDone = True
+                If QResults.done Then RaiseEvent Done()
+            End If
         End Try
     End Sub
 
@@ -250,8 +256,8 @@ Public Class FillFindIdsContainer
         Dim newDupeKey As String = String.Empty
         Dim curVal As String
         'go through each step
-        Try
-            For Each singStep As DTdataStore.FidsMatchingStep In Matches
+        For Each singStep As DTdataStore.FidsMatchingStep In Matches
+            Try
                 newDupeKey = ""
                 For Each matchDS As DataRow In singStep.MatchDataSet.Tables(singStep.objectType).Rows
                     curPos = CStr(matchDS("MatchField"))
@@ -271,9 +277,10 @@ Public Class FillFindIdsContainer
 
                 ' Records only keys already registered. Keys not in the dictionary are ignored.
                 ParentMatchTsDictionary.UpdateIfKeyExists(CStr(singStep.StepNumber) & "@" & newDupeKey, CStr(singStep.StepNumber), CStr(singleEnt("Id")))
-            Next
-        Catch ex As Exception
-        End Try
+            Catch ex As Exception
+                DTGlobalLogFile.WriteException(ex, "FoundMatches")
+            End Try
+        Next
 
     End Sub
 
