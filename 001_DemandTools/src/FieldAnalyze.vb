@@ -1453,9 +1453,6 @@ Public Class FieldAnalyze
 
         setForm.ShowDialog()
         If Not setForm.IsCancelled Then
-            'remove all old range data
-            deleteRowsFromDataTable(_mFieldDataSet.Tables(_mSfdcObject + "_extra"), "Field = '" + fieldName + "' AND GraphData")
-
             ' get rangearray for filter
             Dim ranges() As Long = New Long(setForm.RangeDataSet.Tables("Range").Rows.Count) {}
             For count = 0 To setForm.RangeDataSet.Tables("Range").Rows.Count - 1
@@ -1463,6 +1460,8 @@ Public Class FieldAnalyze
             Next
             ranges(UBound(ranges)) = CLng(setForm.RangeDataSet.Tables("Range").Rows(setForm.RangeDataSet.Tables("Range").Rows.Count - 1)("MaxVal"))
             If validate Then
+                'remove all old range data
+                deleteRowsFromDataTable(_mFieldDataSet.Tables(_mSfdcObject + "_extra"), "Field = '" + fieldName + "' AND GraphData")
                 Dim queryFromDatabase As Boolean = False
                 ' In bulk mode, a field already sent to PowerGrid passes False as the finder's
                 ' first argument and other fields pass True. The file name always follows
