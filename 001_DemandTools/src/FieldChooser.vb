@@ -11,7 +11,7 @@ Public Class FieldChooser
     Private m_SelectedDisplayType As String = ""
     Private m_SelectedReference As String = ""
     Private m_ObjectType As String
-    Private m_location As Point
+    Private m_location As Point?
     Private m_minimumUI As Boolean = False
     Private TopWhereField As WhereField = Nothing
     Private m_UseSpecialFields As Boolean = False
@@ -241,7 +241,7 @@ Public Class FieldChooser
         End If
     End Sub
     Private Sub FieldChoser_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If Not IsNothing(m_location) Then Me.Location = m_location
+        If m_location.HasValue Then Me.Location = m_location.Value
         ' Each Load clears the flag, so a reused form starts out not cancelled, and a value set
         ' before showing is lost.
         Me.m_EscapeCancel = False
