@@ -988,7 +988,7 @@ Public Class FieldRules
                         'loop through score card to determine what fields it contains
                         Dim scoreTableFields() As String = getFieldList(scoreTable)
 
-                        For Each Fld As String In scoreTableFields
+                        For Each Fld As String In If(scoreTableFields, New String() {})
                             ' An empty result means the field is not in the current metadata.
                             If util.getMetaFieldVariableExtended2(inMeta, Fld, "field").Equals("") Then
                                 warningMsgBuilder.Append("The field " & Fld & " used in the custom scoring rule " & scoreTable.TableName & " for the fields: ")
@@ -1136,7 +1136,7 @@ Public Class FieldRules
 
         ' Tables(0) is the field rule table: buildStorageDataSet creates it first, and scoring
         ' tables are only added after it.
-        For Each F As DataRow In m_MainData.Tables(0).Select("RuleId = 2")
+        For Each F As DataRow In m_MainData.Tables(0).Select("RuleId IN (2,18)")
             If util.DbVarAsString(F("value"), F("SoapType")).length = 0 Then
                 m_FieldRuleSaveError = "The field " & F("Field") & " is using the constant rule but no value has been set."
                 Return False
