@@ -136,6 +136,7 @@ Public Class FieldRulesData
                     c = c + 1
                 End If
             Next
+            If IsNothing(retVals) Then retVals = New singleFieldRule() {}
             Array.Sort(retVals, sfrComp)
             Return retVals
         End Get
@@ -203,14 +204,15 @@ Public Class FieldRulesData
     '''<param name="Key">the dictionary Id of the rule</param>
     '''<param name="Item">the field rule to add</param>
     Public Sub AddCheck(ByVal Key As String, ByVal Item As singleFieldRule)
-        ' A String key is a different Hashtable key from the Integer key that Add stores, so
-        ' "5" and 5 become separate entries. On overwrite NameHash is not touched, so
+        ' The String key is converted to the Integer key that Add stores, so "5" and 5 are
+        ' the same entry. On overwrite NameHash is not touched, so
         ' ItemByName still answers to the old rule name.
-        If IsNothing(Dictionary.Item(Key)) Then
-            Dictionary.Add(Key, Item)
-            NameHash.Add(Item.Rule.ToLower, Key)
+        Dim intKey As Integer = CInt(Key)
+        If IsNothing(Dictionary.Item(intKey)) Then
+            Dictionary.Add(intKey, Item)
+            NameHash.Add(Item.Rule.ToLower, intKey)
         Else
-            Dictionary.Item(Key) = Item
+            Dictionary.Item(intKey) = Item
         End If
     End Sub
 
