@@ -4,6 +4,7 @@ Public Class FieldSelection
     Private WithEvents FieldTable As System.Data.DataTable
     Private m_HideFieldName As Boolean = False
     Dim popCur As New PopCursor
+    Private m_PopFont As New Font("Microsoft Sans Serif", 9, FontStyle.Bold Or FontStyle.Italic)
     Private m_ShowRelationships As Boolean = True
 
     Public WriteOnly Property VisualStyleInfo() As DTGlobals.VisualStyleInformation
@@ -157,7 +158,7 @@ Public Class FieldSelection
                 rowCompare = CStr(fRow("Field"))
             End If
         Next
-        m_FieldDataSet.AcceptChanges()
+        inDS.AcceptChanges()
     End Sub
 
     Public Sub FieldSelectSetData_fromSTD(ByRef stdFieldDataSet As System.Data.DataSet, ByVal stdObject As String, ByVal ScenarioVersion As Double)
@@ -542,7 +543,7 @@ Public Class FieldSelection
                 If colPos.Index < 2 Then
                     With popCur
                         .popType = PopCursor.epopType.Text
-                        .Font = New Font("Microsoft Sans Serif", 9, FontStyle.Bold Or FontStyle.Italic)
+                        .Font = m_PopFont
                         .Opacity = 0.8
                         .popText = CStr(GridEXFields.GetRow(GridEXFields.RowPositionFromPoint(gPoint.X, gPoint.Y)).DataRow("Field"))
                         .PopIt()
