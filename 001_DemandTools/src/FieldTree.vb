@@ -167,7 +167,7 @@ Public Class FieldTree
     Public Sub ft_SelectFirstNode()
         Try
             ' Errors, such as an empty tree, are ignored and leave the selection unchanged.
-            TreeViewField.SelectedNode = TreeViewField.Nodes(0).FirstNode
+            TreeViewField.SelectedNode = TreeViewField.Nodes(0)
         Catch ex As Exception
         End Try
     End Sub
@@ -414,6 +414,7 @@ Public Class FieldTree
                     'If expanded, do not  to build subnodes. It just takes too long.
                     If Not IsNothing(ftntemp) Then
                         If ftntemp.GetNodeCount(False) <= 1 Then
+                            ftntemp.Nodes.Clear()
                             BuildSubNodes(ftntemp)
                         End If
                     End If
@@ -531,8 +532,8 @@ Public Class FieldTree
             'Set W7 Style Scrollbar
             TreeViewField.ScrollBarVisualStyle = LidorSystems.IntegralUI.Style.VisualStyle.Windows7
         End If
-        ' Only the backing field is reset; TreeViewField.CheckBoxes is not changed here.
-        m_showChecks = False
+        ' The backing field follows TreeViewField.CheckBoxes, which is not changed here.
+        m_showChecks = TreeViewField.CheckBoxes
 
         ' This resets the relationship depth limit that BuildSubNodes uses.
         MaxNodeDepth = 4
