@@ -80,10 +80,12 @@ Public Class FindGridEx
         End Select
     End Sub
     Public Sub HideFindForm()
+        If MGridEx IsNot Nothing Then MGridEx.HideSelection = _originalHideSelect
         Me.Visible = False
         Me.SendToBack()
     End Sub
     Private Sub UiButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButtonClose.Click
+        If MGridEx IsNot Nothing Then MGridEx.HideSelection = _originalHideSelect
         Me.Visible = False
         Me.SendToBack()
     End Sub
@@ -119,12 +121,12 @@ Public Class FindGridEx
         End Try
     End Sub
     Private Sub ForceFormOnMainForm()
-        If Not Parent.Bounds.Contains(Bounds) Then
-            If (Bounds.X < Parent.Bounds.X) Then
-                Me.Location = New Point((Parent.Bounds.X), Me.Location.Y)
+        If Not Parent.ClientRectangle.Contains(Bounds) Then
+            If (Bounds.X < Parent.ClientRectangle.X) Then
+                Me.Location = New Point((Parent.ClientRectangle.X), Me.Location.Y)
             End If
-            If (Bounds.X + Bounds.Width > Parent.Bounds.X + Parent.Bounds.Width) Then
-                Me.Location = New Point(((Parent.Bounds.X + Parent.Bounds.Width) - Bounds.Width), Me.Location.Y)
+            If (Bounds.X + Bounds.Width > Parent.ClientRectangle.X + Parent.ClientRectangle.Width) Then
+                Me.Location = New Point(((Parent.ClientRectangle.X + Parent.ClientRectangle.Width) - Bounds.Width), Me.Location.Y)
             End If
         End If
     End Sub
@@ -175,7 +177,7 @@ Public Class FindGridEx
 
     Private Sub UiGroupBox4_MouseDown(sender As Object, e As MouseEventArgs) Handles UiGroupBoxFind.MouseDown
         If e.Button.Equals(MouseButtons.Left) Then
-            m_CurrentCursor = Cursor
+            If Cursor IsNot Cursors.SizeAll Then m_CurrentCursor = Cursor
             Cursor = Cursors.SizeAll
             ' The press point inside the group box, which fills the control at (0, 0), is kept so
             ' the box does not jump under the cursor while dragging.
@@ -199,7 +201,7 @@ Public Class FindGridEx
             Dim newPoint As New Point(p.X - m_CursorOffset.X, p.Y - m_CursorOffset.Y)
             ' A move that would put any edge outside the parent is dropped, not clamped, so the
             ' box stays where it was.
-            If newPoint.X > 0 And newPoint.X + Width < Parent.Bounds.X + Parent.Bounds.Width And newPoint.Y > 0 And newPoint.Y + Height < Parent.Bounds.Y + Parent.Bounds.Height Then Location = newPoint
+            If newPoint.X > 0 And newPoint.X + Width < Parent.ClientSize.Width And newPoint.Y > 0 And newPoint.Y + Height < Parent.ClientSize.Height Then Location = newPoint
         End If
     End Sub
 
