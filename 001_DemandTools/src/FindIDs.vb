@@ -203,24 +203,24 @@ Partial Public Class FindIDs_2
             GridEXFIDS.Layouts.Add(parentLayout)
             GridEXFIDS.CurrentLayout = GridEXFIDS.Layouts(MainTable)
 
-            ' This sets ColumnAutoResize to False on every rebuild, whatever CheckBoxGridFit
+            ' This sets ColumnAutoResize on every rebuild to match what CheckBoxGridFit
             ' shows.
-            GridEXFIDS.ColumnAutoResize = False
+            GridEXFIDS.ColumnAutoResize = CheckBoxGridFit.Checked
             GridEXFIDS.GroupByBoxVisible = True
 
             'assign Ds
             GridEXFIDS.SetDataBinding(InputData.Tables(MainTable), "")
 
             LoadGridGrouping()
-            ' Any exception from binding onward is swallowed, and BatchFindIDsDone is then not
-            ' raised. GridExToSearch is still assigned either way.
+            ' Any exception from binding onward is passed to the caller, and BatchFindIDsDone is
+            ' then not raised.
             If BatchMode Then
                 RaiseEvent BatchFindIDsDone()
             End If
 
 
         Catch ex As Exception
-
+            Throw
         End Try
         FindGridEx1.GridExToSearch = GridEXFIDS
 
