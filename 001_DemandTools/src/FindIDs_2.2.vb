@@ -159,10 +159,11 @@ Partial Public Class FindIDs_2
     End Property
 
     Public Sub FillDedupeObjects()
-        ' Runs once per panel. isLoaded is set even when listing the objects failed, so a failed
-        ' fill is not retried.
+        ' Runs once per panel. isLoaded is set only when listing the objects succeeded, so a failed
+        ' fill is retried.
         If isLoaded Then Exit Sub
         Dim Objects As salesforce.Sforce.DescribeGlobalSObjectResult
+        Dim listFailed As Boolean = False
         Me.Refresh()
 
         Try
@@ -177,7 +178,12 @@ Partial Public Class FindIDs_2
         Catch ex As Exception
             ' The error is shown only when both the global and the panel prompt settings allow it.
             ' The combo may be left partly filled.
-            If StartupGlobals.DTGlobalUserVars.ShowPrompts = True AndAlso Me.ShowPrompts = True Then MsgBox("Error accessing data from salesforce", MsgBoxStyle.Critical, "DemandTools")
+            listFailed = True
+            If StartupGlobals.DTGlobalUserVars.ShowPrompts = True AndAlso Me.ShowPrompts = True Then
+                MsgBox("Error accessing data from salesforce", MsgBoxStyle.Critical, "DemandTools")
+            Else
+                StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("FindID's", "", "", "Error accessing data from salesforce: " & ex.Message)
+            End If
         End Try
 
         ' Bulk is disabled for organizations whose type begins with "prof".
@@ -187,7 +193,7 @@ Partial Public Class FindIDs_2
 
         nextPrev(0)
 
-        isLoaded = True
+        If Not listFailed Then isLoaded = True
     End Sub
     ''' <summary>
     ''' Bulk mode does not load the data into the grid and accepts CSV only. It hides relationship
