@@ -70,12 +70,12 @@ Partial Public Class FindIDs_2
 
             If SaveFileScenario.ShowDialog() = DialogResult.OK Then
                 MasterStore.SerializeToFile(MasterStoreFindIDsMulti, SaveFileScenario.FileName, MasterStoreFindIDsMulti.GetType)
+                CurrentScenarioFile = SaveFileScenario.FileName
             End If
         Else
             MsgBox("Error saving scenario: " & MasterStoreFindIDsMulti.ErrorMessage, vbExclamation, "Error saving scenario")
         End If
 
-        CurrentScenarioFile = SaveFileScenario.FileName
         hst_snMain.ShowFormTxt()
 
     End Sub
@@ -487,6 +487,7 @@ Partial Public Class FindIDs_2
         If (usingBulkWarningPreviouslyLoaded Or MasterStoreFindIDsMulti.useBulk) AndAlso (Not Me.__DataImport1.DataFileNameFull.ToLower.EndsWith("csv")) Then
             If MsgBox("You can only use CSV files as input data for when you are using the Bulk API.  Load as non-bulk?", vbOKCancel, Nothing) = vbOK Then
                 MasterStoreFindIDsMulti.useBulk = False
+                usingBulkWarningPreviouslyLoaded = False
             Else
                 Exit Sub
             End If
