@@ -375,7 +375,7 @@ Partial Public Class FindIDs_2
                 copyTopRow(upRow, thisRow)
                 For Each fMatch As DTdataStore.FidsMatchingStep In scen.Matches
 
-                    If (matchCount > IntegerMultiNumberMatches.Value) Then Exit For
+                    If (matchCount >= IntegerMultiNumberMatches.Value) Then Exit For
                     If exType = DTConstants.FindIDsExportType.WriteAllMatchesFromFirstStep And matchStepNumber >= 0 Then Exit For
                     For Each matchRow As DataRow In upRow.GetChildRows(m_Object & "DisplayRel" & fMatch.StepNumber)
                         If Not allMatchedIDs.Contains(matchRow("Id").ToString) Then
@@ -386,7 +386,7 @@ Partial Public Class FindIDs_2
                             matchCount += 1
                             matchStepNumber = fMatch.StepNumber
                             allMatchedIDs.Add(matchRow("Id"), matchRow("Id"))
-                            If (matchCount > IntegerMultiNumberMatches.Value) Then Exit For
+                            If (matchCount >= IntegerMultiNumberMatches.Value) Then Exit For
                         End If
                     Next
 
