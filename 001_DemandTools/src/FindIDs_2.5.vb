@@ -162,13 +162,16 @@ Partial Public Class FindIDs_2
 
         ' fields and nonMatchFields are never assigned in this method. The header rows written
         ' below depend on this call filling them.
+        Try
         BuildSingleLineExportDataCsvHeader(fields, nonMatchFields, outFields, outColumns, outParentIDs)
         ' add the header row
         exFile.WriteRecord(fields)
 
         LoadSingleLinePerMatchExportDataSetToCsv(exFile, outFields, outColumns, exportType)
 
+        Finally
         exFile.Close()
+        End Try
         ' The path in the message has spaces replaced with "~". The same text goes to the log and
         ' to any batch task.
         msg = "Find ID's export is complete and the results have been saved in the file:  file://" & exWriter.FileName.Replace(" ", "~")
@@ -179,6 +182,7 @@ Partial Public Class FindIDs_2
           ' path unless date or time is appended.
           NonFname = getUniqueNonMatchFileName(exWriter.FileName)
           Dim nfExFile As DataStreams.Csv.CsvWriter = New DataStreams.Csv.CsvWriter(NonFname, exWriter.CSVcomma, DTGlobalPrims.CSV_Encoding)
+          Try
           nfExFile.Settings.TextQualifier = DTGlobalPrims.CSV_TextQualifier
           nfExFile.Settings.ForceQualifier = DTGlobalPrims.WrapCSVtextInDoubleQuotes
 
@@ -189,7 +193,9 @@ Partial Public Class FindIDs_2
             CopyRowsToCsv(nfExFile, r, outParentIDs)
             nfExFile.EndRecord()
           Next
+          Finally
           nfExFile.Close()
+          End Try
           msg = msg & vbCrLf & vbCrLf & "Non-Matches have been saved in the file:  file://" & NonFname.Replace(" ", "~")
         End If
       Else
@@ -256,6 +262,7 @@ Partial Public Class FindIDs_2
         exFile.Settings.TextQualifier = DTGlobalPrims.CSV_TextQualifier
         exFile.Settings.ForceQualifier = DTGlobalPrims.WrapCSVtextInDoubleQuotes
 
+        Try
         ' get the base field arraylists for the fist two parts of the export
         Dim outFields As New ArrayList
         Dim outMultiFields As New ArrayList
@@ -267,7 +274,9 @@ Partial Public Class FindIDs_2
 
         LoadMultiLinePerMatchExportDataSetToCsv(exFile, outFields, outMultiFields, exportType)
 
+        Finally
         exFile.Close()
+        End Try
       Else
 
         exportTable = "FoundIDs_" & m_Object
