@@ -348,11 +348,12 @@ Public Class FindMatches
   End Sub
 
   Private Sub ObjectTimerTick(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
-    ' Cancel stops the timer but does not exit. The error and done checks below still run in this
+    ' Cancel stops the timer and exits, so the error and done checks below do not run in this
     ' tick.
     If Me.Cancel Then
       fIdsGet.killSelect()
       DownLoadTimer.Enabled = False
+      Exit Sub
     End If
     If fIdsGet.IDS_Error Then
       DownLoadTimer.Enabled = False
@@ -447,6 +448,7 @@ Public Class FindMatches
     If Me.Cancel Then
       RetreiveProc.killSelect()
       DisplayDownloadTimer.Enabled = False
+      Exit Sub
     End If
     ' Errors are checked only once the retrieve reports done.
     If RetreiveProc.IDS_Done = False Then
