@@ -50,6 +50,8 @@ Public Class FindReplaceGridEx
         Dim i As Int32 = 0 'searchable column string array index
         Dim j As Int32 = 0 'replaceable column string array index
         UiComboBoxField.Items.Clear()
+        _mSearchableColumns = Nothing
+        _mReplaceableColumns = Nothing
         ' Value -1 marks Entire Grid, and column items carry an index of zero or more. ReplaceAll
         ' and FindNext test for a negative value.
         UiComboBoxField.Items.Add("Entire Grid", -1)
@@ -161,8 +163,8 @@ Public Class FindReplaceGridEx
             Dim newScreenLocation As New Point(ParentCurrentCursorPos.X - m_CursorOffset.X, ParentCurrentCursorPos.Y - m_CursorOffset.Y)
             ' A move that would cross an edge is dropped, not clamped, so the panel stays at its
             ' last accepted spot. Because the tests are strict, X or Y of zero is also rejected.
-            If newScreenLocation.X > 0 And newScreenLocation.X + Width < Parent.Bounds.X + Parent.Bounds.Width And
-               newScreenLocation.Y > 0 And newScreenLocation.Y + Height < Parent.Bounds.Y + Parent.Bounds.Height Then
+            If newScreenLocation.X > 0 And newScreenLocation.X + Width < Parent.ClientSize.Width And
+               newScreenLocation.Y > 0 And newScreenLocation.Y + Height < Parent.ClientSize.Height Then
                 Location = newScreenLocation
             End If
         End If
@@ -223,6 +225,10 @@ Public Class FindReplaceGridEx
                 ' SetSearchReplaceFields. A single chosen column is checked only for being
                 ' editable.
                 fieldsToSearch = _mReplaceableColumns
+                If fieldsToSearch Is Nothing Then
+                    MsgBox("You cannot replace in this grid")
+                    Exit Sub
+                End If
             Else
                 If MGridEx.CurrentTable.Columns(UiComboBoxField.SelectedItem.Text).EditType = EditType.NoEdit Then
                     MsgBox("You cannot replace in this column")
@@ -244,33 +250,36 @@ Public Class FindReplaceGridEx
             ' Every write in the loop below happens while binding is suspended, and
             ' ResumeGridExBinding must follow them.
             pGrid.SuspendGridExBinding() 'Somehow it was getting into a recursive loop
-            ' DataTable.Select honors CaseSensitive, so this governs which rows the filter
-            ' returns. It is set back to False after the loop.
-            If _UiCheckBoxMatchCase.Checked Then
-                dt.CaseSensitive = True
-            End If
+            Try
+                ' DataTable.Select honors CaseSensitive, so this governs which rows the filter
+                ' returns. It is set back to False after the loop.
+                If _UiCheckBoxMatchCase.Checked Then
+                    dt.CaseSensitive = True
+                End If
 
-            For Each onefield In fieldsToSearch
-                ' With Exact Match off, finding O'Brien in a Name column builds "Name LIKE
-                ' '*O''Brien*'", and 50% becomes '*50[%]*' so the percent sign is matched
-                ' literally.
-                x = dt.Select(findString.Replace("#FIELD#", onefield).Replace("#VALUE#", EscapeFilterValue(TextBoxFind.Text, Not UiCheckBoxExactMatch.Checked)))
-                For Each dr In x
-                    orgValue = CStr(dr(onefield))
-                    newValue = Replace(orgValue, TextBoxFind.Text, TextBoxReplace.Text, 1, -1, CompareMethod.Text)
-                    ' Only cells whose text actually changes are counted, so replacing a value
-                    ' with itself reports zero cells.
-                    If Not newValue.Equals(orgValue) Then
-                        dr(onefield) = newValue
-                        replaceCount += 1
-                        If Not fieldsAffected.ContainsKey(onefield) Then fieldsAffected.Add(onefield, onefield)
-                    End If
+                For Each onefield In fieldsToSearch
+                    ' With Exact Match off, finding O'Brien in a Name column builds "Name LIKE
+                    ' '*O''Brien*'", and 50% becomes '*50[%]*' so the percent sign is matched
+                    ' literally.
+                    x = dt.Select(findString.Replace("#FIELD#", onefield).Replace("#VALUE#", EscapeFilterValue(TextBoxFind.Text, Not UiCheckBoxExactMatch.Checked)))
+                    For Each dr In x
+                        orgValue = CStr(dr(onefield))
+                        newValue = Replace(orgValue, TextBoxFind.Text, TextBoxReplace.Text, 1, -1, If(UiCheckBoxMatchCase.Checked, CompareMethod.Binary, CompareMethod.Text))
+                        ' Only cells whose text actually changes are counted, so replacing a value
+                        ' with itself reports zero cells.
+                        If Not newValue.Equals(orgValue) Then
+                            dr(onefield) = newValue
+                            replaceCount += 1
+                            If Not fieldsAffected.ContainsKey(onefield) Then fieldsAffected.Add(onefield, onefield)
+                        End If
+                    Next
                 Next
-            Next
-            If _UiCheckBoxMatchCase.Checked Then
-                dt.CaseSensitive = False
-            End If
-            pGrid.ResumeGridExBinding()
+            Finally
+                If _UiCheckBoxMatchCase.Checked Then
+                    dt.CaseSensitive = False
+                End If
+                pGrid.ResumeGridExBinding()
+            End Try
             MGridEx.Row = -3
             MGridEx.Refresh()
 
@@ -334,7 +343,7 @@ Public Class FindReplaceGridEx
                 Dim colString As String = MGridEx.SelectedItems(0).SelectedCells(0).Value
                 ' The replacement is worked out before the edit check, but it is only written when
                 ' the cell is editable and the text changed.
-                Dim replacedString As String = Replace(colString, TextBoxFind.Text, TextBoxReplace.Text, 1, -1, CompareMethod.Text)
+                Dim replacedString As String = Replace(colString, TextBoxFind.Text, TextBoxReplace.Text, 1, -1, If(UiCheckBoxMatchCase.Checked, CompareMethod.Binary, CompareMethod.Text))
                 If MGridEx.SelectedItems(0).SelectedCells(0).EditType = EditType.NoEdit Then
                     LabelWarning.Text = "Cannot edit value in this cell"
                     My.Computer.Audio.PlaySystemSound(Media.SystemSounds.Asterisk) 'error beep just in case approving a batch replace
@@ -445,13 +454,13 @@ Public Class FindReplaceGridEx
     ''' <remarks></remarks>
     Private Sub ForceFormOnMainForm()
         ' Makes sure that the panel doesnt get stretched off the screen if they stretch the grid
-        If Parent.Bounds.Contains(Bounds) = False Then
+        If Parent.ClientRectangle.Contains(Bounds) = False Then
             ' Only the horizontal position is corrected; a panel extending past the bottom is left
             ' where it is.
-            If Bounds.X < Parent.Bounds.X Then Location = New Point(Parent.Bounds.X, Location.Y)
+            If Bounds.X < Parent.ClientRectangle.X Then Location = New Point(Parent.ClientRectangle.X, Location.Y)
             ' Right overflow shifts the panel left so its right edge meets the parent's right
             ' edge.
-            If (Bounds.X + Bounds.Width) > (Parent.Bounds.X + Parent.Bounds.Width) Then Location = New Point((Parent.Bounds.X + Parent.Bounds.Width) - Bounds.Width, Location.Y)
+            If (Bounds.X + Bounds.Width) > (Parent.ClientRectangle.X + Parent.ClientRectangle.Width) Then Location = New Point((Parent.ClientRectangle.X + Parent.ClientRectangle.Width) - Bounds.Width, Location.Y)
         End If
     End Sub
 
