@@ -210,17 +210,20 @@ Public Class FoundDuplicates
     End Property
 
     Public Sub Remove(objectId As String)
-        ' objectId has to be present in IdLookupHash.
-        Dim keyName As String = Me.IdLookupHash.Item(objectId).ToString
+        ' An objectId no longer in IdLookupHash (its set was already dropped) gives an empty key
+        ' and no set, so nothing more is done.
+        Dim keyName As String = Convert.ToString(Me.IdLookupHash.Item(objectId))
         Dim dupSetObj As DupeSet = Me.Item(keyName)
         Me.IdLookupHash.Remove(objectId) 'we remove the id from the IdLookupHash.
         If IsNothing(dupSetObj) Then Exit Sub
         'lets find this Id in the DupeSet and remove it
         dupSetObj.Ids = (From s As String In dupSetObj.Ids Where s <> objectId).ToArray
+        dupSetObj.Count = dupSetObj.Ids.Length
         ' A set left with a single Id no longer groups anything. It is dropped, and the remaining
         ' Id is recorded.
         If dupSetObj.Ids.Length = 1 Then '/ no more matched groups for this object.
             RemovedIdsDueToNonDownloadedRecords.Add(dupSetObj.Ids(0))
+            If Object.Equals(Me.IdLookupHash.Item(dupSetObj.Ids(0)), dupSetObj.Key) Then Me.IdLookupHash.Remove(dupSetObj.Ids(0))
             Me.Dictionary.Remove(dupSetObj.Key)
         End If
 
