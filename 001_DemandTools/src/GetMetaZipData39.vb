@@ -66,7 +66,7 @@ Public Class GetMetaZipData39
                 ' Stays Nothing when no id matches, so callers get Nothing rather than an empty
                 ' array. Matches keep their listing order.
                 Dim filteredList() As SalesforceMetaData_39.FileProperties = Nothing
-                For Each X In _finalMetaFileProperties
+                For Each X In If(_finalMetaFileProperties, New SalesforceMetaData_39.FileProperties() {})
                     If _mLimitByIds.ContainsKey(X.id) Then
                         ReDim Preserve filteredList(lCt)
                         filteredList(lCt) = X
@@ -216,7 +216,7 @@ Public Class GetMetaZipData39
             mdq(0).type = _mMetaRootFolder
             _mStatus = "Accessing available " & _mMetaListType & " metadata"
             MetaFileProperties = MetaDataBinding.listMetadata(mdq, util.Convert2DoubleUsCulture(StartupGlobals.DTGlobalPrims.MetaDataApiVersion))
-            For cc As Integer = 0 To MetaFileProperties.Count - 1
+            For cc As Integer = 0 To If(IsNothing(MetaFileProperties), 0, MetaFileProperties.Count) - 1
                 ' Because c is reset to 0 after each call, this ReDim shrinks mdq back to one
                 ' element, so each call carries only the current group.
                 ReDim Preserve mdq(c)
@@ -291,9 +291,9 @@ Public Class GetMetaZipData39
                         _mStatus = "Saving metadata ZIP file to: " & SaveZipFileCurrentName
 
                         ' FileMode.Create overwrites a file left from an earlier run.
-                        Dim sr As New System.IO.FileStream(SaveZipFileCurrentName, IO.FileMode.Create)
-                        sr.Write(rslt.zipFile, 0, rslt.zipFile.Length)
-                        sr.Close()
+                        Using sr As New System.IO.FileStream(SaveZipFileCurrentName, IO.FileMode.Create)
+                            sr.Write(rslt.zipFile, 0, rslt.zipFile.Length)
+                        End Using
 
 
                         updateLastModifiedDateInZipFile(astr, MetaPropStorage, SaveZipFileCurrentName)
