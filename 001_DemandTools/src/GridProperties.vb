@@ -54,7 +54,7 @@ Public Class GridProperties
 
     Private Sub pgrPropertyGrid1_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles pgrPropertyGrid1.PropertyValueChanged
         Try
-            lblLabel1.Text = e.ChangedItem.Label & " changed from " & e.OldValue & " to: " & e.ChangedItem.Value
+            lblLabel1.Text = e.ChangedItem.Label & " changed from " & Convert.ToString(e.OldValue) & " to: " & Convert.ToString(e.ChangedItem.Value)
         Catch ex As Exception
         End Try
     End Sub
