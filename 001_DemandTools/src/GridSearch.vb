@@ -264,9 +264,9 @@ Public Class GridSearch
     ''' gives a plain text input.
     ''' </summary>
     Private Function ValueSelectorTypeFromField(ByVal fName As String) As String
-        Dim displayType As String = sfUtility.getFieldMetaDataRow(Me.m_Object, fName.Split(New Char() {"."c}))("displayType")
-        Dim fldReference As String = util.DbVarAsString(sfUtility.getFieldMetaDataRow(Me.m_Object, fName.Split(New Char() {"."c}))("reference"))
         Try
+            Dim displayType As String = sfUtility.getFieldMetaDataRow(Me.m_Object, fName.Split(New Char() {"."c}))("displayType")
+            Dim fldReference As String = util.DbVarAsString(sfUtility.getFieldMetaDataRow(Me.m_Object, fName.Split(New Char() {"."c}))("reference"))
             Select Case displayType.ToLower
                 Case "multipicklist", "picklist", "boolean" : Return "picklist"
                 Case "int", "double", "currency", "percent" : Return "Number"
