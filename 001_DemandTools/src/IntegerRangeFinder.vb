@@ -30,7 +30,7 @@ Public Class IntegerRangeFinder
         Try
 
             If useCSV Then
-                Dim valueCsv As New CsvReader(inputFileName)
+                Using valueCsv As New CsvReader(inputFileName)
                 valueCsv.Settings.CaseSensitive = False
                 valueCsv.ReadHeaders()
                 While valueCsv.ReadRecord()
@@ -42,8 +42,9 @@ Public Class IntegerRangeFinder
                         IncrementNullCount()
                     End If
                 End While
+                End Using
             Else
-                Dim ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
+                Using ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
                 Using ddaDatabase As IVistaDBDatabase = ddaConnection.OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                     Using ddaTable As IVistaDBTable = ddaDatabase.OpenTable(tableName, True, False)
                         ddaTable.First()
@@ -57,6 +58,7 @@ Public Class IntegerRangeFinder
                             ddaTable.Next()
                         End While
                     End Using
+                End Using
                 End Using
             End If
 
@@ -247,7 +249,7 @@ Public Class IntegerRangeFinder
 
         ' A top gap wider than 1 merges the last slot into the previous one, giving one count per
         ' interval. With boundaries 2..9 the gap is 1, so 9 keeps its own slot.
-        If (RangeArray(RangeArray.Length - 1) - RangeArray(RangeArray.Length - 2)) > 1 Then
+        If RangeArray.Length > 1 AndAlso (RangeArray(RangeArray.Length - 1) - RangeArray(RangeArray.Length - 2)) > 1 Then
             'put last in with second to last
             RangeCounts(RangeCounts.Length - 2) += RangeCounts(RangeCounts.Length - 1)
             ReDim Preserve RangeCounts(RangeCounts.Length - 2)
