@@ -292,6 +292,12 @@ Public Class JunkFilter
     ''' </summary>
     Private Sub GridEXJunk_DropDownHide(sender As Object, e As DropDownHideEventArgs) Handles GridEXJunk.DropDownHide
         Dim senderGrid As GridEX = CType(sender, GridEX)
+        Dim PrevObject As String = ""
+        Try
+            PrevObject = util.DbVarAsString(GridEXJunk.CurrentRow.DataRow("sfdcobject"))
+        Catch ex As Exception
+
+        End Try
         GridEXJunk.UpdateData()
         m_GridDataSet.AcceptChanges()
         Try
@@ -299,7 +305,7 @@ Public Class JunkFilter
 
                 Case "sfdcobject"
                     ''Reset Field we changed the table
-                    Dim CurVal As String = util.DbVarAsString(GridEXJunk.CurrentRow.DataRow("sfdcobject"))
+                    Dim CurVal As String = PrevObject
                     senderGrid.UpdateData()
 
                     If Not util.DbVarAsString(GridEXJunk.CurrentRow.DataRow("sfdcobject")).ToLower.Equals(CurVal.ToLower) Then
@@ -681,6 +687,9 @@ Public Class JunkFilter
         userValue = MsgBox("Are you sure you want to delete the filter table: " & UiComboBoxFilter.Text, MsgBoxStyle.YesNo, "Delete Filter")
         If userValue = MsgBoxResult.Yes Then
             Try
+                For Each metaRow As DataRow In GridDataSet.Tables("AlvoRix__Meta").Select("TableName = '" & UiComboBoxFilter.Text.Replace("'", "''") & "'")
+                    metaRow.Delete()
+                Next
                 GridDataSet.Tables.Remove(UiComboBoxFilter.Text)
                 GridDataSet.AcceptChanges()
                 ' Clearing CurrentFilter makes UpdateFilterPullDownList select the first remaining
@@ -729,6 +738,7 @@ Public Class JunkFilter
         Dim rowNum As Integer = 1
         For Each dTable As DataTable In GridDataSet.Tables
             If Not dTable.TableName.ToLower.Equals("alvorix__meta") Then
+                rowNum = 1
                 ''Looping through valid filter tables
                 For Each fieldRow As DataRow In dTable.Rows
 
@@ -831,7 +841,7 @@ Public Class JunkFilter
         GridEXJunk.Row = GridEXJunk.RowCount - 1
 
         ''Set the active column to the salesforce object
-        GridEXJunk.Col = 1
+        GridEXJunk.Col = 2
         GridEXJunk.CurrentCellDroppedDown = True
 
 
