@@ -79,6 +79,7 @@ Public Class JunkFilterUI
                     i += 1
                 End If
             Next
+            ReDim Preserve strReturn(i - 1)
             Return strReturn
         End Get
     End Property
@@ -208,7 +209,7 @@ Public Class JunkFilterUI
             ' On cancel, the dialog's data set replaces the cached one and nothing is written, so
             ' the file keeps the last confirmed state.
             m_junkFilterDataSet = junkFilterForm.GridDataSet
-            m_junkFilterDataSet.AcceptChanges()
+            m_junkFilterDataSet.RejectChanges()
         End If
     End Sub
 
