@@ -45,8 +45,8 @@ Public Class LM_FillContainer
         singleEnt = New System.Collections.Specialized.ListDictionary(comparer)
 
 
-        ' FillDone turns True only when every record of this batch was processed without an
-        ' exception.
+        ' FillDone turns True only when the whole batch was read without an exception. A record
+        ' whose keys cannot be built is left out by checkSingleObject and does not stop the batch.
         FillDone = False
         Try
             '--------------------------------------------------------------------
@@ -80,6 +80,7 @@ Public Class LM_FillContainer
                 RaiseEvent Done()
             End If
         Catch ex As Exception
+            RaiseEvent Done()
         End Try
     End Sub
 
