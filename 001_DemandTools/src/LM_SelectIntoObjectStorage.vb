@@ -534,7 +534,7 @@ Public Class LM_SelectIntoObjectStorage
             curCount += qr.records.GetLength(0)
 
             While retVal
-                If qr.done Then
+                If qr.done OrElse IsCancelled Then
                     retVal = False
                 Else
                     ' The next batch is fetched while the previous one is still being filled.
