@@ -197,9 +197,9 @@ Partial Public Class LeadConverstionCtl
             ge.IncludeCollapsedRows = True
             ge.GridEX = gridEXLeadConvert
             ' FileMode.Create replaces any existing file of the same name.
-            Dim fs As New System.IO.FileStream(SelectedFile, System.IO.FileMode.Create)
-            ge.Export(fs)
-            fs.Close()
+            Using fs As New System.IO.FileStream(SelectedFile, System.IO.FileMode.Create)
+                ge.Export(fs)
+            End Using
             If BatchMode Then
                 DTGlobalLogFile.QuickWriteLogEntry("Lead Conversion", "Formatted file saved", "Lead", "File saved as: " & SelectedFile)
                 If DemandTools.StartupGlobals.DTGlobalPrims.CreateBatchTasks Then
@@ -556,6 +556,7 @@ Partial Public Class LeadConverstionCtl
     ''' </summary>
     Private Sub LeadResults(ByVal fileName As String)
         Dim dsw As New DataStreams.Csv.CsvWriter(fileName)
+        Try
         Dim objString As String = ""
         Dim cLine(9) As String
 
@@ -601,7 +602,9 @@ Partial Public Class LeadConverstionCtl
             cLine(9) = item.ErrorMsg
             dsw.WriteRecord(cLine)
         Next
-        dsw.Close()
+        Finally
+            dsw.Close()
+        End Try
 
     End Sub
 
