@@ -196,9 +196,9 @@ Partial Public Class LeadConverstionCtl
 
                 If IsNothing(selectCampaignComboLead.uIComboBoxUser.SelectedValue) Then
                     controlData.ErrorArray.Add("Screen 1: Campaign not selected")
-                    If uICheckBoxLimitByCampaignStatus.Checked = True AndAlso IsNothing(uIComboBoxLeadCampaignStatus.SelectedValue) Then
-                        controlData.ErrorArray.Add("Screen 1: Campaign status not provided")
-                    End If
+                End If
+                If uICheckBoxLimitByCampaignStatus.Checked = True AndAlso IsNothing(uIComboBoxLeadCampaignStatus.SelectedValue) Then
+                    controlData.ErrorArray.Add("Screen 1: Campaign status not provided")
                 End If
 
                 controlData.LeadCampaign = selectCampaignComboLead.uIComboBoxUser.SelectedValue
@@ -456,6 +456,7 @@ Partial Public Class LeadConverstionCtl
         Catch ex As Exception
             controlData.ErrorArray.Add("Could not serialize scenario file")
             controlData.loadStatus = LeadConvertScenarioLoadStatus.catchError
+            Return controlData
         End Try
 
 
