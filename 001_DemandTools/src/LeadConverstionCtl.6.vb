@@ -19,13 +19,13 @@ Partial Public Class LeadConverstionCtl
 					Me.uICheckBoxUseBulk.Checked = False
 					Exit Sub
 				End If
-				Me.whereCondLeads.wc_ShowRelatedFields = False
-				Me.whereCondLeads.SetupWhere()
-				Me.WhereCondContacts.wc_ShowRelatedFields = False
-				Me.WhereCondContacts.SetupWhere()
-				Me.WhereCondAccounts.wc_ShowRelatedFields = False
-				Me.WhereCondAccounts.SetupWhere()
 			End If
+			Me.whereCondLeads.wc_ShowRelatedFields = False
+			Me.whereCondLeads.SetupWhere()
+			Me.WhereCondContacts.wc_ShowRelatedFields = False
+			Me.WhereCondContacts.SetupWhere()
+			Me.WhereCondAccounts.wc_ShowRelatedFields = False
+			Me.WhereCondAccounts.SetupWhere()
 		Else
 			' Turning bulk access off makes related fields available again and rebuilds each field
 			' tree.
