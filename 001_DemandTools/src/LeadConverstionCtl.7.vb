@@ -101,8 +101,8 @@ Partial Public Class LeadConverstionCtl
             If sfUtility.tabExists(Me.DisplayDataSet, "Account") Then
                 AddKeysToChildData("Account", Me.getAccountData.KeyStorage)
             End If
-            Me.DisplayDataSet.AcceptChanges()
         End If
+        Me.DisplayDataSet.AcceptChanges()
 
 
         Me.SelectDefaultChildValue()
