@@ -503,7 +503,8 @@ Partial Public Class LeadConverstionCtl
                         If (screenColumn.DataMember.ToLower.StartsWith("crmfusion__") Or screenColumn.DataMember.ToLower.Equals("view")) = False Then
                             MasterMenu.MenuItems.Add("Copy", New System.EventHandler(AddressOf CopyCellClick))
 
-                            If getMetaFieldValue(DTGlobalMetaData.MetaDataTable("Lead"), screenColumn.DataMember, "updateable").ToLower.Equals("true") Then
+                            Dim metaTableKey As String = gridEXLeadConvert.CurrentTable.Key.ToLower
+                            If getMetaFieldValue(DTGlobalMetaData.MetaDataTable(If(metaTableKey = "accountrel", "Account", If(metaTableKey = "contactrel", "Contact", "Lead"))), screenColumn.DataMember, "updateable").ToLower.Equals("true") Then
                                 MasterMenu.MenuItems.Add("Update Value in Salesforce", New System.EventHandler(AddressOf SalesforceEditClick))
                             End If
                         End If
