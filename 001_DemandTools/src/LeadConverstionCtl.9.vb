@@ -223,7 +223,7 @@ Partial Public Class LeadConverstionCtl
     Private Sub LeadGridResumeBinding()
         gridEXLeadConvert.SetDataBinding(DisplayDataSet.Tables("Lead"), "")
         ' The scroll position is restored only if the row still exists after rebinding.
-        If _gridFirstRowDisplay <= gridEXLeadConvert.RowCount Then
+        If _gridFirstRowDisplay < gridEXLeadConvert.RowCount Then
             gridEXLeadConvert.FirstRow = _gridFirstRowDisplay
         End If
     End Sub
