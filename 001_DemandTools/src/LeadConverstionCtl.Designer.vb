@@ -1884,7 +1884,7 @@ Partial Class LeadConverstionCtl
         '
         'SaveGrid
         '
-        Me.SaveGrid.DefaultExt = "Excel Files|*.xls"
+        Me.SaveGrid.DefaultExt = "xls"
         '
         'CommandCheckAll2
         '
