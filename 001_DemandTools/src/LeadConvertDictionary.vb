@@ -287,9 +287,9 @@ Public Class LeadConvertDictionary
                 _readyToMergeList.Add(singleLead.LeadId)
             End If
         Next
-        ' / is floating-point division, and the result is rounded on assignment. For example, 25
-        ' leads at 10 per batch give 3.5, stored as 4.
-        _totalGroupCount = (_readyToMergeList.Count / MaxConvertCount) + 1
+        ' \ is integer division, rounded up by adding MaxConvertCount - 1 first. For example, 25
+        ' leads at 10 per batch give 3, and no leads give 0.
+        _totalGroupCount = (_readyToMergeList.Count + MaxConvertCount - 1) \ MaxConvertCount
         _totalRecordCount = _readyToMergeList.Count
     End Sub
 
