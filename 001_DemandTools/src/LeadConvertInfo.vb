@@ -81,7 +81,7 @@ Public Class LeadConvertInfo
         Dim test() As salesforce.Sforce.sObject
 
         UiComboBoxLeadStatus.Items.Clear()
-        test = sfConnection.SOQLtoSObjectArray("SELECT Id,masterlabel FROM LeadStatus WHERE isconverted = true ORDER BY IsDefault, SortOrder")
+        test = sfConnection.SOQLtoSObjectArray("SELECT Id,masterlabel FROM LeadStatus WHERE isconverted = true ORDER BY IsDefault DESC, SortOrder")
         For Each eTest As salesforce.Sforce.sObject In test
             ' The query's fields come back as raw XML elements, so the label is found by element
             ' name, ignoring case.
