@@ -151,8 +151,8 @@ Public Class LeadSettings
                 End If
                 UiCheckBoxCreateTask.Checked = value.CreateCompletedTask
                 UiCheckBoxCreateEmail.Checked = value.CreateEmailForContactOwner
-                ' Task fields are restored only when CreateCompletedTask is set.
-                If value.CreateCompletedTask Then
+                ' Task fields are restored when CreateCompletedTask or CreateEmailForContactOwner is set.
+                If value.CreateCompletedTask Or value.CreateEmailForContactOwner Then
                     Me.CompletedTaskOwner = value.CompletedTaskOwner
                     If value.CompletedTaskOwner.Equals(LeadConvertTaskOwner.customOwner) Then
                         SelectUserComboTaskOwner.uIComboBoxUser.SelectedValue = value.CompletedTaskGivenOwnerId
