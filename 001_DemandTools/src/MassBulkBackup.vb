@@ -202,11 +202,12 @@ Public Class MassBulkBackup
                 Dim finalFileName As String = getFinalFileName(sdExport.FileName, UiCheckBoxAppendDate.Checked, UiCheckBoxAppendTime.Checked)
                 If IO.File.Exists(finalFileName) Then
                     Try
-                        Kill(sdExport.FileName)
+                        Kill(finalFileName)
                     Catch ex As Exception
                         MsgBox("Could not erase that file")
                         LabelExportFileName.Text = ""
                         ExportFileName = ""
+                        Exit Sub
                     End Try
                 End If
                 If sdExport.FileName.Length > 0 Then
@@ -338,7 +339,7 @@ Public Class MassBulkBackup
                         n.SelectedImageIndex = 2
                     Case DTConstants.BulkLoadTableStatus.Success
                         n.ImageIndex = 4
-                        n.SelectedImageIndex = 5
+                        n.SelectedImageIndex = 4
                     Case DTConstants.BulkLoadTableStatus.Failed
                         n.ImageIndex = 5
                         n.SelectedImageIndex = 5
@@ -542,9 +543,9 @@ Public Class MassBulkBackup
             Me.SaveScenario.Filter = "BulkBackup Scenarios|*.BBxml"
             If SaveScenario.ShowDialog = Windows.Forms.DialogResult.OK Then
                 s.SerializeToFile(CObj(i), SaveScenario.FileName, i.GetType)
+                CurrentScenarioFile = SaveScenario.FileName
+                hst_snMain.ShowFormTxt()
             End If
-            CurrentScenarioFile = SaveScenario.FileName
-            hst_snMain.ShowFormTxt()
         Catch ex As Exception
             MsgBox("Error saving scenario")
         End Try
@@ -588,6 +589,7 @@ Public Class MassBulkBackup
             Else
                 ' Only objects already in the list can be checked. Scenario tables missing from
                 ' the list are ignored.
+                UiCheckBoxExportAllTables.Checked = False
                 util.clearCLB(Me.CLBObjects)
                 For n As Integer = 0 To CLBObjects.Items.Count - 1
                     If util.InListArray(CLBObjects.Items.Item(n).ToString, i.ExportTables, False) Then
