@@ -99,29 +99,20 @@ Partial Public Class MassEffectNew
 
         'setup the columns
         inSertTable = Me._massUpdateDataSet.Tables(Me._massUpdateTable)
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_UpdateID") Then
-            inSertTable.Columns.Add(Me._currentObject & "_UpdateID", GetType(String)).SetOrdinal(0)
-        Else
-            ' When the column already exists, its values are reset so results from an earlier run
-            ' do not show up in the failed view.
-            For Each outRow As DataRow In inSertTable.Rows
-                outRow(Me._currentObject & "_UpdateID") = ""
-            Next
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_UpdateID") Then
+            ' When the column already exists in the source, it is renamed, for example to
+            ' Account_UpdateID_Old1, so its values are kept. It keeps that new name afterwards.
+            inSertTable.Columns(Me._currentObject & "_UpdateID").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_UpdateID")
         End If
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_Success") Then
-            inSertTable.Columns.Add(Me._currentObject & "_Success", GetType(Boolean)).SetOrdinal(2)
-        Else
-            For Each outRow As DataRow In inSertTable.Rows
-                outRow(Me._currentObject & "_Success") = False
-            Next
+        inSertTable.Columns.Add(Me._currentObject & "_UpdateID", GetType(String)).SetOrdinal(0)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_Success") Then
+            inSertTable.Columns(Me._currentObject & "_Success").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_Success")
         End If
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_Error") Then
-            inSertTable.Columns.Add(Me._currentObject & "_Error", GetType(String)).SetOrdinal(3)
-        Else
-            For Each outRow As DataRow In inSertTable.Rows
-                outRow(Me._currentObject & "_Error") = ""
-            Next
+        inSertTable.Columns.Add(Me._currentObject & "_Success", GetType(Boolean)).SetOrdinal(2)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_Error") Then
+            inSertTable.Columns(Me._currentObject & "_Error").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_Error")
         End If
+        inSertTable.Columns.Add(Me._currentObject & "_Error", GetType(String)).SetOrdinal(3)
         inSertTable.AcceptChanges()
         For Each dr As DataRow In Me._massUpdateDataSet.Tables("__UpdateLinkTable").Rows
 
@@ -176,21 +167,26 @@ Partial Public Class MassEffectNew
         inSertTable = Me._massUpdateDataSet.Tables(Me._massUpdateTable)
 
         'setup the columns
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_UpsertedID") Then
-            inSertTable.Columns.Add(Me._currentObject & "_UpsertedID", GetType(String)).SetOrdinal(0)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_UpsertedID") Then
+            inSertTable.Columns(Me._currentObject & "_UpsertedID").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_UpsertedID")
         End If
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_Created") Then
-            inSertTable.Columns.Add(Me._currentObject & "_Created", GetType(Boolean)).SetOrdinal(1)
+        inSertTable.Columns.Add(Me._currentObject & "_UpsertedID", GetType(String)).SetOrdinal(0)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_Created") Then
+            inSertTable.Columns(Me._currentObject & "_Created").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_Created")
         End If
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_Success") Then
-            inSertTable.Columns.Add(Me._currentObject & "_Success", GetType(Boolean)).SetOrdinal(2)
+        inSertTable.Columns.Add(Me._currentObject & "_Created", GetType(Boolean)).SetOrdinal(1)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_Success") Then
+            inSertTable.Columns(Me._currentObject & "_Success").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_Success")
         End If
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_ExternalId") Then
-            inSertTable.Columns.Add(Me._currentObject & "_ExternalId", GetType(String)).SetOrdinal(3)
+        inSertTable.Columns.Add(Me._currentObject & "_Success", GetType(Boolean)).SetOrdinal(2)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_ExternalId") Then
+            inSertTable.Columns(Me._currentObject & "_ExternalId").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_ExternalId")
         End If
-        If Not sfUtility.colExists(inSertTable, Me._currentObject & "_Error") Then
-            inSertTable.Columns.Add(Me._currentObject & "_Error", GetType(String)).SetOrdinal(4)
+        inSertTable.Columns.Add(Me._currentObject & "_ExternalId", GetType(String)).SetOrdinal(3)
+        If sfUtility.colExists(inSertTable, Me._currentObject & "_Error") Then
+            inSertTable.Columns(Me._currentObject & "_Error").ColumnName = Me.buildUniqueColumnName(inSertTable, Me._currentObject & "_Error")
         End If
+        inSertTable.Columns.Add(Me._currentObject & "_Error", GetType(String)).SetOrdinal(4)
 
         inSertTable.AcceptChanges()
         ' The spinners are 1-based and the table rows are 0-based. Rows outside the range are
