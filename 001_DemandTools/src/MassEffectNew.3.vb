@@ -476,6 +476,7 @@ Partial Public Class MassEffectNew
                 mynode.ImageIndex = mynode.ImageIndex - 1
                 mynode.SelectedImageIndex = mynode.SelectedImageIndex - 1
             End If
+            oMassEffectSetConstant.Dispose()
         End If
 
     End Sub
