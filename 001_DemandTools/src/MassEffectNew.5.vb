@@ -206,7 +206,7 @@ Partial Public Class MassEffectNew
                 If dOmb.type = salesforce.Sforce.fieldType.id Then
                     myTreeNode = New TreeNode(dOmb.name)
                     myTreeNode.Tag = dOmb.name
-                    upsertModNode.Tag = dOmb.name
+                    undeleteModNode.Tag = dOmb.name
                     myTreeNode.ImageIndex = 0
                     myTreeNode.SelectedImageIndex = 0
                     undeleteModNode.Nodes.Add(myTreeNode)
@@ -395,7 +395,7 @@ Partial Public Class MassEffectNew
             myNodes = CType(_insertNode.Clone, TreeNode)
             myNodes.Text = "Insert"
         ElseIf UiRadioButtonUpdate.Checked Then
-            UiCheckBoxRestoreFile.Enabled = True
+            UiCheckBoxRestoreFile.Enabled = Not _nonStandardId
             myNodes = CType(_updateNode.Clone, TreeNode)
             myNodes.Text = "Update"
         ElseIf UiRadioButtonDelete.Checked Then
@@ -414,7 +414,8 @@ Partial Public Class MassEffectNew
             ' Checking the radio button raises OperationModeCheckedChanged, which calls
             ' SetOperationMode and, through it, SetTreeNodes again before this call continues.
             UiRadioButtonUpdate.Checked = True
-            UiCheckBoxRestoreFile.Enabled = True
+            TvDestination.Nodes.Clear()
+            UiCheckBoxRestoreFile.Enabled = Not _nonStandardId
             myNodes = CType(_updateNode.Clone, TreeNode)
             myNodes.Text = "Update"
         End If
