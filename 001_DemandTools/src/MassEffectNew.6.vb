@@ -72,6 +72,7 @@ Partial Public Class MassEffectNew
                 Exit Sub
             Else
                 RaiseEvent MassEffectComplete()
+                Exit Sub
             End If
 
 
