@@ -91,6 +91,7 @@ Partial Public Class MassEffectNew
             ' loop.
             TvSource.SuspendUpdate()
             TvDestination.SuspendUpdate()
+            Try
             For Each mappingNode In scenarioClass.NodeMapping
                 sourceNode = Nothing
                 tvDestinationNode = Nothing
@@ -161,8 +162,10 @@ Partial Public Class MassEffectNew
                     End If
                 End If
             Next
-            TvSource.ResumeUpdate()
-            TvDestination.ResumeUpdate()
+            Finally
+                TvSource.ResumeUpdate()
+                TvDestination.ResumeUpdate()
+            End Try
             If _nonStandardId Then
                 ' When the key is not the standard Id, the Id node's icon is reset: 2 if nothing
                 ' is mapped under it, 3 if something is.
@@ -211,8 +214,17 @@ Partial Public Class MassEffectNew
             CurrentScenarioFile = fName
             hst_snMain.ShowFormTxt()
         Catch ex As Exception
-            ' Any exception ends loading here with only a message box.
-            MsgBox("Error loading scenario: " & ex.Message)
+            ' Any exception ends loading here, with a message box or, in batch mode, a log entry.
+            If Not _batchMode Then
+                MsgBox("Error loading scenario: " & ex.Message)
+            Else
+                StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("MassEffect", "MassEffect Scenario Load Error", "", "Error loading scenario " & fName & " Error:" & ex.Message)
+                StartupGlobals.DTGlobalLogFile.ForceWriteLog()
+                If StartupGlobals.DTGlobalPrims.CreateBatchTasks Then
+                    util.MakeTask("DemandTools Batch Error", "Error loading scenario " & fName & " Error:" & ex.Message, 1)
+                End If
+                util.EndDemandTools(False)
+            End If
         End Try
     End Sub
 
