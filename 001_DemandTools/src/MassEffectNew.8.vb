@@ -48,7 +48,7 @@ Partial Public Class MassEffectNew
         Dim errorLogReader As CsvWriter
         Dim backupReader As CsvWriter
         Dim zipReaderMemory As New MemoryStream
-        Dim zipReader As ZipArchive = New ZipArchive(zipReaderMemory, ZipArchiveMode.Create)
+        Dim zipReader As ZipArchive = New ZipArchive(zipReaderMemory, ZipArchiveMode.Create, True)
         Dim exportObjectInfo As ExportObjectInformation
         Dim isApex As Boolean
         Dim zipEntry As ZipArchiveEntry
@@ -156,6 +156,9 @@ Partial Public Class MassEffectNew
             ' _massEffectDone marks the run as finished.
             If util.AssignmentRuleWarningStop("MassEffect", cObjectName, _batchMode) Then
                 _massEffectDone = True
+                meReader.Close()
+                backupReader.Close()
+                errorLogReader.Close()
                 Exit Sub
             End If
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("MassEffect", "MassEffect Started", "", "")
@@ -385,12 +388,14 @@ Partial Public Class MassEffectNew
                         Using writer = zipEntry.Open()
                             smMemstream.CopyTo(writer)
                         End Using
+                        zipReader.Dispose()
                         smMemstream = Nothing
                         'clean up
                         GC.Collect()
                         smMemstream = New MemoryStream
                         Dim backupMem As New MemoryStream
                         zipReaderMemory.CopyTo(backupMem)
+                        zipReaderMemory.Position = 0
                         ' The count passed is the rows in this batch, not counting the current
                         ' record.
                         bulkBatch = BulkJob.AddInsertBatchStream(zipReaderMemory, currentBatchCount, "zip/csv")
@@ -398,7 +403,7 @@ Partial Public Class MassEffectNew
                         ' Each batch gets a fresh archive and writer; the sent stream is handed
                         ' over, not reused.
                         zipReaderMemory = New MemoryStream
-                        zipReader = New ZipArchive(zipReaderMemory, ZipArchiveMode.Create)
+                        zipReader = New ZipArchive(zipReaderMemory, ZipArchiveMode.Create, True)
                         massEffectWriter = New CsvWriter(smMemstream, ","c, Utf8NoBom)
                         For Each rName As String In fileStrings
                             massEffectWriter.Write(rName)
@@ -544,6 +549,7 @@ Partial Public Class MassEffectNew
                                     End If
                                 Catch ex2 As Exception
                                     StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("MassEffect", cUpdateType, cObjectName, "Failed to find file or convert to base64 string. Body: " & sSaveString)
+                                    skipField = True
                                 End Try
                             End If
                         End If
@@ -563,7 +569,7 @@ Partial Public Class MassEffectNew
                                 ' boolean match values should be OR'd.  
                                 Dim cTheDataVal As String = ReadBulkXLcellCurrentValue(meReader, nModList.KeyNode.InputIndex, m.MatchField, nModList.KeyNode.MatchField, cObjectKeyPrfx)
                                 If sSaveString.Length = 0 Then
-                                    cTheDataVal = "False"
+                                    sSaveString = "False"
                                 End If
                                 ' A blank current value counts as False.
                                 If cTheDataVal.Length = 0 Then
@@ -585,7 +591,7 @@ Partial Public Class MassEffectNew
                             Case "int"
                                 If sSaveString.Length > 0 Then
                                     ' try to convert sSavestring to double
-                                    sSaveString = util.DbVarAsString(util.DbVarAsInteger(sSaveString) + ReadBulkXLcellCurrentValue(meReader, nModList.KeyNode.InputIndex, m.MatchField, nModList.KeyNode.MatchField, cObjectKeyPrfx))
+                                    sSaveString = util.DbVarAsString(util.DbVarAsInteger(sSaveString) + util.DbVarAsInteger(ReadBulkXLcellCurrentValue(meReader, nModList.KeyNode.InputIndex, m.MatchField, nModList.KeyNode.MatchField, cObjectKeyPrfx)))
                                 End If
 
                             Case "double", "currency"
@@ -693,8 +699,10 @@ Partial Public Class MassEffectNew
                     Using writer = zipEntry.Open()
                         smMemstream.CopyTo(writer)
                     End Using
+                    zipReader.Dispose()
                     Dim backupMem As New MemoryStream
                     zipReaderMemory.CopyTo(backupMem)
+                    zipReaderMemory.Position = 0
                     bulkBatch = BulkJob.AddInsertBatchStream(zipReaderMemory, currentBatchCount, "zip/csv")
                     zipReaderMemory = New MemoryStream
                     If bulkBatch Is Nothing Then
@@ -737,6 +745,7 @@ Partial Public Class MassEffectNew
                             massEffectWriter.Close()
                         End If
                         cancelFixButtons()   ' reset the buttons to their original state after an error
+                        Exit Sub
                     End If
                 End If
             End If
