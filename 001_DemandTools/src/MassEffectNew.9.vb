@@ -448,8 +448,9 @@ Partial Public Class MassEffectNew
 
     Private Function getFileBase64String(ByVal objFileName As String) As String
 
+        Dim reader As IO.FileStream = Nothing
         Try
-            Dim reader As New IO.FileStream(objFileName, IO.FileMode.Open, IO.FileAccess.Read)
+            reader = New IO.FileStream(objFileName, IO.FileMode.Open, IO.FileAccess.Read)
             Dim strBase64 As String
 
             Dim FileSize As Integer
@@ -467,6 +468,7 @@ Partial Public Class MassEffectNew
             Return strBase64
 
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             Return ""
         End Try
 
@@ -616,7 +618,8 @@ Partial Public Class MassEffectNew
 
             Return True
         Catch ex As Exception
-            ' A read failure returns False with errorMsg left unchanged.
+            ' A read failure returns False with errorMsg set to the read error.
+            errorMsg = "The input data could not be read: " & ex.Message
             Return False
         End Try
 
