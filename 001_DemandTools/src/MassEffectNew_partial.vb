@@ -160,11 +160,17 @@ Partial Public Class MassEffectNew
         ' Update and upsert need a key column mapped from the data. A constant key has input index
         ' -1 and is rejected here.
         If (_ListEntry.ToLower.Equals("update") Or (_ListEntry.ToLower.Equals("upsert"))) And collectMe.KeyNode.InputIndex < 0 Then
+            _meError = True
+            _massEffectDone = True
+            _massEffectCancelled = True
             UiProgressBarStatus.Value = 0
             bMassUpdate.Visible = True
             lblmuStatus.Text = ""
             bStop.Visible = False
             util.dtBatchMsgBox(Not _batchMode, "You are updating data but have not defined a key", "MassEffect", "", "", "", False)
+            If _batchMode Then
+                util.EndDemandTools(False)
+            End If
             Return
         End If
 
@@ -352,7 +358,7 @@ Partial Public Class MassEffectNew
                             Case "boolean"
                                 updateBoolean = ReadXLcellCurrentValue(Fid, colEl.MatchField)
                                 If ItemValue.Length = 0 Then
-                                    updateBoolean = "False"
+                                    ItemValue = "False"
                                 End If
                                 If updateBoolean.Length = 0 Then
                                     updateBoolean = "False"
