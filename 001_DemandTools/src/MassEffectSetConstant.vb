@@ -541,7 +541,8 @@ Public Class MassEffectSetConstant
             End If
             Me.Close()
         Catch ex As Exception
-
+            Me.ReturnStatus = False
+            MsgBox("The constant value could not be set: " & ex.Message, MsgBoxStyle.Information, "Can not use as constant")
         End Try
     End Sub
     Private Function makeDouble(ByVal inText As String) As String
