@@ -478,7 +478,7 @@ RuleCheckOut:
                                     Clb1.CurrentRow = currRow
                                     Clb1.FilterString = ""
                                     ' Constraints containing "xx" allow only one checked value.
-                                    If GridEXRules.CurrentRow.DataRow("match").ToString.ToLower.Contains("xx") Then Clb1.SingleSelect = True
+                                    Clb1.SingleSelect = GridEXRules.CurrentRow.DataRow("match").ToString.ToLower.Contains("xx")
                                     Clb1.FillCLB()
                                     Clb1.BringToFront()
                                     Clb1.Visible = True
@@ -500,7 +500,7 @@ RuleCheckOut:
             Case "value"
                 ' Date values are stored as text in the same "MMM dd yyyy" format the column
                 ' displays.
-                If CStr(GridEXRules.GetRow.DataRow("Type")).ToLower.Equals("date") Then
+                If CStr(GridEXRules.GetRow.DataRow("Type")).ToLower.Equals("date") AndAlso Convert.ToString(e.Value).Length > 0 Then
                     e.Value = CDate(e.Value).ToString("MMM dd yyyy")
                     Exit Sub
                 End If
@@ -566,6 +566,7 @@ RuleCheckOut:
             If util.DbVarAsString(dRow("Type")).Length * util.DbVarAsString(dRow("Match")).Length > 0 Then
 
                 Dim sRow As DataRow = getScoreRow(dRow.Item("Type"), dRow.Item("Match"))
+                If sRow Is Nothing Then Continue For
                 dRow.Item("scoreid") = sRow.Item("ScoreID")
 
                 dRow.Item("ObjectLimit") = sRow.Item("ObjectLimit")
@@ -795,6 +796,7 @@ RuleCheckOut:
             cp = mRule.MasterRulesDataSet
         Catch ex As Exception
             MsgBox("Error")
+            cp = BuildMasterRuleDataSet(m_ObjectType)
         End Try
 
     End Sub
