@@ -276,9 +276,9 @@ Public Class MatchingConditions
                     retVal.Add("Error on line " & counter.ToString & ". No mapping data")
                 End If
 
-                ' The from-object column is checked against FromObject only when ShowFromField is
-                ' set.
-                If Me.ShowFromField = True Then
+                ' The from-object column is checked against FromObject only when ShowFromObjectField
+                ' is set.
+                If Me.ShowFromObjectField = True Then
                     If util.DbVarAsString(mappingRow(FromObjectField)).Length = 0 Then
                         retVal.Add("Error on line " & counter.ToString & ". No " & m_FromObject & " field data")
                     ElseIf sfUtility.findFieldType(m_FromObject, util.DbVarAsString(mappingRow(FromObjectField)).Split("."c)) = -1 Then
