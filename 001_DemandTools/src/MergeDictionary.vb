@@ -172,12 +172,13 @@ Public Class MergeDictionary
 
   End Sub
   Public Sub AddCheck(ByVal smr As SingleMergeRequest)
-    ' This replaces a group with the same name but does not update _masterIdHash.
+    ' This replaces a group with the same name and records its master id in _masterIdHash.
     If IsNothing(Dictionary(smr.GroupName)) Then
       Dictionary.Add(smr.GroupName, smr)
     Else
       Dictionary(smr.GroupName) = smr
     End If
+    _masterIdHash(smr.MasterId) = smr.GroupName
   End Sub
   Public Sub Remove(ByVal groupName As String)
     Dictionary.Remove(groupName)
@@ -536,7 +537,7 @@ Public Class MergeDictionary
       For tI = 0 To UBound(mergeRes)
         sfmr = mergeRes(tI)
         ' Results are matched to requests by position. The group is found through _masterIdHash,
-        ' which only Add fills, so a group stored only through AddCheck is not found here.
+        ' which Add and AddCheck fill.
         sfmreq = mergeReq(tI)
         tSMR = Me.ItemByMasterId(sfmreq.masterRecord.Id)
         tSMR.SfdcError = sfmr.errors
@@ -601,7 +602,7 @@ Public Class MergeDictionary
 
 
     Catch ex As Exception
-
+      StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "Dedupe", "", "Exception: " & ex.Message)
     End Try
 
   End Sub
@@ -784,7 +785,7 @@ Public Class MergeDictionary
 
         ' DataTable filter expressions have no Now() function, so it is replaced by the current
         ' UTC time as a date literal.
-        soql = soql.Replace("Now()", "#" & Now.ToUniversalTime & "#")
+        soql = soql.Replace("Now()", "#" & Now.ToUniversalTime.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#")
         'do global get users for the updated records
         For Each tdr In ds.Tables(tRow.Item("Object")).select(soql)
           updateValues(0) = CType(tdr.Item("MasterOwnerId"), String)
