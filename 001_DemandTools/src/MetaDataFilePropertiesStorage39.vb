@@ -73,8 +73,6 @@ Public Class MetaDataFilePropertiesStorage39
                         metaFileCount += 1
                     End If
                 Next
-                metaDataZipFile.Dispose()
-            End Using
 
             ' Merge appends rows, so members already in the listing appear twice until
             ' RemoveDuplicateMembers runs.
@@ -115,9 +113,11 @@ Public Class MetaDataFilePropertiesStorage39
                 zip2.Save(Me.MetazipFile)
                 zip2.Dispose()
             End Using
+                metaDataZipFile.Dispose()
+            End Using
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -263,7 +263,9 @@ Public Class MetaDataFilePropertiesStorage39
             If removedFileCount > 0 Then
                 Using zip1 As ZipFile = ZipFile.Read(MetazipFile)
                     For Each fName As String In removedFileNames
-                        zip1.RemoveEntry(fName)
+                        If zip1.ContainsEntry(fName) Then
+                            zip1.RemoveEntry(fName)
+                        End If
                     Next
                     zip1.Save()
                     zip1.Dispose()
