@@ -127,6 +127,12 @@ Public Class ObjectPotentialMatchesDictionary
                 End If
             End If
         Next
+        ' Keys returns a copy, so entries can be removed while walking it.
+        For Each key As String In Keys
+            If killList.Contains(Item(key).ObjectId) Then
+                Dictionary.Remove(key)
+            End If
+        Next
     End Sub
 End Class
 
