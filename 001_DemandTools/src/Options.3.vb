@@ -36,8 +36,8 @@ Partial Public Class Options
         DTGlobalPrims.MassEffectBatchSize = NudMassEffect.Value
         SaveSetting("DemandTools", "Globals", "MassEffectBatchSize", NudMassEffect.Value)
 
-        If DTGlobalPrims.MassEffectBatchSize <= 10 And CheckBoxSaveMinBatchSize.Checked = False Then
-            MsgBox("Batch sizes of 10 or less will only be retained during this session", MsgBoxStyle.Exclamation, "Batch size change")
+        If DTGlobalPrims.MassEffectBatchSize < 10 And CheckBoxSaveMinBatchSize.Checked = False Then
+            MsgBox("Batch sizes below 10 will only be retained during this session", MsgBoxStyle.Exclamation, "Batch size change")
         End If
 
         DTGlobalPrims.KeepMassEffectSmallBatchSize = CheckBoxSaveMinBatchSize.Checked
