@@ -24,7 +24,7 @@ Public Class OwnerlistRangeFinder
         Try
 
             If useCSV Then
-                Dim valueCsv As New CsvReader(inputFileName)
+                Using valueCsv As New CsvReader(inputFileName)
                 valueCsv.Settings.CaseSensitive = False
                 valueCsv.ReadHeaders()
                 While valueCsv.ReadRecord()
@@ -36,8 +36,9 @@ Public Class OwnerlistRangeFinder
                         IncrementNullCount()
                     End If
                 End While
+                End Using
             Else
-                Dim ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
+                Using ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
                 Using ddaDatabase As IVistaDBDatabase = ddaConnection.OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                     Using ddaTable As IVistaDBTable = ddaDatabase.OpenTable(tableName, True, False)
                         ddaTable.First()
@@ -52,6 +53,7 @@ Public Class OwnerlistRangeFinder
                             ddaTable.Next()
                         End While
                     End Using
+                End Using
                 End Using
 
             End If
@@ -96,7 +98,7 @@ Public Class OwnerlistRangeFinder
 
     Default Public ReadOnly Property Contains(curVal As String) As Boolean
         Get
-            Return Dictionary.Contains(curVal.ToLower)
+            Return Dictionary.Contains(curVal)
         End Get
     End Property
 
