@@ -313,7 +313,7 @@ Partial Public Class PowerGrid
             newFieldTextSize = CSng(pGrid.Font.SizeInPoints * CF)
             If newFieldTextSize < 3 Then
                 newFieldTextSize = 3
-                CF = 3 / pGrid.Font.SizeInPoints * 0.75
+                CF = 3 / pGrid.Font.SizeInPoints
             End If
             pGrid.ColumnAutoResize = False
             pGrid.Font = New System.Drawing.Font("Tahoma", newFieldTextSize)
@@ -584,9 +584,10 @@ Partial Public Class PowerGrid
                         GEXE.IncludeFormatStyle = True
                         GEXE.IncludeCollapsedRows = True
                         GEXE.GridEX = pGrid
-                        Dim s As New System.IO.FileStream(SaveGrid.FileName, System.IO.FileMode.Create)
-                        GEXE.Export(s)
-                        s.Close()
+                        Using s As New System.IO.FileStream(SaveGrid.FileName, System.IO.FileMode.Create)
+                            GEXE.Export(s)
+                            s.Close()
+                        End Using
                         util.DMsgBox("Export data file has been save as:  file://" & SaveGrid.FileName.Replace(" ", "~"), "Export Grid Data")
                     End If
                 Else
@@ -647,7 +648,7 @@ Partial Public Class PowerGrid
 
             Dim depTarg As String = DTGlobalPrims.TodayScreenURL.Trim(New Char() {"/"c})
             depTarg = String.Concat(depTarg, "?OrgId=", DTGlobalUserVars.OrganizationID, "&UserId=", DTGlobalUserVars.CurrentUserID, _
-                                     "&ValidTo=", DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy"), "&ValidFrom=", DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy"), _
+                                     "&ValidTo=", DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture), "&ValidFrom=", DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture), _
                                      "&CurrentUserEmail=", DTGlobalUserVars.CurrentUserEmail, "&ToolVersion=", DTGlobalPrims.ToolVersion)
             PowerGridTodayWebBrowser.Navigate(depTarg)
             ExplorerBar1.Groups(0).Text = "Return to PowerGrid"
