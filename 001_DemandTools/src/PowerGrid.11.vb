@@ -36,10 +36,12 @@ Partial Public Class PowerGrid
       ' A criteria string of six characters or fewer counts as no criteria.
       If DownloadForm.wc3.wc_SOQL.Length <= 6 Then
         MsgBox("You must select a download criteria")
+        DownloadForm.Dispose()
         Exit Function
       Else
         If DownloadForm.FieldSelection1.FieldSelectFields.Length <= 0 Then
           MsgBox("You must select at least one field to download")
+          DownloadForm.Dispose()
           Exit Function
         End If
       End If
@@ -152,10 +154,15 @@ Public Class FieldLookups
                 lookupSOQL.Append(lookup.refLimit)
               End If
               For Each retLookup As salesforce.Sforce.sObject In sForceX.SOQLtoSObjectArray(lookupSOQL.ToString)
+                value = String.Empty
+                displayValue = String.Empty
                 For Each retElem As Xml.XmlElement In retLookup.Any
                   Select Case retElem.LocalName.ToLower
                     Case lookup.displayValue.ToLower
                       value = retElem.InnerText
+                      If lookup.displayValue.ToLower.Equals(lookup.displayField.ToLower) Then
+                        displayValue = retElem.InnerText
+                      End If
                     Case lookup.displayField.ToLower
                       displayValue = retElem.InnerText
                     Case Else
@@ -299,6 +306,9 @@ Public Class cellChangeDictionary
     fieldTypeList.Clear()
     errorCount = 0
     m_DeletedIDs = Nothing
+    m_SuccessfulDeletedIDs = Nothing
+    m_SuccessfulDeletedCellIndexes = Nothing
+    m_FailedDeletedIDs = Nothing
     m_UpdatedIDs = Nothing
     m_SaveFields = Nothing
   End Sub
@@ -390,6 +400,7 @@ Public Class cellChangeDictionary
   Public ReadOnly Property FailedDeleteIDs(Optional forceRebuild As Boolean = False) As String()
     Get
       If IsNothing(Me.m_FailedDeletedIDs) Or forceRebuild Then
+        Me.m_FailedDeletedIDs = Nothing
         Dim i As Integer = 0
         For Each changeCell As cellChange In Me.Dictionary.Values
           If changeCell.IsDeleted And Not changeCell.success Then
@@ -429,6 +440,7 @@ Public Class cellChangeDictionary
   Public ReadOnly Property SuccessfulDeletedIDs(Optional forceRebuild As Boolean = False) As String()
     Get
       If IsNothing(Me.m_SuccessfulDeletedIDs) Or forceRebuild Then
+        Me.m_SuccessfulDeletedIDs = Nothing
         Dim i As Integer = 0
         For Each changeCell As cellChange In Me.Dictionary.Values
           If changeCell.IsDeleted And i < Me.deleteRowCount And changeCell.success Then
