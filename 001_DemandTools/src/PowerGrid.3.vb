@@ -166,6 +166,7 @@ Partial Public Class PowerGrid
         Dim fieldErrors As String = String.Empty
         Dim scoreInfo As DataRow
         Dim whereSnippet As String = ""
+        Dim gridEventsSuspended As Boolean = False
         If (IsNothing(GRIDdataSet) = True) Or m_Object.Length = 0 Then
             MsgBox("No data loaded")
             Exit Sub
@@ -191,6 +192,7 @@ Partial Public Class PowerGrid
             End If
 
             Me.SuspendGridEvents()
+            gridEventsSuspended = True
 
             'Add the score column to the list of gridColumns
             Me.GridSetup_AddScoreColumn()
@@ -253,7 +255,9 @@ Partial Public Class PowerGrid
         End Try
         ' Runs after a caught failure as well, so events are always re-attached once they have
         ' been suspended.
-        Me.ResumeGridEvents()
+        If gridEventsSuspended Then
+            Me.ResumeGridEvents()
+        End If
     End Sub
 
     Private Sub ApplyJunkQuery(ByVal SQLQuery As String, ByVal FieldName As String, ByVal currentValue As String, ByVal scoreAdd As Integer, ByVal UseAnd As Boolean)
