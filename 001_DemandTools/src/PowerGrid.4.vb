@@ -182,6 +182,7 @@ Partial Public Class PowerGrid
             pgStatus.Stat_HideStatus()
             dtGET.killSelect()
             pgStatus.IsCancelled = False
+            AddHandler pGrid.FormattingRow, AddressOf GridExEvents_PGridFormattingrow
             GridTimer.Enabled = False
             Scenario_ClearScenario()
             Exit Sub
@@ -201,6 +202,7 @@ Partial Public Class PowerGrid
                 pgStatus.Visible = False
                 pgStatus.SendToBack()
                 MsgBox("There was an error downloading grid data.  Error message from Salesforce: " & dtGET.IDS_ErrorMsg, MsgBoxStyle.Critical)
+                AddHandler pGrid.FormattingRow, AddressOf GridExEvents_PGridFormattingrow
                 Scenario_ClearScenario()
                 Exit Sub
             End If
@@ -523,6 +525,11 @@ Partial Public Class PowerGrid
             RetrieveTimer.Enabled = False
             pgStatus.Stat_HideStatus()
             dtRetrieve.killSelect()
+            pgStatus.IsCancelled = False
+            Dim mergeCols As Integer = GRIDdataSet.Tables("MergeData").Columns.Count
+            ReDim Preserve getFields(getFields.Length - mergeCols)
+            ReDim Preserve getTypes(getTypes.Length - mergeCols)
+            GRIDdataSet.Tables.Remove("MergeData")
             Exit Sub
         End If
 
