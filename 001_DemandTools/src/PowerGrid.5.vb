@@ -421,6 +421,8 @@ Partial Public Class PowerGrid
     Private Sub CopyPaste_ClearSelectedCells()
 
         Dim plist As New Generic.List(Of PasteValueData)
+        Dim clearError As Boolean = False
+        Dim clearErrorMessage As String = ""
         Dim pvdata As PasteValueData
         Dim idRow As System.Data.DataRow
         For Each selItem As Janus.Windows.GridEX.GridEXSelectedItem In pGrid.SelectedItems
@@ -448,13 +450,19 @@ Partial Public Class PowerGrid
                             idRow(idItem.Key) = DBNull.Value
                         End If
                     Catch ex As Exception
-
+                        clearError = True
+                        clearErrorMessage = ex.Message
                     End Try
 
                 Next
             Next
             ResumeGridExBinding()
             UpdateStatusDisplay()
+
+            If clearError Then
+                MsgBox("There was an error clearing some of the values." & vbCrLf & vbCrLf & _
+                       "Error: " & clearErrorMessage)
+            End If
 
         End If
 
@@ -539,12 +547,14 @@ Partial Public Class PowerGrid
 
                     'do column-by-column
                     While cValIndex < selColumns.Length
-                        Try
-                            pvdata.ChangeList.Add(New KeyValuePair(Of String, String)(selColumns(cValIndex), cVals(cValIndex).Trim))
-                        Catch ex As Exception
-                            pasteError = True
-                            pasteErrorMessage = ex.Message
-                        End Try
+                        If Not pGrid.CurrentTable.Columns(selColumns(cValIndex)).EditType.Equals(EditType.NoEdit) Then
+                            Try
+                                pvdata.ChangeList.Add(New KeyValuePair(Of String, String)(selColumns(cValIndex), cVals(cValIndex).Trim))
+                            Catch ex As Exception
+                                pasteError = True
+                                pasteErrorMessage = ex.Message
+                            End Try
+                        End If
                         cValIndex += 1
                     End While
 
@@ -563,7 +573,7 @@ Partial Public Class PowerGrid
                         pGrid.Row = rCount + gridRowIndex
                         ' This stops when the clipboard rows run out or the grid ends. pGrid.Row
                         ' only moves while it is below the last row.
-                        While gridRowIndex <= pGrid.RowCount And remainingRows > 0
+                        While rCount + gridRowIndex < pGrid.RowCount And remainingRows > 0
 
                             cVals = CopyPaste_GetArrayRow(clipData, gridRowIndex)
 
@@ -626,7 +636,7 @@ Partial Public Class PowerGrid
                 UpdateStatusDisplay()
 
             End If
-            If isSingleCell > 0 Then
+            If isSingleCell >= 0 Then
                 pGrid.Row = isSingleCell
                 pGrid.Col = isSingleColumn
                 pGrid.EditMode = EditMode.EditOff
