@@ -294,6 +294,9 @@ Partial Public Class PowerGrid
         If pgStatus.IsCancelled Then
             MsgBox("Contact move cancelled")
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("PowerGrid", "Move Contact to new Account", m_Object, "Contact move cancelled")
+            pgStatus.Stat_HideStatus()
+            pgStatus.SendToBack()
+            pgStatus.IsCancelled = False
             Exit Sub
         End If
 
