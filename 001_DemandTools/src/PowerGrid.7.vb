@@ -14,10 +14,10 @@ Partial Public Class PowerGrid
 
 
     Private Sub RowEvents_AddConvertErrorsWarnings(ByRef lcRes() As LeadConvertResult)
-        ' Every result is logged, and failed conversions also have their Salesforce errors
+        ' Successful conversions are logged, and failed conversions have their Salesforce errors
         ' written.
         For Each lErr As LeadConvertResult In lcRes
-            DTGlobalLogFile.WriteLog(RowEvents_GetLeadConvDat(lErr))
+            If lErr.success Then DTGlobalLogFile.WriteLog(RowEvents_GetLeadConvDat(lErr))
             If Not lErr.success Then DTGlobalLogFile.WriteSalesforceErrors(lErr.errors, "Mass Lead Convert", "Convert", lErr.leadId, "")
         Next
     End Sub
@@ -106,6 +106,11 @@ Partial Public Class PowerGrid
             ' The row Id is read from the first selected cell, because every cell in a selected
             ' item belongs to the same data row.
             bRow("id") = row.SelectedCells(0).Row.DataRow("Id")
+            If mi.Text.ToLower.Equals("revert to original value") Then
+                For Each stagedCol As String In cols
+                    bRow(stagedCol) = "CRMfusion__DoNotUpdate"
+                Next
+            End If
             For Each cell As GridEXCell In row.SelectedCells
                 If util.InListArray(cell.Column.DataMember, cols, False) Then
                     cellValue = cell.Value.ToString
