@@ -94,7 +94,7 @@ Partial Public Class PowerGrid
                         If str.Length.Equals(0) Then
                             tmpString.Append("(" & fieldStr & " IS NULL)")
                         Else
-                            tmpString.Append(limitRecordSyntax.Replace("#VALUE#", str))
+                            tmpString.Append(limitRecordSyntax.Replace("#VALUE#", str.Replace("'", "''")))
                         End If
                         tmpString.Append(") " & limitOperator & " ")
                     Next
