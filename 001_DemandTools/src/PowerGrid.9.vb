@@ -405,7 +405,7 @@ Partial Public Class PowerGrid
 				UiButtonExportData.Visible = False
 				CurrentLayout = downloadData.CurrentLayout
 				DownLoad_GetData()
-				m_CurrentScenarioFile = LoadScenario.FileName
+				m_CurrentScenarioFile = ""
 			End If
 			' Runs whether or not the download was confirmed.
 			hst_snMain.ShowFormTxt()
@@ -431,7 +431,7 @@ Partial Public Class PowerGrid
 			End If
 		End If
 
-		If Not IsNothing(whereDS) AndAlso whereDS.Tables(0).Rows.Count > 0 Then
+		If Not IsNothing(whereDS) AndAlso whereDS.Tables(0).Select("Field <> ''").Length > 0 Then
 			'get the max group order from the existing select ignoring the unfilled line
 			emptyWhere = whereDS.Tables(0).Select("Field <> ''", "GroupOrder DESC")(0).Item("GroupOrder") + 1
 		End If
@@ -497,7 +497,7 @@ Partial Public Class PowerGrid
 				UiButtonExportData.Visible = False
 				CurrentLayout = downloadData.CurrentLayout
 				DownLoad_GetData()
-				m_CurrentScenarioFile = LoadScenario.FileName
+				m_CurrentScenarioFile = ""
 			End If
 			hst_snMain.ShowFormTxt()
 		Catch ex As Exception
