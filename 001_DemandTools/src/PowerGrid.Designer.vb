@@ -877,13 +877,13 @@ Partial Class PowerGrid
         '
         'SaveFileDialogExportGrid
         '
-        Me.SaveFileDialogExportGrid.CheckFileExists = True
+        Me.SaveFileDialogExportGrid.CheckFileExists = False
         Me.SaveFileDialogExportGrid.DefaultExt = "xls"
         Me.SaveFileDialogExportGrid.Filter = "Excel Files|*.xls"
         '
         'SaveGrid
         '
-        Me.SaveGrid.DefaultExt = "Excel Files|*.xls"
+        Me.SaveGrid.DefaultExt = "xls"
         '
         'Splitter2
         '
