@@ -65,10 +65,10 @@ Partial Public Class PowerGrid
         DedupeForm.STD_MasterAccount = ""
         DedupeForm.STD_ShowData()
         DedupeForm.ShowDialog()
-        If DedupeForm.STD_Status = False Then Exit Sub
+        If DedupeForm.STD_Status = False Then DedupeForm.Dispose() : Exit Sub
         ' Only Yes continues. No and Cancel both abort before anything is sent.
         If MsgBoxResult.Yes <> MsgBox(("You are about to IMMEDIATELY merge " + selectedObjectIDs.Count.ToString + " " + m_Object + " objects into 1 " + m_Object + Chr(13) + Chr(10) + Chr(13) + Chr(10) + "No restore files are created for merging, therefore merges cannot be automatically undone.  Proceed with Merge Selected Records?"), _
-         MsgBoxStyle.YesNoCancel, "No restore file created") Then Exit Sub
+         MsgBoxStyle.YesNoCancel, "No restore file created") Then DedupeForm.Dispose() : Exit Sub
 
         Dim masterAccount As String = DedupeForm.STD_MasterAccount
         Dim objectIDsCustom() As String = DedupeForm.STD_ObjectIDs
@@ -187,6 +187,7 @@ Partial Public Class PowerGrid
         ' The timer is started before MergeObjects runs. Completion is handled in dupeTimer_Tick
         ' once Done turns true, not after this call returns.
         dupeTimer.Enabled = True
+        DedupeForm.Dispose()
         DedupeForm = Nothing
         ' The error count is cleared here so the total shown in EndCustomMerge covers only this
         ' merge.
@@ -280,12 +281,13 @@ Partial Public Class PowerGrid
             'if the row is -1 (i.e. the column header is selected multiple- or 0 (no row selected) be sure to divert attempts to open up the edit form
             colName = GridUtil_SingleColumnSelectedCol(pGrid).DataMember
 
-            ' subLevel 1 is a field on this object. Anything deeper is refused.
+            ' subLevel 1 is a field on this object, subLevel 2 a field of an Owner or RecordType
+            ' sub object. Anything deeper is refused.
             If IsNothing(colName) Then Exit Sub
             Dim subLevelDivide() As String = colName.Split(".")
             Dim subLevel As Integer = subLevelDivide.Length
 
-            If subLevel > 1 Then
+            If subLevel > 2 Then
                 MsgBox("You can not edit this fields as it references 2 levels below the current record")
                 Exit Sub
             End If
@@ -375,6 +377,8 @@ Partial Public Class PowerGrid
             End If
         Catch ex As Exception
             MsgBox("Error attempting to edit value: " & ex.Message)
+        Finally
+            SalesForceEditor.Dispose()
         End Try
         UpdateStatusDisplay()
     End Sub
