@@ -35,8 +35,8 @@ Partial Public Class PowerGrid
             Exit Sub
         End If
 
-        ' This is read before the right-click changes the selection, so in the cell menu it
-        ' reflects the earlier selection, not only the clicked cell.
+        ' This is read before the right-click changes the selection. The cell menu resets it
+        ' when the click replaces the selection with the clicked cell.
         Dim editableInSelection As Boolean = GridUtil_EditableColumnInSelection(Me.pGrid)
         Dim hitAreas As Janus.Windows.GridEX.GridArea = pGrid.HitTest(e.X, e.Y)
 
@@ -122,6 +122,7 @@ Partial Public Class PowerGrid
                         ' command applies to every selected cell. A click outside it replaces the
                         ' selection with just the clicked cell.
                         If Not isSelected Then
+                            editableInSelection = Not c1.EditType.Equals(EditType.NoEdit)
                             pGrid.SelectedItems.Clear()
                             pGrid.SelectCellRange(r1, c1.Position, r1, c1.Position)
                         End If
