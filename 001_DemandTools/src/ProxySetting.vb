@@ -112,7 +112,7 @@ Public Class ProxySetting
                 ' this session.
                 GlobalSforce.Url = OriginalSforceEndpoint
                 DTGlobalPrims.EndpointURL = OriginalEndpoint
-                SaveSetting("DemandTools", "Globals", "EndPoint", OriginalSforceEndpoint)
+                SaveSetting("DemandTools", "Globals", "EndPoint", OriginalEndpoint)
             End Try
         End If
 
