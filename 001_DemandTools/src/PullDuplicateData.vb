@@ -182,6 +182,7 @@ Public Class PullDuplicateData
             _RowCount = _getRecsBulk.RowCount
         End If
 
+        Try
         ' Keys the data in the CSV file based on the mapping
         _mStatus = "Keying Salesforce Data"
         BuildMatchFile()
@@ -195,6 +196,11 @@ Public Class PullDuplicateData
         End If
         _mStatus = "Done"
         Done = True
+        Catch ex As Exception
+            _mHasError = True
+            _mErrorString = ex.Message
+            Done = True
+        End Try
     End Sub
 
     ''' <summary>
