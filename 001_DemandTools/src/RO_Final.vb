@@ -191,19 +191,19 @@ Public Class RO_Final
     Private Sub UiButtonSelectOwners_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButtonSelectOwners.Click
         Dim ownerForm As DistributedOwners = New DistributedOwners
         util.SetFormStyle(StartupGlobals.DTGlobalPrims.VisualStyleInformationDT, ownerForm, ownerForm.officeFormAdornerDT)
-        ' Distributed owners stays checked even when the dialog is cancelled.
-        UiRadioButtonDistributedOwner.Checked = True
         If Not IsNothing(DistributedOwnerData) Then
             ownerForm.OwnerDataSet = DistributedOwnerData
         End If
         ownerForm.UiRadioButtonDistributeEvenly.Checked = DistributeEvenly
         ownerForm.UiRadioButtonCustomDistribution.Checked = Not DistributeEvenly
         ownerForm.ShowDialog()
-        ' On cancel, the earlier owner data and distribution mode are kept.
+        ' On cancel, the earlier owner data, distribution mode and owner choice are kept.
         If ownerForm.Cancelled = False Then
+            UiRadioButtonDistributedOwner.Checked = True
             DistributedOwnerData = ownerForm.OwnerDataSet
             DistributeEvenly = ownerForm.UiRadioButtonDistributeEvenly.Checked
         End If
+        ownerForm.Dispose()
     End Sub
 
     Private Sub UiComboBoxUser_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiComboBoxUser.SelectedIndexChanged
