@@ -104,6 +104,8 @@ Public Class RO_Match
 
             If SelectedIndex >= 0 Then
                 Me.UiComboBoxUser.SelectedIndex = SelectedIndex
+                Me.UiRadioButtonSingleOwner.Checked = store.UseReassignOwner
+                Me.UiRadioButtonDistributedOwner.Checked = store.UseDistributedOwners
             End If
 
 
@@ -412,10 +414,7 @@ Public Class RO_Match
 
                         If CA = CType(9, GridArea) Then
                             Dim cellEditType As String = ""
-                            ' The current row and column are captured before the click moves them.
-                            ' The popup below is placed using these earlier values.
-                            Dim curRow As Integer = Me.GridEXRO.Row
-                            Dim curCol As GridEXColumn = Me.GridEXRO.CurrentColumn
+                            ' The popup below is placed over the clicked cell.
                             GC = Me.GridEXRO.ColumnFromPoint(e.X, e.Y)
 
                             If GC.Key.ToLower.Equals("value") Then
@@ -424,7 +423,7 @@ Public Class RO_Match
                                 SetcellEditType(GR.DataRow, GC, cellEditType)
                                 Me.GridEXRO.CurrentColumn = GC
                                 If cellEditType.ToLower.Equals("pick") Or cellEditType.ToLower.Equals("pickone") Then
-                                    Dim cRect As Rectangle = Me.GridEXRO.GetCellBounds(curRow, curCol)
+                                    Dim cRect As Rectangle = Me.GridEXRO.GetCellBounds(Me.GridEXRO.Row, GC)
                                     Clb1.Width = cRect.Width
                                     Clb1.Height = 140
                                     ' Clb1 belongs to this control, not to the grid, so the cell
@@ -740,6 +739,7 @@ Public Class RO_Match
             Me.DistributedOwnerData = newWin.OwnerDataSet
             Me.DistributeEvenly = newWin.UiRadioButtonDistributeEvenly.Checked
         End If
+        newWin.Dispose()
     End Sub
 
     ''' <summary>
