@@ -210,6 +210,7 @@ Partial Public Class ReassignOwnerCtl
             Me.Refresh()
             Try
                 Dim counter As Integer = 0
+                UiComboBoxRoObject.Items.Clear()
                 ' The array is sized for every object, but only updateable ones are stored, so
                 ' trailing slots stay Nothing whenever some objects are not updateable.
                 ReDim rOObjects(StartupGlobals.DTGlobalMetaData.SalesforceObjects.sobjects.Length - 1)
@@ -220,13 +221,18 @@ Partial Public Class ReassignOwnerCtl
                         counter = counter + 1
                     End If
                 Next
+                IsLoaded = True
             Catch ex As Exception
-                ' A failed metadata read shows a message only when global prompts are on, and the
-                ' control is still marked loaded, so it is not retried.
+                ' A failed metadata read is logged and shows a message only when global prompts
+                ' are on; the control is not marked loaded, so a later call retries.
+                Dim log As New DTGlobals.LogFileEntry
+                log.Action = "Load Reassign Owners"
+                log.DemandToolsComponent = "Reassign Owners"
+                log.ErrorMessage = ex.Message
+                StartupGlobals.DTGlobalLogFile.WriteLog(log)
                 If StartupGlobals.DTGlobalUserVars.ShowPrompts Then MsgBox("Error accessing data from salesforce", MsgBoxStyle.Critical, "DemandTools")
             End Try
 
-            IsLoaded = True
             ' Passing Nothing runs the handler's logic once so the condition controls match the
             ' radio buttons' initial state.
             RadioButtonLeadUseConditions_CheckedChanged(Nothing, Nothing)
