@@ -250,7 +250,7 @@ Partial Public Class ReassignOwnerCtl
 
             End If
 
-            lastObjectName = parTable
+            lastObjectName = parTable + " - " + foundName
 
         Next
 
