@@ -88,10 +88,11 @@ Partial Public Class ReassignOwnerCtl
                     UpdateRow("AlvoRix__MatchStep") = "Final Match"
                     Try
                         ' An owner ID shorter than 15 characters makes Substring throw. The row
-                        ' then keeps "Final Match" with an empty new user.
+                        ' then goes back to "No Match" and is skipped by later updates.
                         UpdateRow("AlvoRix__NewUser") = sfUtility.FixID(util.DbVarAsString(rows(0).Item(CurrentScenerio.KeysSetUserIDField)).Substring(0, 15))
                     Catch ex As Exception
-                        UpdateRow("AlvoRix__NewUser") = ""
+                        UpdateRow("AlvoRix__MatchStep") = "No Match"
+                        UpdateRow("AlvoRix__NewUser") = "No Match"
                     End Try
                 End If
             Next
@@ -390,6 +391,7 @@ Partial Public Class ReassignOwnerCtl
                 OwnerSetter.tableName = RQT.tableName
                 OwnerSetter.batchSize = DTGlobalPrims.MassEffectBatchSize
                 objects = MainDataSet.Tables("Sub__" & RQT.tableName).Select("Id <> ''")
+                stat = 0
                 StatusCtl.Stat_ResetStatus()
                 StatusCtl.Stat_Status = "Updating Ownership on " & RQT.tableName & " Records"
                 StatusCtl.Stat_currentValue = 0
