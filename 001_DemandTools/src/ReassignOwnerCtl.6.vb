@@ -272,7 +272,8 @@ Partial Public Class ReassignOwnerCtl
             GridEXResults.SelectionMode = SelectionMode.MultipleSelection
             GridEXResults.RowHeaders = InheritableBoolean.True
         Catch ex As Exception
-
+            util.dtBatchMsgBox(ShowPrompts, "Could not set up the grid: " & ex.Message, "Reassign Ownership", "Grid", RoObject)
+            Return
         End Try
         FindGridEx1.GridExToSearch = GridEXResults
         ' The text shown in these columns is replaced during row formatting, so the stored values
@@ -504,9 +505,12 @@ Partial Public Class ReassignOwnerCtl
                 gridEX_Exporter.GridEX = GridEXResults
                 ' FileMode.Create overwrites any existing file of that name.
                 Dim sGrid As New System.IO.FileStream(SaveGrid.FileName, IO.FileMode.Create)
-                gridEX_Exporter.Export(sGrid)
-                sGrid.Close()
-                GridEXResults.Tables(RoObject).Columns("Id").Visible = False
+                Try
+                    gridEX_Exporter.Export(sGrid)
+                Finally
+                    sGrid.Close()
+                    GridEXResults.Tables(RoObject).Columns("Id").Visible = False
+                End Try
                 util.DMsgBox("Grid has been saved in the file: " & _
                   " file://" & SaveGrid.FileName.Replace(" ", "~"), "DemandTools")
             End If
