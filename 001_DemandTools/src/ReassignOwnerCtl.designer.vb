@@ -1113,7 +1113,7 @@ Partial Class ReassignOwnerCtl
         '
         'SaveGrid
         '
-        Me.SaveGrid.DefaultExt = "Excel Files|*.xls"
+        Me.SaveGrid.DefaultExt = "xls"
         '
         'StatusCtl
         '
