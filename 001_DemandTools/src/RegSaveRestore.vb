@@ -24,7 +24,11 @@ Public Class RegSaveRestore
                 RegistryExporter.ExportFile(key, fileName)
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show("The profile settings could not be saved: " & ex.Message, "Save DemandTools Profile Settings", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+        Finally
+            If key IsNot Nothing Then
+                key.Close()
+            End If
         End Try
 
     End Sub
