@@ -81,10 +81,10 @@ Public Class ReloadData
     End Sub
 
     Private Sub ReloadRows()
-        ' Nothing to load raises ReloadDataDone at once but leaves IsDone False; a Nothing list
+        ' Nothing to load sets IsDone and raises ReloadDataDone at once; a Nothing list
         ' throws NullReferenceException here.
         If RecordsToLoad.Count = 0 Then
-            RaiseEvent ReloadDataDone()
+            ReloadDataDoneSub()
         Else
             Status = "Reloading data"
             StatusMin = 0
