@@ -299,6 +299,11 @@ Public Class ReportCtl_28
             StatusDashboard.SendToBack()
 
         Catch ex As Exception
+            StatusReport.Visible = False
+            StatusReport.SendToBack()
+            StatusDashboard.Visible = False
+            StatusDashboard.SendToBack()
+            MsgBox("Could not load report data: " & ex.Message)
         End Try
 
     End Sub
@@ -492,12 +497,12 @@ Public Class ReportCtl_28
         Dim sDashboardFullNames(0) As String
         Dim oMenuItem As MenuItem = DirectCast(sender, MenuItem)
 
+        Try
+
         Dim oMetaListingItem As MetaListingItem = SfdcDashboardListing.ItemByFullName(oMenuItem.Text.Substring(18))
 
         sDashboardFullNames(0) = oMenuItem.Text.Substring(18)
         oDashboard = MetaDataBinding.readMetadata("Dashboard", sDashboardFullNames)(0)
-
-        Try
 
             Dim oDashboardView As New DemandTools.Reporting.SingleReporView
             With oDashboardView
@@ -1067,13 +1072,14 @@ Public Class ReportCtl_28
                 End If
             End If
 
-            ' An exception from this call is swallowed by the Catch below, and
+            ' An exception from this call is reported by the Catch below, and
             ' UpdateChangedReports then does not run.
             Await DTGlobalGoogleAnalytics.PushAsync("Run", "ReportEdit", "Update Reports button clicked", "")
 
             UpdateChangedReports(doUpdate, doDelete)
         Catch ex As Exception
-
+            LabelStatus.Text = ""
+            MsgBox("Could not complete report changes: " & ex.Message)
         End Try
 
     End Sub
