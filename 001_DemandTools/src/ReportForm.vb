@@ -30,6 +30,8 @@ Public Class ReportForm
     End Sub
 
     Private Sub UiButtonCopy_Click(sender As System.Object, e As System.EventArgs) Handles UiButtonCopy.Click
-        System.Windows.Forms.Clipboard.SetText(Me.TextBoxReport.Text)
+        If Not String.IsNullOrEmpty(Me.TextBoxReport.Text) Then
+            System.Windows.Forms.Clipboard.SetText(Me.TextBoxReport.Text)
+        End If
     End Sub
 End Class
