@@ -56,7 +56,10 @@ Module ReportUtility
                         ' Each report element's text is a report full name, and the dashboard's Id
                         ' is added to the report with that name.
                         For Each dashboardComponentItem As XmlNode In xmlDoc.SelectNodes("//ns:report", ReportUtility.NsMgr)
-                            sfdcReportListing.ItemByFullName(dashboardComponentItem.InnerText).AddReferenceObjectId(metaListObjectItem.Id)
+                            Dim listObjectItem As MetaListingItem = sfdcReportListing.ItemByFullName(dashboardComponentItem.InnerText)
+                            If IsNothing(listObjectItem) = False Then
+                                listObjectItem.AddReferenceObjectId(metaListObjectItem.Id)
+                            End If
                         Next
                     End If
                 Next
