@@ -122,9 +122,9 @@ Public Class RestTest
                 request.Headers.Add("X-SFDC-Session", SessionId)
                 request.ContentType = contentType
 
-                Dim postStream As Stream = request.GetRequestStream()
-                postStream.Write(content, 0, content.Length)
-                postStream.Close()
+                Using postStream As Stream = request.GetRequestStream()
+                    postStream.Write(content, 0, content.Length)
+                End Using
 
                 Response = DirectCast(request.GetResponse(), HttpWebResponse)
                 rstream = Response.GetResponseStream()
@@ -152,7 +152,7 @@ Public Class RestTest
             If Not IsNothing(rstream) Then rstream.Close()
             attempt += 1
         End While
-        If attempt >= _mMaxPostAttempts Then
+        If resultData.Length = 0 Then
             Return Nothing
         Else
             Return resultData
@@ -181,7 +181,7 @@ Private Sub RestTest_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             ' Blocks the UI thread until every describe download has finished.
             MetaDic.LoadMetaFromArrayTask(availableSfdcObjs)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub btnButton3_Click(sender As Object, e As EventArgs) Handles btnButton3.Click
@@ -209,9 +209,12 @@ Private Sub RestTest_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     ''' </summary>
     Public Async Function GetXMLData2(urlString As String) As Task(Of String)
         'try moving to system.net.Http
-        Dim client As New HttpClient
-        client.DefaultRequestHeaders.AcceptEncoding.Add(New StringWithQualityHeaderValue("gzip"))
-        client.DefaultRequestHeaders.Add("Authorization", "Bearer " + SessionId)
-        Return Await client.GetStringAsync(urlString)
+        Using handler As New HttpClientHandler With {.AutomaticDecompression = DecompressionMethods.GZip}
+            Using client As New HttpClient(handler)
+                client.DefaultRequestHeaders.AcceptEncoding.Add(New StringWithQualityHeaderValue("gzip"))
+                client.DefaultRequestHeaders.Add("Authorization", "Bearer " + SessionId)
+                Return Await client.GetStringAsync(urlString)
+            End Using
+        End Using
     End Function
 End Class
