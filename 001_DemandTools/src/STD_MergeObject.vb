@@ -722,7 +722,6 @@ Public Class STD_MergeObject
     sfUtility.BuildDumpDataTable(dData, "CampFix", dtLoad, "CampaignMember")
 
     sfb.SoqlIntoDataSet(dData, "CampFix", SoqlString, False)
-    If dData.Tables("CampFix").Rows.Count.Equals(0) Then Exit Sub
     If sfUtility.colExists(dData.Tables(ObjectType), "CurrencyIsoCode") Then
       For Each dr As DataRow In dData.Tables(ObjectType).Rows
         ' A CurrencyIsoCode of "000" is cleared before the memberships are inserted.
@@ -734,13 +733,15 @@ Public Class STD_MergeObject
     ' rows.
     dData.Relations.Add("LeadClean", dData.Tables(ObjectType).Columns("LeadId"), dData.Tables("CampFix").Columns("LeadId"), False)
     dData.Relations.Add("ContactClean", dData.Tables(ObjectType).Columns("ContactId"), dData.Tables("CampFix").Columns("ContactId"), False)
-    For Each dr As DataRow In dData.Tables(ObjectType).Rows
-      If dr.GetChildRows("LeadClean").Count > 0 Then
-        dr.Delete()
-      ElseIf dr.GetChildRows("ContactClean").Count > 0 Then
-        dr.Delete()
-      End If
-    Next
+    If Not dData.Tables("CampFix").Rows.Count.Equals(0) Then
+      For Each dr As DataRow In dData.Tables(ObjectType).Rows
+        If dr.GetChildRows("LeadClean").Count > 0 Then
+          dr.Delete()
+        ElseIf dr.GetChildRows("ContactClean").Count > 0 Then
+          dr.Delete()
+        End If
+      Next
+    End If
     dData.AcceptChanges()
     For Each dr As DataRow In dData.Tables(ObjectType).Rows
       ' When a contact is set the lead is cleared, so each membership is sent with only one of the
@@ -771,9 +772,9 @@ Public Class STD_MergeObject
     dData.Relations.Add("CampClean", dData.Tables("CampFix").Columns("CampaignId"), dData.Tables(ObjectType).Columns("CampaignId"), False)
     Dim lastCampName As String = "ZZZZZZZZZZZZZZZZZZZZZ"
     Dim currentCampName As String = ""
-    ' Rows are walked newest first; a row is dropped when its CampaignId equals that of the row
-    ' just before it.
-    For Each tmpRow As DataRow In dData.Tables(ObjectType).Select("CampaignId <> ''", "LastModifiedDate DESC")
+    ' Rows are walked grouped by campaign, newest first; a row is dropped when its CampaignId equals
+    ' that of the row just before it.
+    For Each tmpRow As DataRow In dData.Tables(ObjectType).Select("CampaignId <> ''", "CampaignId, LastModifiedDate DESC")
       currentCampName = CStr(tmpRow.Item("CampaignId"))
       If currentCampName.Equals(lastCampName) Then
         tmpRow.Delete()
