@@ -140,6 +140,7 @@ Public Class STD_SalesforceMergeObjects
         m_ReassignOwnerIDs = Nothing
         m_Flist = Nothing
         m_Dlist = Nothing
+        m_Nlist = Nothing
     End Sub
 
     Public Property ShowEndMsg() As Boolean
@@ -286,7 +287,7 @@ Public Class STD_SalesforceMergeObjects
                 ' the run.
                 StartupGlobals.DTGlobalLogFile.ForceWriteLog()
             End Try
-            m_percentageDone = m_percentageDone + Factor
+            m_percentageDone = Math.Min(m_percentageDone + Factor, 100)
         Next
 
         m_Status = "Updating Ownership on Child Objects"
@@ -363,7 +364,7 @@ Public Class STD_SalesforceMergeObjects
                 If util.DbVarAsString(r("SOQL")).Length > 0 Then SOQL = SOQL & " AND " & r("SOQL")
                 ' Now() is not available in a DataTable expression, so it is replaced with the
                 ' current UTC time as a #...# date literal.
-                SOQL = SOQL.Replace("Now()", "#" & Now.ToUniversalTime & "#")
+                SOQL = SOQL.Replace("Now()", "#" & Now.ToUniversalTime.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#")
 
                 For Each r2 As DataRow In toUpdate.Tables(r("Object")).select(SOQL)
                     bu.addUpdateObject(CStr(r2("id")), targetUpdateFields, targetUpdateValues, Nothing, "")
