@@ -36,12 +36,10 @@ Public Class STD_SaveScenario
             Return Me.EditBoxScenario.Text
         End Get
         Set(value As String)
-            ' Any dot, even in a folder name, makes this a path: the folder is dropped and the
-            ' last six characters are cut, so "C:\x\Run.abcde" shows "Run". A file name under six
-            ' characters makes Substring throw.
-            If Not value.IndexOf(".") < 0 Then
-                Dim filePath As String = System.IO.Path.GetFileName(value)
-                filePath = filePath.Substring(0, filePath.Length - 6)
+            ' A value with a folder separator is a path: the folder and the extension are dropped,
+            ' so "C:\x\Run.abcde" shows "Run". A plain name is shown as given, dots included.
+            If value.IndexOfAny(New Char() {Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar}) >= 0 Then
+                Dim filePath As String = System.IO.Path.GetFileNameWithoutExtension(value)
                 Me.EditBoxScenario.Text = filePath
             Else
                 Me.EditBoxScenario.Text = value
