@@ -3,7 +3,7 @@
 ''' from the title bar runs no handler, so the flags keep their prior values.
 ''' </summary>
 Public Class SaveGridChoice
-    Private m_Cancel As Boolean = False
+    Private m_Cancel As Boolean = True
     Private m_FormattedOutput As Boolean = False
     Private m_MasterServantOutput As Boolean = False
 
