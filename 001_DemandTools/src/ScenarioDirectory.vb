@@ -387,8 +387,12 @@ Public Class ScenarioDirectory
                 RaiseEvent ScenarioDoubleClick()
 
             ElseIf TypeOf (TreeListViewScenario.SelectedNode.Tag) Is DirectoryInfo Then
-                ' Double-clicking a folder reloads the whole tree from disk.
-                InitializeTreeListView()
+                ' Double-clicking a folder reloads the whole tree from disk. The current scenario is
+                ' marked again on its new node.
+                Dim currentFile As FileInfo = Nothing
+                If Not IsNothing(_CurrentScenarioNode) Then currentFile = _CurrentScenarioNode.Tag
+                ReloadControls()
+                If Not IsNothing(currentFile) Then SetCurrentScenario(currentFile.FullName)
 
             End If
         End If
