@@ -46,6 +46,7 @@ Public Class SelectCampaignForm
         ' Ascending sort puts IsDefault False before True, so the default status is listed last,
         ' with labels alphabetical within each group.
         CampaignMemberStatusView.Sort = "IsDefault,Label"
+        CampaignMemberStatusView.RowFilter = "CampaignId = '" & CampaignID & "'"
         Me.UiComboBoxCampaignStatus.DataSource = CampaignMemberStatusView
         Me.UiComboBoxCampaignStatus.DisplayMember = "Label"
         ' Value and display are both Label, so CampaignStatus returns the label text.
