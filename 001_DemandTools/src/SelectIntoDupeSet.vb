@@ -110,11 +110,13 @@ Public Class SelectIntoDupeSetBulk
                 IDS_curCount += 1
             Loop
 
+            sfdcCsv.Close()
+
             IDS_Done = True
         Else
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "BulkLoadTable", IDS_inTable, "Bulk load failed.  Check output database or CSV file to see if all records loaded")
             StartupGlobals.DTGlobalLogFile.IncrementErrorCount()
-            IDS_Error = False
+            IDS_Error = True
             IDS_ErrorMsg = "Batch job failed. Check Salesforce Bulk Job Monitor"
             BulkJob.CloseJob()
             IDS_BulkLoadStatus = DTConstants.BulkLoadTableStatus.Failed
@@ -236,6 +238,7 @@ Public Class SelectIntoDupeSet
         ' The next page is requested before this page is loaded so that the download overlaps the
         ' fill. queryDone is set first so that fillDataSet calls DataLoadComplete after the last
         ' page.
+        fillDone = False
         If e.Result.done = False Then
             sfdcBinding.queryMoreAsync(e.Result.queryLocator)
         Else
@@ -340,8 +343,8 @@ Public Class SelectIntoDupeSet
 
 
     ''' <summary>
-    ''' fillDone stays False while a page is loading. Only a load that ends without an exception
-    ''' sets it back to True.
+    ''' fillDone stays False while a page is loading. A load that throws sets the error, stops the
+    ''' paging and sets it back to True.
     ''' </summary>
     Sub fillDataSet(ByRef qResults() As salesforce.Sforce.sObject)
         Dim i As Integer
@@ -379,6 +382,11 @@ Public Class SelectIntoDupeSet
         Catch ex As Exception
             StartupGlobals.DTGlobalDumpFile.WriteSingleLine("Select into dupeset (FillDataSet) error: " & ex.Message)
             StartupGlobals.DTGlobalDumpFile.WriteObjectData("FillDataSet Error", ex, 2)
+            IDS_Error = True
+            IDS_ErrorMsg = ex.Message
+            stopLoad = True
+            fillDone = True
+            DataLoadComplete()
         End Try
     End Sub
 
