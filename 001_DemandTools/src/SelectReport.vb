@@ -95,6 +95,7 @@ Public Class SelectReport
             Me.IsCancelled = False
 
             Me.Close()
+            Exit Sub
         End If
 
         If Me.UiRadioButtonUseConditions.Checked Then
