@@ -81,7 +81,12 @@ Public Class SelectUserCombo
         If return_value.Length > 0 Then
             ' The entry is used as a case-insensitive regular expression, so characters like "."
             ' or "(" act as pattern syntax.
-            re = New Regex(return_value, options)
+            Try
+                re = New Regex(return_value, options)
+            Catch ex As ArgumentException
+                MsgBox("Invalid filter value")
+                Exit Sub
+            End Try
             ' Only the items currently in the list are searched, so repeated filters narrow
             ' further until Reset reloads all active users.
             For cou = 0 To Me.uIComboBoxUser.Items.Count - 1
