@@ -217,6 +217,7 @@ Public Class SetCond18
                     rcount += numspaces
 
                 Next
+                Return rcount
             Catch ex As Exception
                 Return 0
             End Try
@@ -620,6 +621,7 @@ Public Class SetCond18
                 EditBoxFormula.SelectionStart = formulaText.Length
             End If
         End If
+        sc.Dispose()
 
     End Sub
 
@@ -649,6 +651,7 @@ Public Class SetCond18
                 EditBoxFormula.SelectionStart = formulaText.Length
             End If
         End If
+        fc.Dispose()
     End Sub
 
     Private Sub ButtonClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClear.Click
@@ -703,10 +706,6 @@ Public Class SetCond18
                 row("SetValue") = EditBoxFormula.Text
                 row("istext") = False
             Case "object count"
-                row("SetType") = "Count"
-                row("SetValue") = ComboBoxObjectCount.Text
-                row("istext") = True
-                row("UseWhereData") = UiCheckBoxCountWhere.Checked
                 If UiCheckBoxCountWhere.Checked Then
                     If IsNothing(CountWhereDataSet) Then
                         MsgBox("You are selecting to use a where condition but one is not defined")
@@ -728,18 +727,16 @@ Public Class SetCond18
                     DTds.SerializeBase64(WhereObj, sz, WhereObj.GetType)
                     row("WhereData") = sz
                 End If
+                row("SetType") = "Count"
+                row("SetValue") = ComboBoxObjectCount.Text
+                row("istext") = True
+                row("UseWhereData") = UiCheckBoxCountWhere.Checked
 
             Case "field sum"
                 If ComboBoxSumChildObject.Text.Length = 0 Or ComboBoxSumField.Text.Length = 0 Then
                     MsgBox("You must select both a sub object and a summation field")
                     Exit Sub
                 End If
-                row("SetType") = "Sum"
-                ' Stored as "child|field", for example "Contacts|Amount". The selection handler
-                ' splits on "|" and reads index 0 and index 1.
-                row("SetValue") = ComboBoxSumChildObject.Text & "|" & ComboBoxSumField.Text
-                row("istext") = True
-                row("UseWhereData") = UiCheckBoxSumWhere.Checked
                 If UiCheckBoxSumWhere.Checked Then
                     If IsNothing(SumWhereDataSet) Then
                         MsgBox("You are selecting to use a where condition but one is not defined")
@@ -758,6 +755,12 @@ Public Class SetCond18
                     DTds.SerializeBase64(WhereObj, sz, WhereObj.GetType)
                     row("WhereData") = sz
                 End If
+                row("SetType") = "Sum"
+                ' Stored as "child|field", for example "Contacts|Amount". The selection handler
+                ' splits on "|" and reads index 0 and index 1.
+                row("SetValue") = ComboBoxSumChildObject.Text & "|" & ComboBoxSumField.Text
+                row("istext") = True
+                row("UseWhereData") = UiCheckBoxSumWhere.Checked
 
         End Select
 
@@ -820,6 +823,7 @@ Public Class SetCond18
             SumWhereObject = wf.wc.wc_Object
             SumWhereSOQL = wf.wc.wc_SOQL
         End If
+        wf.Dispose()
 
     End Sub
 
@@ -852,6 +856,7 @@ Public Class SetCond18
             CountWhereObject = wf.wc.wc_Object
             CountWhereSOQL = wf.wc.wc_SOQL
         End If
+        wf.Dispose()
 
     End Sub
 
