@@ -171,14 +171,16 @@ Public Class SetRange
                 Else
                     ' Neighbours are found by their RowIndex key, so this relies on keys running
                     ' 0, 1, 2 … in on-screen order, as LoadData assigns them.
-                    Me.RangeDataSet.Tables("Range").Rows.Find(RowIndex - 1).Item("MaxVal") = gridEXRange.CurrentRow.DataRow("MinVal")
+                    Dim PrevRow As DataRow = Me.RangeDataSet.Tables("Range").Rows.Find(RowIndex - 1)
+                    If PrevRow IsNot Nothing Then PrevRow.Item("MaxVal") = gridEXRange.CurrentRow.DataRow("MinVal")
                 End If
             Case "maxval"
                 ' _mRowIndex - 1 is the last key LoadData handed out, so only the final row has no
                 ' next range to update.
                 If RowIndex.Equals(Me._mRowIndex - 1) Then
                 Else
-                    Me.RangeDataSet.Tables("Range").Rows.Find(RowIndex + 1).Item("MinVal") = gridEXRange.CurrentRow.DataRow("MaxVal")
+                    Dim NextRow As DataRow = Me.RangeDataSet.Tables("Range").Rows.Find(RowIndex + 1)
+                    If NextRow IsNot Nothing Then NextRow.Item("MinVal") = gridEXRange.CurrentRow.DataRow("MaxVal")
                 End If
         End Select
 
