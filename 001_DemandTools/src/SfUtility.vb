@@ -40,10 +40,15 @@ Module sfUtility
             End If
             ' The filter is joined with AND when a "where" already appears past position 1, and
             ' otherwise becomes the WHERE clause.
+            Dim tailPos As Integer = inSQL.Length
+            For Each clauseWord As String In {" order by ", " limit "}
+                Dim clausePos As Integer = inSQL.ToLower.LastIndexOf(clauseWord)
+                If clausePos > tempID AndAlso clausePos < tailPos Then tailPos = clausePos
+            Next
             If inSQL.ToLower.IndexOf("where") > 1 Then
-                Return inSQL & " AND " & RecordTypeLim.ToString
+                Return inSQL.Substring(0, tailPos) & " AND " & RecordTypeLim.ToString & inSQL.Substring(tailPos)
             Else
-                Return inSQL & " WHERE " & RecordTypeLim.ToString
+                Return inSQL.Substring(0, tailPos) & " WHERE " & RecordTypeLim.ToString & inSQL.Substring(tailPos)
             End If
         Catch ex As Exception
             Return inSQL
@@ -456,6 +461,7 @@ Module sfUtility
             ' cut off on return.
             tSOQL &= "OwnerId = '" & userRow("id") & "' OR "
         Next
+        If Not tSOQL.EndsWith(" OR ") Then Return tSOQL & "OwnerId = null"
         Return tSOQL.Substring(0, tSOQL.Length - 4)
     End Function
     Public Function getRoleWhere2(ByVal RoleID As String) As String
@@ -463,6 +469,7 @@ Module sfUtility
         For Each userRow As DataRow In DTGlobalMetaData.UserMetaData.Tables("User").Select("UserRoleId = '" & RoleID & "'")
             tSOQL &= "OwnerId = '" & userRow("id") & "' OR "
         Next
+        If Not tSOQL.EndsWith(" OR ") Then Return tSOQL & "OwnerId = null"
         Return tSOQL.Substring(0, tSOQL.Length - 4)
     End Function
 
@@ -1032,8 +1039,8 @@ Module sfUtility
     End Function
 
     Public Sub DataSetTableExportCSVwithOwner(dSet As DataSet, dTable As String, fileName As String)
-        Dim fs As FileStream
-        Dim sw As StreamWriter
+        Dim fs As FileStream = Nothing
+        Dim sw As StreamWriter = Nothing
         Dim dCol As DataColumn
         Dim dRow As DataRow
         Dim tVal As Object
@@ -1067,6 +1074,9 @@ Module sfUtility
             fs.Close()
         Catch ex As Exception
             MsgBox("Could not create file.  Check to see if it is open and try again", MsgBoxStyle.Information, "DemandTools")
+        Finally
+            If sw IsNot Nothing Then sw.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Sub
 
@@ -1094,7 +1104,7 @@ Module sfUtility
             For Each dRow In dSet.Tables(dTable).Rows
                 tempStr = ""
                 For Each tVal In dRow.ItemArray
-                    tempStr &= """" & tVal.ToString & """" & ","
+                    tempStr &= """" & tVal.ToString.Replace("""", """""") & """" & ","
                 Next
                 sw.WriteLine(tempStr.Trim(","c))
             Next
@@ -1106,8 +1116,8 @@ Module sfUtility
     End Sub
 
     Public Sub DataSetTableExportCSV(dSet As DataSet, dTable As String, fileName As String, SelectStr As String)
-        Dim fs As FileStream
-        Dim sw As StreamWriter
+        Dim fs As FileStream = Nothing
+        Dim sw As StreamWriter = Nothing
         Dim dCol As DataColumn
         Dim dRow As DataRow
         Dim tVal As Object
@@ -1127,7 +1137,7 @@ Module sfUtility
             For Each dRow In dSet.Tables(dTable).Select(SelectStr)
                 tempStr = ""
                 For Each tVal In dRow.ItemArray
-                    tempStr &= """" & tVal.ToString & """" & ","
+                    tempStr &= """" & tVal.ToString.Replace("""", """""") & """" & ","
                 Next
                 sw.WriteLine(tempStr.Trim(","c))
             Next
@@ -1135,6 +1145,9 @@ Module sfUtility
             fs.Close()
         Catch ex As Exception
             MsgBox("Could not create file.  Check to see if it is open and try again", MsgBoxStyle.Information, "DemandTools")
+        Finally
+            If sw IsNot Nothing Then sw.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
     End Sub
     Function count3rdLevelNodes(ByRef tn As TreeNode) As Integer
