@@ -124,6 +124,7 @@ Public Class ShowExistingFieldRules
         tDF.RightText = "Rule stored locally" & vbNewLine & vbNewLine &
             ScoreTableDescription(CompareFieldRules.FieldRuleDataSet.Tables(fieldName))
         tDF.ShowDialog()
+        tDF.Dispose()
     End Sub
 
     ''' <summary>
@@ -143,6 +144,10 @@ Public Class ShowExistingFieldRules
         Dim sStringMask As String
 
         sb = New Text.StringBuilder
+
+        If sTable Is Nothing Then
+            Return "Rules:" & vbNewLine & vbNewLine & "None"
+        End If
 
         mFieldLen = maxFieldLength(sTable, "field", 5) + 2
         mMatchLen = maxFieldLength(sTable, "match", 5) + 2
