@@ -55,7 +55,7 @@ Partial Class ShowExistingRules
         'UiButtonClose
         '
         Me.UiButtonClose.HighlightActiveButton = False
-        Me.UiButtonClose.Location = New System.Drawing.Point(936, 6)
+        Me.UiButtonClose.Location = New System.Drawing.Point(602, 6)
         Me.UiButtonClose.Name = "UiButtonClose"
         Me.UiButtonClose.Size = New System.Drawing.Size(75, 23)
         Me.UiButtonClose.TabIndex = 0
