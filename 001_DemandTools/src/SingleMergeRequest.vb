@@ -135,7 +135,7 @@ End Class
 Public Class MergeTimeEstimator
     Public BatchSize As Integer = 200
     Private _estimateArray() As Integer = New Integer(0) {}
-    Private _topIdx As Integer = 0
+    Private _topIdx As Integer = 1
     Private _workingIdx As Integer = 0
     Public ReadOnly Property MergeCount() As Integer
         Get
