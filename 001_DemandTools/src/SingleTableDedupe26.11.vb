@@ -45,7 +45,7 @@ Partial Public Class SingleTableDedupe26
             ' one character longer than the longest group key.
             groupOrderSql = "DECLARE @used TABLE (DupeKey VarChar(" & CStr(_foundDupeStorage.MaxGroupStringLength + 1) & ")); INSERT @used (DupeKey) (SELECT AlvoRix_dupeKey FROM [" & _dedupeObject & "] WHERE AlvoRix_Use = 1); "
         End If
-        groupOrderSql = groupOrderSql & "SELECT AlvoRix_dupeKey,Id," & orderLimit & " FROM [" & tableName & "]"
+        groupOrderSql = groupOrderSql & "SELECT AlvoRix_dupeKey,Id," & orderLimit & ",cast(AlvoRix_dupeKey as varbinary) as AlvoRix_dupeKeySorted FROM [" & tableName & "]"
 
         If justChecked = True Then
             whereCriteria.Append("AlvoRix_Use = TRUE AND ")
@@ -98,7 +98,7 @@ Partial Public Class SingleTableDedupe26
             orderLimit = orderLimit.Substring(orderLimit.IndexOf("AlvoRix__", StringComparison.OrdinalIgnoreCase))
         End If
 
-        groupOrderSql = groupOrderSql & " ORDER BY AlvoRix_dupeKey," & orderLimit & " " & ascDesc
+        groupOrderSql = groupOrderSql & " ORDER BY AlvoRix_dupeKeySorted," & orderLimit & " " & ascDesc
         _sqlCalls.AppendLine(groupOrderSql)
 
         Try
@@ -262,7 +262,7 @@ Partial Public Class SingleTableDedupe26
         Dim updateReader As VistaDB.Provider.VistaDBDataReader
 
         If unCheckedRecord = True Then
-            groupOrderSql = "DECLARE @used TABLE (DupeKeySort VarBinary); INSERT @used (DupeKeySort) (SELECT cast(AlvoRix_dupeKey as varbinary) FROM [" & _dedupeObject & "] WHERE AlvoRix_Use = 1); "
+            groupOrderSql = "DECLARE @used TABLE (DupeKeySort VarBinary(" & CStr(4 * (_foundDupeStorage.MaxGroupStringLength + 1)) & ")); INSERT @used (DupeKeySort) (SELECT cast(AlvoRix_dupeKey as varbinary) FROM [" & _dedupeObject & "] WHERE AlvoRix_Use = 1); "
         End If
         ' Grouping sorts on the binary form of the key so that only rows with identical key bytes
         ' sit next to each other, which the ordinal Equals check on the next key relies on.
@@ -462,7 +462,7 @@ Partial Public Class SingleTableDedupe26
         Dim groupSql As String = ""
 
         If unCheckedRecord = True Then
-            groupSql = "DECLARE @used TABLE (DupeKeySort VarBinary); INSERT @used (DupeKeySort) (SELECT cast(AlvoRix_dupeKey as varbinary) FROM [" & _dedupeObject & "] WHERE AlvoRix_Use = 1); "
+            groupSql = "DECLARE @used TABLE (DupeKeySort VarBinary(" & CStr(4 * (_foundDupeStorage.MaxGroupStringLength + 1)) & ")); INSERT @used (DupeKeySort) (SELECT cast(AlvoRix_dupeKey as varbinary) FROM [" & _dedupeObject & "] WHERE AlvoRix_Use = 1); "
         End If
 
         groupSql = groupSql & "SELECT Id, AlvoRix_dupeKey,cast(AlvoRix_dupeKey as varbinary) as AlvoRix_dupeKeySorted FROM [" & _dedupeObject & "]"
