@@ -79,7 +79,7 @@ Partial Public Class SingleTableDedupe26
                         tbl.First()
                         Do While Not tbl.EndOfTable
                             myVistaRow = tbl.CurrentRow
-                        rowCount = pullCount.IDS_CountDictionary(CStr(tbl.Get("Id").Value))
+                        rowCount = pullCount.IDS_CountDictionary.CountFromID(CStr(tbl.Get("Id").Value))
                             ' Only counts above zero are written. Rows with no related records
                             ' keep the default 0 and cost no Post.
                             If rowCount > 0 Then
@@ -93,6 +93,7 @@ Partial Public Class SingleTableDedupe26
                 End Using
 
         Catch ex As Exception
+            DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "Error", _dedupeObject, searchObject & " counts not fully written: " & ex.Message)
         End Try
         pullCount = Nothing
 
@@ -135,7 +136,7 @@ Partial Public Class SingleTableDedupe26
                         tbl.First()
                         Do While Not tbl.EndOfTable
                             myVistaRow = tbl.CurrentRow
-                        rowCount = rowCountObject.CountDictionary(CStr(tbl.Get("Id").Value))
+                        rowCount = rowCountObject.CountDictionary.CountFromID(CStr(tbl.Get("Id").Value))
                             If rowCount > 0 Then
                                 myVistaRow(vistaField).Value = CLng(rowCount)
                                 tbl.CurrentRow = myVistaRow
@@ -147,6 +148,7 @@ Partial Public Class SingleTableDedupe26
                 End Using
 
         Catch ex As Exception
+            DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "Error", _dedupeObject, searchObject & " completeness not fully written: " & ex.Message)
         End Try
         rowCountObject = Nothing
 
