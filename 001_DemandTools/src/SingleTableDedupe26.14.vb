@@ -124,11 +124,14 @@ Partial Public Class SingleTableDedupe26
 
                 Me.UiTabDuplicateSource.SelectedTab = Me.UiTabDuplicateSource.TabPages("file")
                 DataFileLoader20081.DontLoadData = False
-                ' The message and lOK = False apply only when not in batch mode. In batch mode a
-                ' failed load falls into the Else branch, so lOK stays True and the master and
-                ' servant field names are still set.
-                If Not DataFileLoader20081.loadBatchData(lSTDScenario.STD_MasterSlaveFile, lSTDScenario.STD_MasterSlaveTable) And Not BatchProcess Then
-                    MsgBox("Could not load input data file: " & lSTDScenario.STD_MasterSlaveFile & " using table: " & lSTDScenario.STD_MasterSlaveTable)
+                ' A failed load is logged in a batch run without prompts, shown otherwise, and
+                ' marks the load as failed.
+                If Not DataFileLoader20081.loadBatchData(lSTDScenario.STD_MasterSlaveFile, lSTDScenario.STD_MasterSlaveTable) Then
+                    If (BatchProcess And (Not _mShowPrompts)) Then
+                        StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "Load Scenario", _dedupeObject, "Could not load input data file: " & lSTDScenario.STD_MasterSlaveFile & " using table: " & lSTDScenario.STD_MasterSlaveTable)
+                    Else
+                        MsgBox("Could not load input data file: " & lSTDScenario.STD_MasterSlaveFile & " using table: " & lSTDScenario.STD_MasterSlaveTable)
+                    End If
                     lOK = False
                 Else
                     UiComboBoxMasterIDField.Text = lSTDScenario.STD_MasterField
@@ -280,10 +283,11 @@ Partial Public Class SingleTableDedupe26
 
 
             '' SET THE TASK OPTIONS
-            If Not IsNothing(lSTDScenario.STD_CampaignToMaster) Then
+            If IsNothing(lSTDScenario.STD_CampaignToMaster) Then
                 UiRadioButtonMaster.Checked = True
             Else
                 UiRadioButtonMaster.Checked = lSTDScenario.STD_CampaignToMaster
+                UiRadioButtonRecent.Checked = Not lSTDScenario.STD_CampaignToMaster
             End If
 
             Me.ScenarioDirectory1.ClearDescription()
@@ -365,7 +369,13 @@ Partial Public Class SingleTableDedupe26
             Return lOK
 
         Catch ex As Exception
-            ' Any exception returns False and leaves whatever controls were already filled.
+            ' Any exception is reported, the form is cleared and False is returned.
+            If (BatchProcess And (Not _mShowPrompts)) Then
+                StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "Load Scenario", _dedupeObject, "Could not load scenario: " & ex.Message)
+            Else
+                MsgBox("Could not load scenario: " & ex.Message)
+            End If
+            Scenario_ClearScenario()
             Scenario_LoadScenario = False
         End Try
 
