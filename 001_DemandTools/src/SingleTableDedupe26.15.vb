@@ -333,10 +333,10 @@ Partial Public Class SingleTableDedupe26
 
                 _mergeData.RetrieveRecords = ids
                 If IsNothing(ids) OrElse ids.Length = 0 Then
-                    ' Exit Function here skips the reset below, so _isLoadingTempMergeData stays
-                    ' True and the function returns the Boolean default, False, which the caller
-                    ' reports as too many fields.
-                    Exit Function
+                    ' No used records to load: clear the loading flag and report success, since
+                    ' nothing was refused for too many fields.
+                    _isLoadingTempMergeData = False
+                    Return True
                 End If
                 vd.IDS_IDlist = ids
                 vd.IDS_InVistaDb = _vistaDbFileName
