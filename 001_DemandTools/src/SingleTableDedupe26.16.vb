@@ -229,6 +229,13 @@ Partial Public Class SingleTableDedupe26
                             End If
                         End If
                     Catch ex As Exception
+                        Dim errEntry As New LogFileEntry()
+                        errEntry.Action = "Update Master Fields Failure"
+                        errEntry.SalesforceObject = _dedupeObject
+                        errEntry.FromID = smr.MasterId
+                        errEntry.ErrorMessage &= "Msg:" & ex.Message
+                        DTGlobalLogFile.WriteLog(errEntry)
+                        DTGlobalLogFile.IncrementErrorCount()
                     End Try
                 Next
             End Using
@@ -242,8 +249,8 @@ Partial Public Class SingleTableDedupe26
             ' The file is opened only when there is at least one owner change to write.
             If Not _turboMerge.AreThereSlaveOwnerChanges Then Exit Sub
             ' Append mode adds to the existing file on each run, and no header row is written.
-            Dim MakerLogStream As New FileStream(GetSlaveOwnerChangeFileName(False), FileMode.Append)
-            Dim MakerLogWriter As New StreamWriter(MakerLogStream)
+            Using MakerLogStream As New FileStream(GetSlaveOwnerChangeFileName(False), FileMode.Append)
+            Using MakerLogWriter As New StreamWriter(MakerLogStream)
             For Each smr As SingleMergeRequest In _turboMerge.Values()
                 If smr.Failed Then Continue For
                 For Each ss As SingleSlave In smr.Slaves.Values
@@ -263,7 +270,15 @@ Partial Public Class SingleTableDedupe26
             Next
             MakerLogWriter.Close()
             MakerLogStream.Close()
+            End Using
+            End Using
         Catch ex As Exception
+            Dim errEntry As New LogFileEntry()
+            errEntry.Action = "Slave Owner Change Log Failure"
+            errEntry.SalesforceObject = _dedupeObject
+            errEntry.ErrorMessage &= "Msg:" & ex.Message
+            DTGlobalLogFile.WriteLog(errEntry)
+            DTGlobalLogFile.IncrementErrorCount()
         End Try
     End Sub
 
