@@ -76,8 +76,7 @@ Partial Class SingleTableDedupe26
                     DTGlobalLogFile.WriteLog(_lfData)
                     tOK = False
                 Else
-                    ' Any failure while building update data is swallowed. updateFields then stays
-                    ' Nothing, the master field update below is skipped, and the merge goes on.
+                    ' A failure while building update data is logged and the group is not merged.
                     Try
                         If IsNothing(_mergeData.RetrieveFieldList) = False AndAlso _mergeData.RetrieveFieldList.Length > 0 Then
                             If UiCheckBoxFieldRules.Checked _
@@ -104,7 +103,10 @@ Partial Class SingleTableDedupe26
                             End If
                         End If
                     Catch ex As Exception
-                        'let it go
+                        _lfData = New DTGlobals.LogFileEntry(Text, "Deduplication by group failed", _dedupeObject, "", "", "", "", "", ex.Message)
+                        DTGlobalLogFile.IncrementErrorCount()
+                        DTGlobalLogFile.WriteLog(_lfData)
+                        tOK = False
                     End Try
                 End If
             Case DTConstants.ImageIdx.STD_Override
@@ -433,14 +435,14 @@ Partial Class SingleTableDedupe26
                     If xtraLogField.Length > 0 Then masterLogFieldVal = GetLogField(objFields, masterId, xtraLogField) Else masterLogFieldVal = ""
 
                     ' Failures writing the CSV are ignored, so logging never blocks the merge.
-                    Dim fs As New System.IO.FileStream(_NonSfdcMerge_MergeRecordFileName, System.IO.FileMode.Append)
-                    Dim w As New System.IO.StreamWriter(fs)
+                    Using fs As New System.IO.FileStream(_NonSfdcMerge_MergeRecordFileName, System.IO.FileMode.Append)
+                    Using w As New System.IO.StreamWriter(fs)
 
                     For Each r As DataRow In serveOwnerNotMatch
                         If xtraLogField.Length > 0 Then slaveLogFieldVal = DbVarAsString(r.Item(xtraLogField)) Else slaveLogFieldVal = ""
                         ' Only the two logged-field values are quoted. The other columns follow
                         ' the header written in GetSlaveOwnerChangeFileName.
-                        w.WriteLine(Now.ToString(format:="yyyy-MM-ddTHH:mm:ssZ") & "," &
+                        w.WriteLine(Now.ToUniversalTime().ToString(format:="yyyy-MM-ddTHH:mm:ssZ") & "," &
                                 _dedupeObject & "," &
                                 masterId & "," &
                                       masterOwner & "," &
@@ -450,8 +452,8 @@ Partial Class SingleTableDedupe26
                                       """" & masterLogFieldVal & """" & "," &
                                       """" & slaveLogFieldVal & """")
                     Next r
-                    w.Close()
-                    fs.Close()
+                    End Using
+                    End Using
                 Catch fileEx As Exception
                 End Try
             End If
@@ -466,12 +468,12 @@ Partial Class SingleTableDedupe26
 
                     ' The daily owner-change file is shared by all groups of the day. Its header
                     ' is created on first use.
-                    Dim fs As New System.IO.FileStream(GetSlaveOwnerChangeFileName(MergeFile:=False), System.IO.FileMode.Append)
-                    Dim w As New System.IO.StreamWriter(fs)
+                    Using fs As New System.IO.FileStream(GetSlaveOwnerChangeFileName(MergeFile:=False), System.IO.FileMode.Append)
+                    Using w As New System.IO.StreamWriter(fs)
 
                     For Each r As DataRow In serveOwnerMatch
                         If xtraLogField.Length > 0 Then slaveLogFieldVal = DbVarAsString(r.Item(xtraLogField)) Else slaveLogFieldVal = ""
-                        w.WriteLine(Now.ToString(format:="yyyy-MM-ddTHH:mm:ssZ") & "," &
+                        w.WriteLine(Now.ToUniversalTime().ToString(format:="yyyy-MM-ddTHH:mm:ssZ") & "," &
                                 _dedupeObject & "," &
                                 masterId & "," &
                                       masterOwner & "," &
@@ -481,8 +483,8 @@ Partial Class SingleTableDedupe26
                                       """" & masterLogFieldVal & """" & "," &
                                       """" & slaveLogFieldVal & """")
                     Next r
-                    w.Close()
-                    fs.Close()
+                    End Using
+                    End Using
                 Catch fileEx As Exception
                 End Try
             End If
