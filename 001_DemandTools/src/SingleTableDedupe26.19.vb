@@ -235,9 +235,10 @@ Partial Public Class SingleTableDedupe26
 				Next
 				If extraValueToAdd.Length > 0 Then
 					dataValue += _mergeTextAreaSep & extraValueToAdd
+					isChanged = True
 				End If
 
-				' Recorded only when at least one slave had a value.
+				' Recorded only when at least one slave had a value or an extra value was added.
 				If isChanged Then
 					util.LoadStringArray(fieldName, fList)
 					util.LoadStringArray(dataValue, dlist)
@@ -277,10 +278,11 @@ Partial Public Class SingleTableDedupe26
 			Dim tempVal As String
 			'sort based on the custom scoring.
 			Dim fieldArray() As IVistaDBRow = FieldRulesSortVistaRowArray(slaveRows, (scoreCol & "_NoMaster"))
+			Dim slaveIds() As String = Array.ConvertAll(Of IVistaDBRow, String)(slaveRows, Function(r) util.DbVarAsString(r("Id").Value))
 			For Each sRow As IVistaDBRow In fieldArray
 				tempVal = util.DbVarAsString(sRow(fieldName).Value, sType, True)
 				If tempVal.Length > 0 Then
-					If Not tempVal.Equals(masterId) Then
+					If Not tempVal.Equals(masterId) AndAlso CheckForCurcularDependancy(tempVal, fieldName, _circularDependancyList, masterId, slaveIds) Then
 						util.LoadStringArray(fieldName, fList)
 						util.LoadStringArray(tempVal, dList)
 						DTGlobalDumpFile.WriteFieldListChange(fieldName, tempVal)
