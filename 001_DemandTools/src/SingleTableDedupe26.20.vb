@@ -155,9 +155,9 @@ Partial Public Class SingleTableDedupe26
 		'put the slave value into the array, checking first if the value isn't empty, isn't in the array already or matches the master
 		'first add in the slave value regardless
 		If InListArray(fromField, fList, False) Then
-			Dim tempSlaveValue As String = DbVarAsString(masterRow(fromField).Value, sType, True, "")
+			Dim tempSlaveValue As String = DbVarAsString(masterRow(fromField).Value, fromFieldSoapType, True, "")
 			If Not (tempSlaveValue.Length = 0) Then
-				If Not tempSlaveValue.ToLower.Equals(slaveValue) Then
+				If Not tempSlaveValue.ToLower.Equals(slaveValue.ToLower) Then
 					If Not InListArray(tempSlaveValue, valueList, False) Then
 						ReDim Preserve valueList(valueCount)
 						valueList(valueCount) = tempSlaveValue
@@ -167,11 +167,11 @@ Partial Public Class SingleTableDedupe26
 			End If
 		End If
 		For Each dRow In slaverows
-			Dim tempSlaveValue As String = DbVarAsString(dRow(fromField).Value, sType, True, "")
+			Dim tempSlaveValue As String = DbVarAsString(dRow(fromField).Value, fromFieldSoapType, True, "")
 			If Not (tempSlaveValue.Length = 0) Then
-				' Values whose lower-case form equals the copy-from value are left out, along with
+				' Values equal to the copy-from value, ignoring case, are left out, along with
 				' empty values and repeats.
-				If Not tempSlaveValue.ToLower.Equals(slaveValue) Then
+				If Not tempSlaveValue.ToLower.Equals(slaveValue.ToLower) Then
 					If Not InListArray(tempSlaveValue, valueList, False) Then
 						ReDim Preserve valueList(valueCount)
 						valueList(valueCount) = tempSlaveValue
