@@ -8,7 +8,7 @@ Public Class FilterTreeInputForm
     ''' </summary>
     Public ButtonPressed As Boolean = False
     Public AddValue As Boolean = False
-    Private m_location As New System.Drawing.Point
+    Private m_location As System.Drawing.Point?
 
     Private m_VisualStyleInfo As New DTGlobals.VisualStyleInformation
     Public WriteOnly Property VisualStyleInfo() As DTGlobals.VisualStyleInformation
@@ -59,17 +59,16 @@ Public Class FilterTreeInputForm
     End Sub
 
     Private Sub FilterTreeInputForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Point is a value type, so this test always passes; without NewLocation the form is
-        ' placed at 0,0.
-        If Not IsNothing(m_location) Then
+        ' Without NewLocation the form keeps its normal start position.
+        If m_location.HasValue Then
             ' The form is shifted left so its right edge does not pass the tools control's right
             ' edge. At X 900 with width 166 against a control at 0 with width 1000, xDiff is 66
             ' and X becomes 834.
-            Dim xDiff As Integer = (m_location.X + Me.Width) - (StartupGlobals.DTGlobalPrims.ToolsControl.Location.X + StartupGlobals.DTGlobalPrims.ToolsControl.Width)
+            Dim xDiff As Integer = (m_location.Value.X + Me.Width) - (StartupGlobals.DTGlobalPrims.ToolsControl.Location.X + StartupGlobals.DTGlobalPrims.ToolsControl.Width)
             If xDiff > 0 Then
-                m_location.X -= xDiff
+                m_location = New System.Drawing.Point(m_location.Value.X - xDiff, m_location.Value.Y)
             End If
-            Me.Location = m_location
+            Me.Location = m_location.Value
 
         End If
         ' This runs on Load so the global style replaces the designer's Scheme0.
