@@ -10,7 +10,7 @@ Public Class MassEffectSetConstant
     Private m_CurrentValue As String = ""
     Private m_ReturnStatus As Boolean = False
     Private comboPickValues As String = ""
-    Private m_location As System.Drawing.Point
+    Private m_location As System.Drawing.Point?
     Private OwnerSubs As String() = {"OwnerID", "CreatedById", "LastModifiedById"}
     Private multiSelect As Boolean = True
     Private m_UpdateMode As Boolean = False
@@ -631,8 +631,8 @@ Public Class MassEffectSetConstant
 #Region "Form Events"
 
     Private Sub MassEffectSetConstant_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If Not IsNothing(m_location) Then
-            Me.Location = m_location
+        If m_location.HasValue Then
+            Me.Location = m_location.Value
         End If
     End Sub
 
