@@ -2,7 +2,7 @@ Imports PriveNor
 
 Public Class EmailVerifyForm
 
-    Private m_location As Point
+    Private m_location As Point?
     Private m_Use As Boolean = False
     Private m_HideField As String = String.Empty
     Private m_EmailList As New List(Of String)
@@ -84,8 +84,8 @@ Public Class EmailVerifyForm
 
     Private Sub EmailVerifyForm_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        If Not IsNothing(m_location) Then
-            Me.Location = m_location
+        If m_location.HasValue Then
+            Me.Location = m_location.Value
         End If
 
         util.setHelpIconVisibility(Me, StartupGlobals.DTGlobalPrims.ShowHelpIcons)
