@@ -12,7 +12,7 @@ Public Class SelectAccount
   Private WithEvents sfGetAccountName As sForceDT.SelectIntoDataSetX = Nothing
   Private flist() As String = {"Id", "Name", "BillingCity", "BillingState", "BillingStreet", "Website", "Owner.Name"}
   Private m_AccountID As String = String.Empty
-  Private m_location As Point
+  Private m_location As Point?
 
   Public WriteOnly Property NewLocation As Point
     Set(value As Point)
@@ -261,8 +261,8 @@ Public Class SelectAccount
   End Sub
 
   Private Sub SelectAccount_Load(sender As Object, e As EventArgs) Handles Me.Load
-    If Not IsNothing(m_location) Then
-      Me.Location = m_location
+    If m_location.HasValue Then
+      Me.Location = m_location.Value
     End If
 
     'Set HelpIcons
