@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class ColumnMove
     Public OK_Pressed As Boolean = False
-    Private m_location As New Point
+    Private m_location As Point?
     Private m_InitialValue As Integer = 1
 
     Public WriteOnly Property VisualStyleManager() As Janus.Windows.Common.VisualStyleManager
@@ -60,10 +60,9 @@ Public Class ColumnMove
     End Sub
 
     Private Sub ColumnMove_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Point is a structure, so this test always passes. Without NewLocation the form opens at
-        ' 0,0.
-        If Not IsNothing(m_location) Then
-            Me.Location = m_location
+        ' Without NewLocation the form keeps its normal start position.
+        If m_location.HasValue Then
+            Me.Location = m_location.Value
         End If
 
     End Sub
