@@ -8,7 +8,7 @@ Public Class StringChooser
 
     Private m_SelectedString As String = ""
     Private m_StringList() As String
-    Private m_location As Point
+    Private m_location As Point?
 
     Public WriteOnly Property VisualStyleInfo() As DTGlobals.VisualStyleInformation
         Set(ByVal value As DTGlobals.VisualStyleInformation)
@@ -100,8 +100,8 @@ Public Class StringChooser
     End Sub
 
     Private Sub StringChooser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If Not IsNothing(m_location) Then
-            Me.Location = m_location
+        If m_location.HasValue Then
+            Me.Location = m_location.Value
         End If
     End Sub
     Private _mCurrentScrollPosition As Integer = 0
