@@ -514,11 +514,16 @@ Public Class ValueSelector
         regExOption = RegexOptions.IgnoreCase
         newValue = InputBox("Filter Value", "", "", xLocation.X, xLocation.Y)
         If newValue.Length > 0 Then
-            ValuePicklist.SuspendUpdate()
-            ValuePicklist.Nodes.Clear()
             ' The entry is a case-insensitive regular expression, so characters like "." or "("
             ' carry regex meaning.
-            filterRegEx = New Regex(newValue, regExOption)
+            Try
+                filterRegEx = New Regex(newValue, regExOption)
+            Catch ex As ArgumentException
+                MsgBox("Invalid filter value")
+                Exit Sub
+            End Try
+            ValuePicklist.SuspendUpdate()
+            ValuePicklist.Nodes.Clear()
             ' Each filter draws from the snapshot, not the current list, so filters replace each
             ' other instead of stacking.
             For Each lItem As CheckListBoxDT_Tree_Item In originalCLBdata
