@@ -260,7 +260,7 @@ Partial Public Class SingleTableDedupe26
                         And ss.Success Then
                         ' The two extra field values are wrapped in double quotes so commas inside
                         ' them stay in one column.
-                        MakerLogWriter.WriteLine(ss.Mergetime.ToString("yyyy-MM-ddTHH:mm:ssZ") & "," &
+                        MakerLogWriter.WriteLine(ss.Mergetime.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ") & "," &
                                     _dedupeObject & "," & smr.MasterId &
                                     "," & smr.MasterOwnerId & "," & ss.Id & "," & ss.OwnerId &
                                     "," & DTGlobalMetaData.UserMetaInforation.Item(ss.OwnerId).IsActive.ToString &
@@ -304,7 +304,7 @@ Partial Public Class SingleTableDedupe26
             If smr.Failed Then Continue For
             For Each ss As SingleSlave In smr.Slaves.Values
                 If ss.Success Then
-                    MergeField(0) = ss.Mergetime.ToString("yyyy-MM-ddTHH:mm:ssZ")
+                    MergeField(0) = ss.Mergetime.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ")
                     MergeField(1) = _dedupeObject
                     MergeField(2) = smr.MasterId
                     MergeField(3) = smr.MasterOwnerId
