@@ -609,8 +609,8 @@ Partial Public Class SingleTableDedupe26
         Dim _logFieldServant As String = ""
         Dim newRow As DataRow
         Dim sSql As String
-        sSql = "SELECT Id, AlvoRix_dupeKey, AlvoRix_Icon FROM [" & _dedupeObject & "] " & _
-               "WHERE AlvoRix_Use = True AND AlvoRix_Icon IN (28,29) ORDER BY AlvoRix_dupeKey, AlvoRix_Icon"
+        sSql = "SELECT Id, AlvoRix_dupeKey, AlvoRix_Icon, cast(AlvoRix_dupeKey as varbinary) as AlvoRix_dupeKeySorted FROM [" & _dedupeObject & "] " & _
+               "WHERE AlvoRix_Use = True AND AlvoRix_Icon IN (28,29) ORDER BY AlvoRix_dupeKeySorted, AlvoRix_Icon"
 
         ' This runs before the count and the query below, so both see its effects.
         Vista_ADO_Bridge_UpdateViaDda()
@@ -626,8 +626,8 @@ Partial Public Class SingleTableDedupe26
         If _saveLogData Then
             _logField = UiComboBoxLogField.Text
             ' Doubling "]" keeps the log field name inside its brackets.
-            sSql = "SELECT Id, [" & _logField.Replace("]", "]]") & "], AlvoRix_dupeKey, AlvoRix_Icon FROM [" & _dedupeObject & "] " & _
-               "WHERE AlvoRix_Use = True AND AlvoRix_Icon IN (28,29) ORDER BY AlvoRix_dupeKey, AlvoRix_Icon"
+            sSql = "SELECT Id, [" & _logField.Replace("]", "]]") & "], AlvoRix_dupeKey, AlvoRix_Icon, cast(AlvoRix_dupeKey as varbinary) as AlvoRix_dupeKeySorted FROM [" & _dedupeObject & "] " & _
+               "WHERE AlvoRix_Use = True AND AlvoRix_Icon IN (28,29) ORDER BY AlvoRix_dupeKeySorted, AlvoRix_Icon"
             '//Add the log field to the data
 
             AddFieldsToMainVistaData(New String() {_logField}, _dedupeObject, True, False)
