@@ -200,6 +200,21 @@ Public Class SingleTableDedupeTests
     End Sub
 
     <Fact>
+    Public Sub MostXXObjectsRuleMakesTheRecordWithTheContactMaster()
+        Dim m = NewMarker()
+        Dim ids = Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
+        Create("Contact", "LastName=" & m & "|AccountId=" & ids(1))
+        SaveRule("StdTestMostContacts", {"RECORD|record|Most XX Objects|Contacts"})
+        Dim tool = OpenTool()
+        Choose(tool, m)
+        tool.checkListBoxDT_MasterRules.SetCheckedItemText("StdTestMostContacts")
+        Find(tool)
+        ApplyRule(tool)
+        Assert.Equal(CInt(DTConstants.ImageIdx.STD_Master), Icons(tool)(ids(1)))
+        Assert.NotEqual(CInt(DTConstants.ImageIdx.STD_Master), Icons(tool)(ids(0)))
+    End Sub
+
+    <Fact>
     Public Sub BatchMergeInTrialLogsTheRefusalAndEnds()
         Dim m = NewMarker()
         Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
