@@ -190,6 +190,25 @@ Public Class PowerGridTests
     End Sub
 
     <Fact>
+    Public Sub ReplaceAllWithMatchCaseChangesOnlyThatCase()
+        Dim m = Marker(), doc As New Xml.XmlDocument
+        Dim n = doc.CreateElement("Name") : n.InnerText = m & "1"
+        Dim c = doc.CreateElement("BillingCity") : c.InnerText = "Field field"
+        ProgramSession.EnsureLoggedIn()
+        StartupGlobals.globalSforce.create({New salesforce.Sforce.sObject With {.type = "Account", .Any = {n, c}}})
+        Dim grid = OpenGrid()
+        Download(grid, "Account", {"Name", "BillingCity"}, "Name", "starts with", m)
+        MenuCommand(grid, "FindInGrid_Click", "Find/Replace in Grid")
+        Dim fr = grid.FindReplaceGridEx1
+        fr.TextBoxFind.Text = "field"
+        fr.TextBoxReplace.Text = "dale"
+        fr.UiCheckBoxMatchCase.Checked = True
+        Dim msgs = Answering(Sub() fr.UiButtonReplaceAll.PerformClick())
+        Assert.Equal({"Replace All updated 1 cells in 1 column(s)"}, msgs)
+        Assert.Equal("Field dale", CStr(grid.pGrid.GetRow(0).Cells("BillingCity").Value))
+    End Sub
+
+    <Fact>
     Public Sub SaveGridWritesTheRecordsToAFile()
         Dim m = Marker(), ids = NewAccounts(m, 2), file = OutFile(m & "grid.csv")
         Dim grid = OpenGrid()
