@@ -38,10 +38,10 @@ Public Class JunkFilterUI
         End Get
     End Property
 
-    Public ReadOnly Property JunkFilterDataSet() As DataSet
+    Public Property JunkFilterDataSet() As DataSet
         Get
-            ' Loaded once on first access and cached; later reads return the same instance,
-            ' including any edits made through the dialog.
+            ' Loaded once on first access and cached; later reads return the same instance. A
+            ' cancelled edit dialog puts back its copy from before the edits.
             If IsNothing(m_junkFilterDataSet) Then
                 If My.Computer.FileSystem.FileExists(DTGlobalFiles.BaseDirReplaceList & "PowerGRIDjunkFilter.xml") Then
                     'This will represent the users most recent xml configuration file
@@ -65,6 +65,9 @@ Public Class JunkFilterUI
             End If
             Return m_junkFilterDataSet
         End Get
+        Set(ByVal value As DataSet)
+            m_junkFilterDataSet = value
+        End Set
     End Property
 
     Public ReadOnly Property junkFilterTableNames() As String()

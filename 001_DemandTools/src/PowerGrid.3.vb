@@ -157,6 +157,7 @@ Partial Public Class PowerGrid
             JunkFilterUI1.SetDefaultFilter(fJunk.CurrentFilter)
 
         Else
+            JunkFilterUI1.JunkFilterDataSet = fJunk.GridDataSet
             JunkFilterUI1.JunkFilterDataSet.RejectChanges()
         End If
     End Sub
