@@ -27,7 +27,7 @@ Public Class doubleRangeFinder
         Try
 
             if useCSV Then
-                Dim valueCsv As New CsvReader(inputFileName)
+                Using valueCsv As New CsvReader(inputFileName)
                 valueCsv.Settings.CaseSensitive = False
                 valueCsv.ReadHeaders()
                 While valueCsv.ReadRecord()
@@ -39,8 +39,9 @@ Public Class doubleRangeFinder
                         IncrementNullCount
                     End If
                 End While
+                End Using
             Else
-                Dim ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
+                Using ddaConnection As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA()
                 Using ddaDatabase As IVistaDBDatabase = ddaConnection.OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                     Using ddaTable As IVistaDBTable = ddaDatabase.OpenTable(tableName, True, False)
                         ddaTable.First()
@@ -54,6 +55,7 @@ Public Class doubleRangeFinder
                             ddaTable.Next()
                         End While
                     End Using
+                End Using
                 End Using
             End If
 
