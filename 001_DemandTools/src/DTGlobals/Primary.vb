@@ -237,9 +237,9 @@ Public Class Primary
 
         MassEffectBatchSize = GetSetting("DemandTools", "Globals", "MassEffectBatchSize", "100")
         KeepMassEffectSmallBatchSize = GetSetting("DemandTools", "Globals", "KeepMassEffectSmallBatchSize", "False")
-        ' A stored size of 10 or less is reset to 100 unless the user chose to keep small batches.
+        ' A stored size below 10 is reset to 100 unless the user chose to keep small batches.
         ' For example, a stored 5 with the flag off becomes 100.
-        If MassEffectBatchSize <= 10 And Not KeepMassEffectSmallBatchSize Then
+        If MassEffectBatchSize < 10 And Not KeepMassEffectSmallBatchSize Then
             MassEffectBatchSize = 100
         End If
         MassEffectShowFields = GetSetting("DemandTools", "Globals", "MassEffectShowFields", "True")
