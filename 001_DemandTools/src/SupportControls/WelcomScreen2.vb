@@ -49,9 +49,9 @@ Public Class WelcomScreen2
             If Not value.ToLower.Equals(CurrentInfoUrl.ToLower()) Then
                 Dim tmp1 As String = value.Trim(New Char() {"/"c})
 
-                ' In a custom date format, "/" is the current culture's date separator, so under a
-                ' dot-separated culture these dates are sent with dots.
-                tmp1 += "?OrgId=" & DTGlobalUserVars.OrganizationID & "&UserId=" & DTGlobalUserVars.CurrentUserID & "&ValidTo=" & DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy") & "&ValidFrom=" & DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy") & "&CurrentUserEmail=" & DTGlobalUserVars.CurrentUserEmail & "&ToolVersion=" & DTGlobalPrims.ToolVersion
+                ' The dates are formatted in the invariant culture, so "/" stays a slash whatever the
+                ' machine's date separator.
+                tmp1 += "?OrgId=" & DTGlobalUserVars.OrganizationID & "&UserId=" & DTGlobalUserVars.CurrentUserID & "&ValidTo=" & DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "&ValidFrom=" & DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "&CurrentUserEmail=" & DTGlobalUserVars.CurrentUserEmail & "&ToolVersion=" & DTGlobalPrims.ToolVersion
                 AxWebBrowserToday.Navigate(tmp1)
             End If
         End Set
