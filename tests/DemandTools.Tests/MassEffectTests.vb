@@ -135,6 +135,15 @@ Public Class MassEffectTests
     End Sub
 
     <Fact>
+    Public Sub UpsertIdFileKeepsASourceColumnNamedLikeAResultColumn()
+        Dim m = Marker()
+        AccountWithExternalId(m)
+        Dim data = WriteCsv("upsk" & m, "External_Id__c,Name,Account_Error", m & "-1," & m & " Updated,kept note")
+        RunBatch(MapAndSave(data, Function(t) t.UiRadioButtonUpsert, "Account", key:="External_Id__c"), data)
+        Assert.Contains("kept note", Results(data, "*_Upsert0.*")(1))
+    End Sub
+
+    <Fact>
     Public Sub DeleteThenUndeleteById()
         Dim m = Marker()
         Dim ids = Accounts(m & " A", m & " B")
