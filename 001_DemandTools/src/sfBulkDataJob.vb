@@ -1657,9 +1657,9 @@ Public Class sfBulkDataJob
                 req.Method = "POST"
                 req.Headers.Add("X-SFDC-Session", SessionId)
                 req.ContentType = contentType
-                Dim stream As System.IO.Stream = req.GetRequestStream
-                stream.Write(byteArray, 0, byteArray.Length)
-                stream.Close()
+                Using stream As System.IO.Stream = req.GetRequestStream
+                    stream.Write(byteArray, 0, byteArray.Length)
+                End Using
                 status = DirectCast(req.GetResponse, HttpWebResponse)
                 respStream = status.GetResponseStream
                 ' The reply is decompressed according to the Content-Encoding the server chose.
@@ -1688,9 +1688,9 @@ Public Class sfBulkDataJob
             End If
             attempt += 1
         End While
-        ' This returns Nothing once the attempt counter reaches MaxPostAttempts, so callers that
-        ' parse the reply must expect Nothing.
-        If attempt >= _mMaxPostAttempts Then
+        ' This returns Nothing when no attempt brought a reply, so callers that parse the reply
+        ' must expect Nothing.
+        If response.Length = 0 Then
             Return Nothing
         End If
         Return response
@@ -1719,9 +1719,9 @@ Public Class sfBulkDataJob
                     controlGzip.Method = "POST"
                     controlGzip.Headers.Add("X-SFDC-Session", SessionId)
                     controlGzip.ContentType = contentType
-                    Dim stream As System.IO.Stream = controlGzip.GetRequestStream
-                    stream.Write(byteArray, 0, byteArray.Length)
-                    stream.Close()
+                    Using stream As System.IO.Stream = controlGzip.GetRequestStream
+                        stream.Write(byteArray, 0, byteArray.Length)
+                    End Using
                     status = DirectCast(controlGzip.GetResponse, HttpWebResponse)
                     respStream = status.GetResponseStream
                     If status.ContentEncoding.ToLower.Contains("gzip") Then
@@ -1750,7 +1750,7 @@ Public Class sfBulkDataJob
                 End If
                 attempt += 1
             End While
-            If attempt >= _mMaxPostAttempts Then
+            If response.Length = 0 Then
                 Return Nothing
             End If
             Return response
