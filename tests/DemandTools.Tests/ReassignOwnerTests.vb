@@ -322,4 +322,30 @@ Public Class ReassignOwnerTests
         Assert.Equal(bob, Owner("Account", iota))
     End Sub
 
+    <Fact>
+    Public Sub AKeysFileOwnerTooShortForAnIdLeavesItsRecordAlone()
+        Dim marker As String = "RO" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Dim bob = UserId("bob.seller@example.com"), carol = UserId("carol.chief@example.com")
+        Dim lambda = Create("Account", "Name", marker & " Lambda", "OwnerId", carol)
+        Dim mu = Create("Account", "Name", marker & " Mu", "OwnerId", carol)
+        Dim keys = IO.Path.Combine(IO.Path.GetTempPath, marker & ".csv")
+        IO.File.WriteAllText(keys, "Id,NewOwner" & vbCrLf & lambda & "," & bob & vbCrLf & mu & ",005" & vbCrLf)
+        Dim tool = OpenTool()
+        tool.UiComboBoxRoObject.Text = "Account"
+        tool.UiButtonUseObject.PerformClick()
+        tool.FieldSelectionRO.SetFieldSelectData({"Name", "OwnerId"})
+        tool.UiTab1.SelectedIndex = 1
+        Assert.True(tool.DataFileLoader20081.loadBatchData(keys, ""))
+        tool.UiComboBoxIDField.Text = "Id"
+        Answering(Sub() tool.UiComboBoxSetOwnerField.Text = "NewOwner")
+        Answering(Sub() tool.UiButtonNext.PerformClick())
+        CType(tool.UiTabMatch.TabPages(0).Controls(0), RO_Final).UiRadioButtonReassignDataOwner.Checked = True
+        Review(tool)
+        ' The short owner id is no id: its record is not planned, and is not sent with a blank owner.
+        Assert.Equal("Records to change: 1", tool.LabelObjectsChange.Text)
+        Assert.StartsWith("Reassign Ownership is complete and there were 0 errors.", Update(tool).Single)
+        Assert.Equal(bob, Owner("Account", lambda))
+        Assert.Equal(carol, Owner("Account", mu))
+    End Sub
+
 End Class
