@@ -785,7 +785,7 @@ Public Class MergeDictionary
 
         ' DataTable filter expressions have no Now() function, so it is replaced by the current
         ' UTC time as a date literal.
-        soql = soql.Replace("Now()", "#" & Now.ToUniversalTime.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#")
+        soql = soql.Replace("Now()", util.DataTableDateLiteral(Now.ToUniversalTime))
         'do global get users for the updated records
         For Each tdr In ds.Tables(tRow.Item("Object")).select(soql)
           updateValues(0) = CType(tdr.Item("MasterOwnerId"), String)

@@ -322,7 +322,7 @@ Public Class STD_MergeObject
             tmpSoql = util.DbVarAsString(loadRow.Item("SOQL"))
             ' The stored filter is a DataTable.Select expression, not SOQL, so Now() is replaced
             ' with a #date# literal that Select understands. An empty filter reassigns every row.
-            tmpSoql = tmpSoql.Replace("Now()", "#" & Now.ToUniversalTime.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#")
+            tmpSoql = tmpSoql.Replace("Now()", util.DataTableDateLiteral(Now.ToUniversalTime))
             If tmpSoql.Length > 0 Then
               For Each repRow As DataRow In dummyDs.Tables(m_ObjectType).Select(tmpSoql)
                 repRow.Item("OwnerId") = m_MasterOwnerID
@@ -570,7 +570,7 @@ Public Class STD_MergeObject
       If UserReassigned Then
         For Each loadRow As DataRow In LoadRows
           tmpSoql = util.DbVarAsString(loadRow.Item("SOQL"))
-          tmpSoql = tmpSoql.Replace("Now()", "#" & Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#")
+          tmpSoql = tmpSoql.Replace("Now()", util.DataTableDateLiteral(Now))
           If tmpSoql.Length > 0 Then
             For Each rowy As DataRow In dummyDs.Tables(m_ObjectType).Select(tmpSoql)
               rowy.Item("OwnerId") = m_MasterOwnerID

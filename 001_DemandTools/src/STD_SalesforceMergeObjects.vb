@@ -364,7 +364,7 @@ Public Class STD_SalesforceMergeObjects
                 If util.DbVarAsString(r("SOQL")).Length > 0 Then SOQL = SOQL & " AND " & r("SOQL")
                 ' Now() is not available in a DataTable expression, so it is replaced with the
                 ' current UTC time as a #...# date literal.
-                SOQL = SOQL.Replace("Now()", "#" & Now.ToUniversalTime.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#")
+                SOQL = SOQL.Replace("Now()", util.DataTableDateLiteral(Now.ToUniversalTime))
 
                 For Each r2 As DataRow In toUpdate.Tables(r("Object")).select(SOQL)
                     bu.addUpdateObject(CStr(r2("id")), targetUpdateFields, targetUpdateValues, Nothing, "")

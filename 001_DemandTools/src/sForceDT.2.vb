@@ -175,7 +175,7 @@ Partial Public Class sForceDT
             removeClause.Append("(")
             ' {NOWTIME} becomes the current time wrapped in #, which is the date literal form used
             ' by DataTable filter expressions.
-            removeClause.Append(CStr(row("WhereStr")).Replace("{NOWTIME}", "#" & Now.ToString("yyyy-MM-dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"))
+            removeClause.Append(CStr(row("WhereStr")).Replace("{NOWTIME}", util.DataTableDateLiteral(Now)))
             removeClause.Append(")")
             removeClause.Append(" AND ")
         Next

@@ -789,6 +789,13 @@ Partial Module util
     End Function
 
     ''' <summary>
+    ''' A date as a #...# literal for a DataTable filter, written the same way under any culture.
+    ''' </summary>
+    Public Function DataTableDateLiteral(ByVal value As Date) As String
+        Return "#" & value.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
+    End Function
+
+    ''' <summary>
     ''' The value is not escaped; a quote makes Select throw, which gives False.
     ''' </summary>
     Public Function IsStringDateLiteral(ByVal inStr As String) As Boolean
