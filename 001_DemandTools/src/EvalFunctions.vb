@@ -40,20 +40,21 @@ Public Class EvalFunctions
 
 	Private randomSeeded As Boolean = False
 
-	Public Function random_0to1() As Double
-		' Randomize seeds from the system timer on the first call only.
+	' Randomize seeds from the system timer on the first call only.
+	Private Sub SeedRandomOnce()
 		If Not randomSeeded Then
 			Randomize()
 			randomSeeded = True
 		End If
+	End Sub
+
+	Public Function random_0to1() As Double
+		SeedRandomOnce()
 		Return util.Convert2Double(Rnd())
 	End Function
 
 	Public Function random_0to100() As Integer
-		If Not randomSeeded Then
-			Randomize()
-			randomSeeded = True
-		End If
+		SeedRandomOnce()
 		' CInt rounds, so results run from 0 to 100 inclusive, and 0 and 100 each come up about
 		' half as often as the other values.
 		Return CInt(Rnd() * 100)
