@@ -268,8 +268,6 @@ Partial Public Class SingleTableDedupe26
                     End If
                 Next
             Next
-            MakerLogWriter.Close()
-            MakerLogStream.Close()
             End Using
             End Using
         Catch ex As Exception
