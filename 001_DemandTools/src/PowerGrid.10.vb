@@ -586,7 +586,6 @@ Partial Public Class PowerGrid
                         GEXE.GridEX = pGrid
                         Using s As New System.IO.FileStream(SaveGrid.FileName, System.IO.FileMode.Create)
                             GEXE.Export(s)
-                            s.Close()
                         End Using
                         util.DMsgBox("Export data file has been save as:  file://" & SaveGrid.FileName.Replace(" ", "~"), "Export Grid Data")
                     End If
