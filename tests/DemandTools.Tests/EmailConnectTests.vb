@@ -48,8 +48,11 @@ Public Class EmailConnectTests
         batch.ShowPrompts = False
         batch.BatchMode = Not cmd.LoadOnly
         batch.Scenario_loadScenario(cmd.ScenarioFile)
-        ' A posted message lets the loop reach its idle state, where the program's end closes the window.
-        Assert.True(Pump(Function() main.IsDisposed OrElse batch.BeginInvoke(New Action(Sub() Return)) Is Nothing, 60), "batch run did not end the program")
+        ' The program's end closes the window once the message loop idles, which DoEvents alone does not raise.
+        Assert.True(Pump(Function()
+                             GetType(Application).GetMethod("RaiseIdle", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static).Invoke(Nothing, {EventArgs.Empty})
+                             Return main.IsDisposed
+                         End Function, 60), "batch run did not end the program")
         StartupGlobals.DTGlobalPrims.ToolsControl = DemandTools.My.MyProject.Forms.hst_snMain
         Return batch
     End Function
