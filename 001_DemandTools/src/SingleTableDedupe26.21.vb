@@ -670,7 +670,7 @@ Partial Public Class SingleTableDedupe26
 
                                 _thisMaster = CStr(reader("id"))
                                 If _saveLogData Then
-                                    _logFieldMaster = CStr(reader(_logField))
+                                    _logFieldMaster = DbVarAsString(reader(_logField))
                                 End If
 
                             Else
@@ -686,7 +686,7 @@ Partial Public Class SingleTableDedupe26
 
                                 _thisServant = CStr(reader("id"))
                                 If _saveLogData Then
-                                    _logFieldServant = CStr(reader(_logField))
+                                    _logFieldServant = DbVarAsString(reader(_logField))
                                 End If
 
                             Else
@@ -726,6 +726,10 @@ Partial Public Class SingleTableDedupe26
         dataTableExportClass.DefaultFileExtension = DTGlobalPrims.RestoreFileExtension
 
         dataTableExportClass.ShowFileDialog()
+
+        If dataTableExportClass.Cancel Then
+            Exit Sub
+        End If
 
         dataTableExportClass.dataTable = dst.Tables("MasterRecords")
         dataTableExportClass.saveData()
@@ -768,16 +772,19 @@ Partial Public Class SingleTableDedupe26
             ' visibility is restored afterwards.
             Dim origColumnState As Boolean = GridEXDupes.Tables("ChildTable").Columns("AlvoRix_Id").Visible
             GridEXDupes.Tables("ChildTable").Columns("AlvoRix_Id").Visible = True
-            gridEXExporter1.IncludeChildTables = True
-            gridEXExporter1.IncludeHeaders = True
-            gridEXExporter1.IncludeFormatStyle = True
-            gridEXExporter1.IncludeCollapsedRows = True
-            gridEXExporter1.GridEX = GridEXDupes
-            ' FileMode.Create overwrites an existing file of the same name.
-            Dim outStream As New IO.FileStream(strError, IO.FileMode.Create)
-            gridEXExporter1.Export(outStream)
-            outStream.Close()
-            GridEXDupes.Tables("ChildTable").Columns("AlvoRix_Id").Visible = origColumnState
+            Try
+                gridEXExporter1.IncludeChildTables = True
+                gridEXExporter1.IncludeHeaders = True
+                gridEXExporter1.IncludeFormatStyle = True
+                gridEXExporter1.IncludeCollapsedRows = True
+                gridEXExporter1.GridEX = GridEXDupes
+                ' FileMode.Create overwrites an existing file of the same name.
+                Using outStream As New IO.FileStream(strError, IO.FileMode.Create)
+                    gridEXExporter1.Export(outStream)
+                End Using
+            Finally
+                GridEXDupes.Tables("ChildTable").Columns("AlvoRix_Id").Visible = origColumnState
+            End Try
 
             If fileName.Length.Equals(0) Then
                 DMsgBox("Grid has been saved in the file:  file://" & strError.Replace(" ", "~"), "DemandTools")
