@@ -141,6 +141,7 @@ Partial Public Class SingleTableDedupe26
         ' No condition can be built until an object to dedupe is chosen.
         If _dedupeObject.Length = 0 Then
             MsgBox("You must select an object to dedupe first")
+            compareWhereForm.Dispose()
             Exit Sub
         End If
         'Load an existing where
@@ -165,6 +166,7 @@ Partial Public Class SingleTableDedupe26
             _compareWhereExpertMode = compareWhereForm.wc.wc_ExpertMode
             _compareWhereSoql = compareWhereForm.wc.wc_SOQL
         End If
+        compareWhereForm.Dispose()
     End Sub
 
     Private Sub UiCheckBoxCompare_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiCheckBoxCompare.CheckedChanged
