@@ -22,7 +22,7 @@ Partial Public Class SingleTableDedupe26
         CurrentStep += increment
 
         'now, since we can handle it, skip the update of the master list
-        If increment < 0 And _
+        If increment < 0 And CurrentStep > 0 And _
             (UseDupeManagementForMasters Or UseFileForMasters Or UseDupeBlockerForMasters) Then
             ' These three master sources never show the mapping stage, because Case 1 advances
             ' CurrentStep to 2 while showing stage 3. Going back from there therefore has to step
@@ -212,8 +212,8 @@ Partial Public Class SingleTableDedupe26
                     CurrentStep -= increment
                 Else
                     Dim errMsg As String = ""
-                    If Not CheckStage3Data(errMsg) AndAlso ShowPrompts Then
-                        MsgBox("Error: " & errMsg, MsgBoxStyle.Information, "Error checking data")
+                    If Not CheckStage3Data(errMsg) Then
+                        If ShowPrompts Then MsgBox("Error: " & errMsg, MsgBoxStyle.Information, "Error checking data")
                         CurrentStep -= increment
                     Else
 
