@@ -417,11 +417,15 @@ Partial Public Class SingleTableDedupe26
     Private Sub DupeManagement_ShowDupeInfoTextForDupeMgment(ByVal ruleRow As DataRow)
 
         Dim dupeInfoTextBuilder As New System.Text.StringBuilder
-        Dim xCreatedbyName As String
-        Dim xModifiedByName As String
+        Dim xCreatedbyName As String = ""
+        Dim xModifiedByName As String = ""
 
-        xCreatedbyName = StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow("createdbyid")).FullNameActive
-        xModifiedByName = StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow("lastmodifiedbyid")).FullNameActive
+        If IsNothing(StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow("createdbyid"))) = False Then
+            xCreatedbyName = StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow("createdbyid")).FullNameActive
+        End If
+        If IsNothing(StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow("lastmodifiedbyid"))) = False Then
+            xModifiedByName = StartupGlobals.DTGlobalMetaData.UserMetaInforation.Item(ruleRow("lastmodifiedbyid")).FullNameActive
+        End If
 
         dupeInfoTextBuilder.AppendLine("Rule: " & ruleRow("MasterLabel"))
         dupeInfoTextBuilder.AppendLine()
