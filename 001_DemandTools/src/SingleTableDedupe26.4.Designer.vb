@@ -2952,7 +2952,7 @@ Partial Class SingleTableDedupe26
         '
         'SaveGrid
         '
-        Me.SaveGrid.DefaultExt = "Excel Files|*.xls"
+        Me.SaveGrid.DefaultExt = "xls"
         '
         'SingleTableDedupe26
         '
