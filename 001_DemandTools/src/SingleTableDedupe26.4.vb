@@ -609,13 +609,14 @@ Partial Public Class SingleTableDedupe26
             If _compareUseCompare Then
                 If IsNothing(_CompareIdDataSet) Then
                     _foundDupeStorage = New FoundDuplicates
+                Else
+                    ' With no compared Ids, the result becomes an empty set, so no duplicates survive
+                    ' the comparison.
+                    If _CompareIdDataSet.Tables(_dedupeObject).Rows.Count.Equals(0) Then
+                        _foundDupeStorage = New FoundDuplicates
+                    End If
+                    CleanDupeSetForComparedData(_CompareIdDataSet)
                 End If
-                ' With no compared Ids, the result becomes an empty set, so no duplicates survive
-                ' the comparison.
-                If _CompareIdDataSet.Tables(_dedupeObject).Rows.Count.Equals(0) Then
-                    _foundDupeStorage = New FoundDuplicates
-                End If
-                CleanDupeSetForComparedData(_CompareIdDataSet)
             End If
         End If
 
