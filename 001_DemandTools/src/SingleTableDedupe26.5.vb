@@ -472,7 +472,7 @@ Partial Public Class SingleTableDedupe26
             If myMasterRulesContainer.FieldListCount > 0 Then
                 For Each f As String In myMasterRulesContainer.FieldList()
                     If FieldInMeta(StartupGlobals.DTGlobalMetaData.MetaDataTable(_dedupeObject), f) Then
-                        If isBulkDownload And Not f.Contains(".") Then
+                        If isBulkDownload And f.Contains(".") Then
                             'no changes for field names to iterate with dot syntax
                         Else
                             If Not InListArray(f, flist, False) Then
