@@ -653,7 +653,7 @@ Partial Public Class SingleTableDedupe26
             If ForceSaveGridLocation Then
                 ' The saved scroll position is restored only if it still fits within the reloaded
                 ' row count.
-                If _gridExDupesFirstRowDisplay <= GridEXDupes.RowCount Then
+                If _gridExDupesFirstRowDisplay < GridEXDupes.RowCount Then
                     GridEXDupes.FirstRow = _gridExDupesFirstRowDisplay
                 End If
             End If
@@ -679,9 +679,8 @@ Partial Public Class SingleTableDedupe26
             ' The database is opened ExclusiveReadWrite, so this fails while any other connection
             ' holds the file. Every other VistaDB access in this class opens and disposes its own
             ' connection, so none stays open to block it.
-            With VistaDB.DDA.VistaDBEngine.Connections.OpenDDA()
-                db = .OpenDatabase(_vistaDbFileName, VistaDB.VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)
-            End With
+            Using dda As VistaDB.DDA.IVistaDBDDA = VistaDB.DDA.VistaDBEngine.Connections.OpenDDA()
+                db = dda.OpenDatabase(_vistaDbFileName, VistaDB.VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)
 
             Using db
                 Dim table As VistaDB.DDA.IVistaDBTable = db.OpenTable(_dedupeObject, False, False)
@@ -708,6 +707,7 @@ Partial Public Class SingleTableDedupe26
                     Next
 
                 End Using
+            End Using
             End Using
         End If
 
