@@ -65,21 +65,21 @@ Partial Public Class SingleTableDedupe26
     End Sub
 
     ''' <summary>
-    ''' Every listed id gets the same icon value, 36. Any exception ends the loop for the remaining
-    ''' ids.
+    ''' Every listed id gets the same icon value, 36. An exception for one id does not stop the
+    ''' remaining ids.
     ''' </summary>
     Private Sub Vista_ResetIconsVistaRow(ByVal objectIds As String())
         Using dbNew = VistaDB.DDA.VistaDBEngine.Connections.OpenDDA().OpenDatabase(_vistaDbFileName, VistaDB.VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
             Using vTable = dbNew.OpenTable(_dedupeObject, True, False)
-                Try
-                    For Each objId As String In objectIds
+                For Each objId As String In objectIds
+                    Try
                         vTable.Find("Id:'" & objId & "'", "PK_Id", False, False)
                         vTable.PutInt32("AlvoRix_Icon", 36)
                         vTable.Post()
-                    Next
-                Catch ex As Exception
-                    'keep going
-                End Try
+                    Catch ex As Exception
+                        'keep going
+                    End Try
+                Next
             End Using
         End Using
 
@@ -429,7 +429,7 @@ Partial Public Class SingleTableDedupe26
     End Function
 
     Private Sub ShowSelectNewFieldsToShow(sender As System.Object, e As System.EventArgs) Handles UiButton1.Click
-        Dim fs As New STD_ShowMoreFieldsMultiTable
+        Using fs As New STD_ShowMoreFieldsMultiTable
         SetFormStyle(DTGlobalPrims.VisualStyleInformationDT, fs, fs.officeFormAdornerDT)
         fs.Table = _dedupeObject
         fs.ExtraFields = GetCalculatedFields()
@@ -446,6 +446,7 @@ Partial Public Class SingleTableDedupe26
             Next
             DisableUI = False
         End If
+        End Using
     End Sub
 
 #Region " Screen 2 "
