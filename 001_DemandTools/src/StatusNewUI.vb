@@ -86,6 +86,8 @@ Public Class StatusNewUI
             If (value <= m_max And value >= m_min) Then
 
                 m_currentValue = value
+                MuPb.Maximum = m_max
+                MuPb.Minimum = m_min
                 MuPb.Value = value
                 LblNumberRecords.Text = m_currentValue.ToString & " of " & m_max.ToString
             End If
