@@ -67,10 +67,10 @@ Public Class TestingForm
         d.Reset()
         d.AuthToken = StartupGlobals.DTGlobalPrims.CrmApiWrapper.AuthenticationToken
         d.BaseUri = StartupGlobals.DTGlobalPrims.CrmApiWrapper.ServiceUri
-        sb.AppendLine("client_id=" & StartupGlobals.DTGlobalPrims.CrmApiWrapper.ClientId & "&")
-        sb.AppendLine("username=test.user@sample.example&")
-        sb.AppendLine("password=<password>&")
-        sb.AppendLine("grant_type=password")
+        sb.Append("client_id=" & StartupGlobals.DTGlobalPrims.CrmApiWrapper.ClientId & "&")
+        sb.Append("username=test.user@sample.example&")
+        sb.Append("password=<password>&")
+        sb.Append("grant_type=password")
         Dim obj As JObject = d.GetJsonPost(url, sb.ToString)
     End Sub
     ''' <summary>
