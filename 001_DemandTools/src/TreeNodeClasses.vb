@@ -80,6 +80,7 @@ Public Class StringRangeFinder
         Try
             If useCSV Then
                 Dim LocalReader As DataStreams.Csv.CsvReader = New DataStreams.Csv.CsvReader(inputFileName)
+                Try
 
                 LocalReader.Settings.CaseSensitive = False
                 LocalReader.ReadHeaders()
@@ -95,6 +96,9 @@ Public Class StringRangeFinder
                         UpSert(LocalReader(fieldName))
                     End If
                 End While
+                Finally
+                    LocalReader.Close()
+                End Try
             Else
                 Dim myVDB As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                 Try
@@ -298,6 +302,7 @@ Public Class PicklistRangeFinder : Inherits DictionaryBase
         Try
             If useCSV Then
                 Dim LocalReader As DataStreams.Csv.CsvReader = New DataStreams.Csv.CsvReader(inputFileName)
+                Try
                 LocalReader.Settings.CaseSensitive = False
                 LocalReader.ReadHeaders()
                 While LocalReader.ReadRecord()
@@ -315,6 +320,9 @@ Public Class PicklistRangeFinder : Inherits DictionaryBase
                         UpSert(LocalReader(fieldName))
                     End If
                 End While
+                Finally
+                    LocalReader.Close()
+                End Try
             Else
                 Dim myVDB As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                 Try
@@ -656,6 +664,7 @@ Public Class RecordTypeRangeFinder : Inherits DictionaryBase
         Try
             If useCSV Then
                 Dim LocalReader As DataStreams.Csv.CsvReader = New DataStreams.Csv.CsvReader(inputFileName)
+                Try
                 LocalReader.Settings.CaseSensitive = False
                 LocalReader.ReadHeaders()
                 While LocalReader.ReadRecord
@@ -668,6 +677,9 @@ Public Class RecordTypeRangeFinder : Inherits DictionaryBase
                         UpSert(LocalReader(fieldName))
                     End If
                 End While
+                Finally
+                    LocalReader.Close()
+                End Try
             Else
                 Dim myVDB As VistaDB.DDA.IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA.OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                 Try
@@ -731,7 +743,7 @@ Public Class RecordTypeRangeFinder : Inherits DictionaryBase
 
     Default Public ReadOnly Property [Contains](ByVal curVal As String) As Boolean
         Get
-            Return MyBase.Dictionary.Contains(curVal.ToLower)
+            Return MyBase.Dictionary.Contains(curVal)
         End Get
     End Property
 
@@ -798,6 +810,7 @@ Public Class BooleanRangeFinder
         Try
             If useCSV Then
                 Dim LocalReader As DataStreams.Csv.CsvReader = New DataStreams.Csv.CsvReader(inputFileName)
+                Try
                 LocalReader.Settings.CaseSensitive = False
                 LocalReader.ReadHeaders()
                 While LocalReader.ReadRecord()
@@ -809,6 +822,9 @@ Public Class BooleanRangeFinder
                         IncrementFalseCount()
                     End If
                 End While
+                Finally
+                    LocalReader.Close()
+                End Try
             Else
                 Dim myVDB As VistaDB.DDA.IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA.OpenDatabase(inputFileName, VistaDBDatabaseOpenMode.NonexclusiveReadWrite, Nothing)
                 Try
