@@ -213,7 +213,7 @@ Public Class UpdateMetaData39
                 tempStream.Position = 0
 
                 ' GET REAL FILENAME
-                zip.AddEntry(tableName, tempStream)
+                zip.AddEntry(reportEntry.FileName, tempStream)
             Next
             ' Added streams are read during Save, so they stay open until here.
             zip.Save(cacheZip)
@@ -381,12 +381,12 @@ Public Class SingleMetaUpdateObject
 
 
     ''' <summary>
-    ''' An empty value falls back to OriginalFolderName, which has no trailing separator.
+    ''' An empty value falls back to OriginalFolderName, with forward slashes and a trailing separator.
     ''' </summary>
     Public Property NewFolderName() As String
         Get
             If _newFolderName.Length = 0 Then
-                Return OriginalFolderName
+                Return OriginalFolderName.Replace("\"c, "/"c).Trim("/"c) & "/"
             Else
                 Return _newFolderName
             End If
