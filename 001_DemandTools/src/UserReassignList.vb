@@ -12,7 +12,7 @@ Public Class UserReassignList
     End Property
 
     ''' <summary>
-    ''' Setting the array leaves urListCount unchanged, and every loop reads only the first
+    ''' Setting the array sets urListCount to its length, and every loop reads only the first
     ''' urListCount entries.
     ''' </summary>
     Public Property urList() As UserReassign()
@@ -21,6 +21,7 @@ Public Class UserReassignList
         End Get
         Set(ByVal value As UserReassign())
             m_urList = value
+            m_urListCount = If(value Is Nothing, 0, value.Length)
         End Set
     End Property
 
