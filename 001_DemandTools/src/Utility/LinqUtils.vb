@@ -4,10 +4,10 @@ Namespace Utility
 Module LinqUtils
 
     Public Function IsMemoField(ByRef dTab As DataTable, ByVal dCol As String, Optional ByVal memoMax As Integer = 255) As Boolean
-        ' Option Strict is off here, so .length is resolved at run time. With the default 255, any
+        ' Each value is measured by its ToString length. With the default 255, any
         ' value of 255 or more characters makes this True.
         Return (From dRow As DataRow In dTab.Rows
-                 Where dRow.Item(dCol).length >= memoMax).Any
+                 Where dRow.Item(dCol).ToString.Length >= memoMax).Any
     End Function
 
     Public Function GetMemoFieldLength(ByRef dTab As DataTable, ByVal dCol As String) As Integer
