@@ -371,6 +371,7 @@ Public Class WhereCond3
       Case "not like"
         strOp = "like"
         useNot = True
+        useOR = "AND"
     End Select
 
     ' An empty value that is not quoted as text becomes the null literal rather than an empty
@@ -550,9 +551,10 @@ Public Class WhereCond3
 			End If
 
 			wheregroupporder = GridEXConditions.CurrentRow.DataRow.Item("GroupOrder")
-			GridEXConditions.CurrentRow.Delete()
-			m_whereDataSet.AcceptChanges()
+			Dim oldRow As Object = GridEXConditions.CurrentRow.DataRow
+			Dim rowCount As Integer = m_whereDataSet.Tables("WhereCond").Rows.Count
 			addCondition(wheregroupporder)
+			If m_whereDataSet.Tables("WhereCond").Rows.Count > rowCount Then oldRow.Delete()
 			m_whereDataSet.AcceptChanges()
 		Catch ex As Exception
 			UiButtonUpdateCondition.Visible = False
