@@ -267,7 +267,7 @@ Public Class WhereCond_newUI
                         If CbCompare.SelectedItem.Text.Trim.ToLower.StartsWith("->") Then
                             soqlOut = fName & " " & CbCompare.SelectedItem.Text
                         Else
-                            soqlOut = fName & " " & CbCompare.SelectedItem.Text & " " & DtValue.Value.ToString("yyyy-MM-ddThh:mm:sszzz")
+                            soqlOut = fName & " " & CbCompare.SelectedItem.Text & " " & DtValue.Value.ToString("yyyy-MM-ddTHH:mm:sszzz")
                         End If
                 End Select
 
@@ -292,12 +292,12 @@ Public Class WhereCond_newUI
     End Sub
 
     ''' <summary>
-    ''' Characters outside the kept set are stripped before Val. The leading "0" makes empty input
-    ''' come out as 0. Example: "1,200" becomes "01200" and then 1200.
+    ''' Characters outside the kept set are stripped before Val. Empty input comes out as 0.
+    ''' Example: "1,200" becomes "1200" and then 1200.
     ''' </summary>
     Private Function makeNumber(TextNum As String) As String
-        Dim tempexpr As New System.Text.RegularExpressions.Regex("[^/.-0123456789]")
-        Return Val(tempexpr.Replace("0" & TextNum, "")).ToString
+        Dim tempexpr As New System.Text.RegularExpressions.Regex("[^/.0123456789-]")
+        Return Val(tempexpr.Replace(TextNum, "")).ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
     ''' <summary>
@@ -305,8 +305,8 @@ Public Class WhereCond_newUI
     ''' the raw input, not at the cleaned number.
     ''' </summary>
     Private Function makeRealNumber(TextNum As String) As String
-        Dim tempexpr As New System.Text.RegularExpressions.Regex("[^/.-0123456789]")
-        Dim newNum As String = Val(tempexpr.Replace("0" & TextNum, "")).ToString
+        Dim tempexpr As New System.Text.RegularExpressions.Regex("[^/.0123456789-]")
+        Dim newNum As String = Val(tempexpr.Replace(TextNum, "")).ToString(System.Globalization.CultureInfo.InvariantCulture)
         'convert non decimals to real numbers
         If TextNum.IndexOf(".") < 0 Then
             newNum &= ".0"
@@ -399,7 +399,7 @@ Public Class WhereCond_newUI
         For l = 0 To (clBox.Items.Count - 1)
             'check to make sure it is checked
             If clBox.GetItemCheckState(l) = CheckState.Checked Then
-                soqlFragment &= " (" & fieldName & " " & condOp & "('" & clBox.Items(l).field & "')) " & aSep
+                soqlFragment &= " (" & fieldName & " " & condOp & "('" & util.escapeSingleQuotes(clBox.Items(l).field, True) & "')) " & aSep
                 rowWritten = True
             End If
         Next
@@ -949,13 +949,22 @@ Public Class WhereCond_newUI
                 eDate = sDate.AddDays(1)
                 outDate = getReturnString(fName, sDate, eDate, isTime)
 
-            ' Compares against a bare date, even for datetime fields, and excludes today itself.
+            ' Compares against a bare date for date fields and against local midnight in UTC for
+            ' datetime fields, and excludes today itself.
             Case "before today"
                 sDate = New Date(Now.Year, Now.Month, Now.Day)
-                outDate = "(" & fName & " < " & sDate.ToString("yyyy-MM-dd") & ")"
+                If isTime Then
+                    outDate = "(" & fName & " < " & sDate.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ") & ")"
+                Else
+                    outDate = "(" & fName & " < " & sDate.ToString("yyyy-MM-dd") & ")"
+                End If
             Case "after today"
                 sDate = New Date(Now.Year, Now.Month, Now.Day)
-                outDate = "(" & fName & " > " & sDate.ToString("yyyy-MM-dd") & ")"
+                If isTime Then
+                    outDate = "(" & fName & " >= " & sDate.AddDays(1).ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ssZ") & ")"
+                Else
+                    outDate = "(" & fName & " > " & sDate.ToString("yyyy-MM-dd") & ")"
+                End If
 
             ' Going back 7 days first and then back to Sunday gives the Sunday-to-Saturday week
             ' before the current one.
