@@ -27,7 +27,7 @@ Module ddwUtil
                 nCnt = nList.Length
             End If
 
-            For i = 0 To dList.Length - 1
+            For i = 0 To fList.Length - 1
                 Dim dLen As Integer = dList(i).Length
                 If dLen.Equals(0) Then
                     ReDim Preserve invalidArray(invalidCnt)
@@ -48,7 +48,7 @@ Module ddwUtil
                     nCnt = nCnt + 1
                 Next
 
-                For y = 0 To dList.Length - 1
+                For y = 0 To fList.Length - 1
                     If dList(y).Length > 0 Then
                         ReDim Preserve nFlist(nFcnt)
                         ReDim Preserve nDlist(nFcnt)
@@ -208,7 +208,7 @@ Module ddwUtil
 
         wStr = "WHERE "
 
-        If IsNothing(whereArray) Then
+        If IsNothing(whereArray) OrElse whereArray.Length = 0 Then
             Return ""
         End If
 
