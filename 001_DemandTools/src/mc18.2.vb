@@ -307,7 +307,7 @@ Partial Public Class mc18
         Select Case inObjType.ToString.ToLower
             Case "system.string"
                 Return "''"
-            Case "system.integer"
+            Case "system.integer", "system.int32"
                 Return "0"
             Case "system.double"
                 Return "0.0"
@@ -477,6 +477,8 @@ Partial Public Class mc18
                     DownloadStatus.SendToBack()
                     If Not BatchMode Then
                         MsgBox("Error accessing data. Error: " & dtGet.IDS_ErrorMsg, MsgBoxStyle.Information, "MassImpact Error")
+                        ' Only Prev comes back: Next on this page would update the failed download.
+                        UiButtonPrev.Visible = True
                     Else
 
                         util.EndDemandTools(False)
