@@ -492,6 +492,28 @@ Partial Public Class mc18
         exporter.FileName = restoreFileName
         exporter.saveData()
 
+        If exporter.exportError Then
+            If Not BatchMode Then
+                MsgBox("Could not create restore file so update will stop" + vbCrLf + vbCrLf + "Error: " + exporter.ExportErrorString)
+            End If
+            myLogEntry = New DTGlobals.LogFileEntry
+            myLogEntry.Action = "MassImpact Update Ignored.  Could not create restore file"
+            myLogEntry.DemandToolsComponent = Me.Text
+            myLogEntry.SalesforceObject = m_Object
+            DTGlobalLogFile.WriteLog(myLogEntry)
+            If BatchMode Then
+                EndDemandTools(False)
+            Else
+                Me.UiButtonPrev.Visible = True
+                Me.UiButtonNext.Visible = True
+                Me.UiButtonPrev.Text = "Step 2 <- Conditions and Settings"
+                Me.UiButtonNext.Text = "Update Records"
+
+                CurrentPage -= 1
+            End If
+            Return
+        End If
+
         batchUpdater.tableName = m_Object
         ' Batch size comes from MassEffectBatchSize, not from the bulk size control.
         batchUpdater.batchSize = DTGlobalPrims.MassEffectBatchSize
