@@ -787,7 +787,7 @@ Partial Class mc18
         '
         'SaveGrid
         '
-        Me.SaveGrid.DefaultExt = "Excel Files|*.xls"
+        Me.SaveGrid.DefaultExt = "xls"
         '
         'DownloadStatus
         '
