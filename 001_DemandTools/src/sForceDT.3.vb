@@ -172,14 +172,15 @@ Partial Public Class sForceDT
                     ' each, which gives roughly 470 per query.
                     selectStrBldr.Length = selectStrBldr.Length - 1
                     selectStrBldr.Append(")")
-                    RetObjects = globalSforce.query(selectStrBldr.ToString).records
+                    Dim flushedSelect As String = selectStrBldr.ToString
+                    RetObjects = globalSforce.query(flushedSelect).records
                     selectStrBldr.Length = 0
                     selectStrBldr.Append("SELECT " & fieldList & " FROM " & ObjTable & " WHERE " & IDField & " IN (")
                     idCount = 0
                     If Not IsNothing(RetObjects) Then
                         sfUtility.sObject2DataSet(RetObjects, datSet, TableName)
                     Else
-                        DTGlobalLogFile.QuickWriteLogEntry("Retreive Select", "Warning", "", "No objects were returned to the restore file since zero records were found given the select string: " & selectStrBldr.ToString)
+                        DTGlobalLogFile.QuickWriteLogEntry("Retreive Select", "Warning", "", "No objects were returned to the restore file since zero records were found given the select string: " & flushedSelect)
                     End If
                 End If
                 selectStrBldr.Append(idDelimiter)
@@ -191,6 +192,7 @@ Partial Public Class sForceDT
                 selectStrBldr.Append(",")
                 idCount += 1
             Next
+            If idCount = 0 Then Exit Sub
             selectStrBldr.Length = selectStrBldr.Length - 1
             selectStrBldr.Append(")")
             RetObjects = globalSforce.query(selectStrBldr.ToString).records
@@ -400,7 +402,7 @@ Partial Public Class sForceDT
                         ' Values containing a comma, a double quote or a line feed are wrapped in
                         ' quotes so they stay in one column.
                         If needsQuotes.IsMatch(records(j).InnerText) = True Then
-                            newData &= """" & records(j).InnerText & ""","
+                            newData &= """" & records(j).InnerText.Replace("""", """""") & ""","
                         Else
                             newData &= records(j).InnerText & ","
                         End If
@@ -634,7 +636,7 @@ Partial Public Class sForceDT
                 Dim nLogEntry As New LogFileEntry
                 nLogEntry.Action = "Batch Insert"
                 nLogEntry.DemandToolsComponent = "Batch Insert"
-                nLogEntry.ErrorMessage = "Batch insert failure.  " & m_batchSize.ToString & " records were not inserted"
+                nLogEntry.ErrorMessage = "Batch insert failure.  " & insertObjectIndex.ToString & " records were not inserted"
                 DTGlobalLogFile.WriteLog(nLogEntry)
                 ' A rejected batch still moves keyListIndex forward by the number of buffered
                 ' objects. The slots for those objects stay Nothing, so later Ids keep their
@@ -647,8 +649,11 @@ Partial Public Class sForceDT
                 Dim nLogEntry As New LogFileEntry
                 nLogEntry.Action = "Batch Insert"
                 nLogEntry.DemandToolsComponent = "Batch Insert"
-                nLogEntry.ErrorMessage = "Batch insert failure.  " & m_batchSize.ToString & " records were not inserted"
+                nLogEntry.ErrorMessage = "Batch insert failure.  " & insertObjectIndex.ToString & " records were not inserted"
                 DTGlobalLogFile.WriteLog(nLogEntry)
+                keyListIndex += insertObjectIndex
+
+                ReDim Preserve m_keyList(keyListIndex)
             End Try
 
             If Not IsNothing(insertResults) Then
