@@ -38,14 +38,14 @@ Partial Public Class sForceDT
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Insert"
                 logFileEntry.DemandToolsComponent = "Batch Insert"
-                logFileEntry.ErrorMessage = "Batch Insert failure.  " & m_batchSize.ToString & " records were not Inserted"
+                logFileEntry.ErrorMessage = "Batch Insert failure.  " & insertObjectIndex.ToString & " records were not Inserted"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             Catch ex As Exception
                 DTGlobalLogFile.WriteException(ex, "Update")
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Insert"
                 logFileEntry.DemandToolsComponent = "Batch Insert"
-                logFileEntry.ErrorMessage = "Batch Insert failure.  " & m_batchSize.ToString & " records were not Inserted"
+                logFileEntry.ErrorMessage = "Batch Insert failure.  " & insertObjectIndex.ToString & " records were not Inserted"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             End Try
             ' The pending array is dropped after every call, failed or not. Insert results are
@@ -309,14 +309,14 @@ Partial Public Class sForceDT
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Upsert"
                 logFileEntry.DemandToolsComponent = "Batch Upsert"
-                logFileEntry.ErrorMessage = "Batch Upsert failure.  " & _mBatchSize.ToString & " records were not Upserted"
+                logFileEntry.ErrorMessage = "Batch Upsert failure.  " & _updateObjectIndex.ToString & " records were not Upserted"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             Catch ex As Exception
                 DTGlobalLogFile.WriteException(ex, "Upsert")
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Upsert"
                 logFileEntry.DemandToolsComponent = "Batch Upsert"
-                logFileEntry.ErrorMessage = "Batch Upsert failure.  " & _mBatchSize.ToString & " records were not Upserted"
+                logFileEntry.ErrorMessage = "Batch Upsert failure.  " & _updateObjectIndex.ToString & " records were not Upserted"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             End Try
             ' Per-record results are kept only when the call returned. Records in a batch that
@@ -400,7 +400,10 @@ Partial Public Class sForceDT
             ' NameOrder.UpdateSuccessful("Name"), but you can simply write NameOrder("Name").
             Get
                 Try
-                    Return CType(Dictionary(key), singleUpdate).Success
+                    For Each entry As SingleUpSert In Dictionary.Values
+                        If entry.ExternalId = key Then Return entry.Success
+                    Next
+                    Return False
                 Catch ex As Exception
                     Return False
                 End Try
@@ -578,14 +581,14 @@ Partial Public Class sForceDT
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Update"
                 logFileEntry.DemandToolsComponent = "Batch Update"
-                logFileEntry.ErrorMessage = "Batch update failure.  " & m_batchSize.ToString & " records were not updated"
+                logFileEntry.ErrorMessage = "Batch update failure.  " & Me.updateObjectIndex.ToString & " records were not updated"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             Catch ex As Exception
                 DTGlobalLogFile.WriteException(ex, "Update")
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Update"
                 logFileEntry.DemandToolsComponent = "Batch Update"
-                logFileEntry.ErrorMessage = "Batch update failure.  " & m_batchSize.ToString & " records were not updated"
+                logFileEntry.ErrorMessage = "Batch update failure.  " & Me.updateObjectIndex.ToString & " records were not updated"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             End Try
             If IsNothing(updateResults) = False Then
@@ -658,14 +661,14 @@ Partial Public Class sForceDT
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Update"
                 logFileEntry.DemandToolsComponent = "Batch Update"
-                logFileEntry.ErrorMessage = "Batch update failure.  " & m_batchSize.ToString & " records were not updated"
+                logFileEntry.ErrorMessage = "Batch update failure.  " & updateObjectIndex.ToString & " records were not updated"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             Catch ex As Exception
                 DTGlobalLogFile.WriteException(ex, "Update")
                 Dim logFileEntry As New LogFileEntry
                 logFileEntry.Action = "Batch Update"
                 logFileEntry.DemandToolsComponent = "Batch Update"
-                logFileEntry.ErrorMessage = "Batch update failure.  " & m_batchSize.ToString & " records were not updated"
+                logFileEntry.ErrorMessage = "Batch update failure.  " & updateObjectIndex.ToString & " records were not updated"
                 DTGlobalLogFile.WriteLog(logFileEntry)
             End Try
             Me.m_updateObjects = Nothing
