@@ -28,13 +28,21 @@ Partial Public Class BatchUnDeleteObjects
             DTGlobalLogFile.WriteSalesforceUnDeleteReturnErorrs(returns)
         Catch exSF As Web.Services.Protocols.SoapException
             DTGlobalLogFile.WriteSoapException(exSF, "Delete")
+            RecordBatchFailure()
         Catch ex As Exception
             DTGlobalLogFile.WriteException(ex, "Delete")
+            RecordBatchFailure()
         End Try
         ' The buffer is cleared whatever the outcome. Ids from a call that threw are dropped, not
-        ' retried, and their failure exists only in the log.
+        ' retried, and are recorded as failed with no server errors.
         _mUnDeleteObjects = Nothing
         _unDeleteObjectIndex = 0
+    End Sub
+
+    Private Sub RecordBatchFailure()
+        For Each idValue As String In _mUnDeleteObjects
+            _munDeleteResults.Add(idValue, New salesforce.Sforce.UndeleteResult())
+        Next
     End Sub
 End Class
 
@@ -197,13 +205,21 @@ Public Class BatchDeleteObjects
             DTGlobalLogFile.WriteSalesforceDeleteReturnErorrs(deleteReturns)
         Catch exSF As Web.Services.Protocols.SoapException
             DTGlobalLogFile.WriteSoapException(exSF, "Delete")
+            recordBatchFailure()
         Catch ex As Exception
             DTGlobalLogFile.WriteException(ex, "Delete")
+            recordBatchFailure()
         End Try
         m_deleteObjects = Nothing
         ' With m_deleteObjects set to Nothing, a second forceDelete with nothing added returns at
         ' once.
         deleteObjectIndex = 0
+    End Sub
+
+    Private Sub recordBatchFailure()
+        For Each idValue As String In m_deleteObjects
+            m_deleteResults.Add(idValue, New salesforce.Sforce.DeleteResult())
+        Next
     End Sub
 End Class
 Public Class dtDeleteResults
@@ -395,6 +411,9 @@ Public Class GetUserInfo
                 If qResults.size >= 1 Then
                     isAdmin = True
                 End If
+            End If
+
+            If Not UpdateWithInactiveOwner AndAlso DTGlobalMetaData.SalesforceObjectDictionary("PermissionSetAssignment") Then
                 If sfUtility.fieldExists(DTGlobalMetaData.MetaDataTable("PermissionSet"), "Field", "permissionsupdatewithinactiveowner") Then
                     qResults = globalSforce.query("Select Count() FROM PermissionSetAssignment " & _
                                                 " WHERE (assigneeid = '" & userInfo.userId & "') AND (permissionset.permissionsupdatewithinactiveowner = True)")
@@ -562,9 +581,9 @@ Public Class fillOppDates
                 LoadXDatax(singleCount, anys(indx1))
             Next
             ' An account with no opportunity keeps DateTime.MinValue, which equals Nothing for a
-            ' Date, so it is left out of the table. Hashtable.Add throws on a repeated AccountId,
-            ' so an id listed twice ends the whole run through the error path.
-            If singleCount.RecentOpDate <> Nothing Then idCounts.Add(singleCount.AccountId, singleCount.RecentOpDate)
+            ' Date, so it is left out of the table. A repeated AccountId overwrites its earlier
+            ' entry.
+            If singleCount.RecentOpDate <> Nothing Then idCounts(singleCount.AccountId) = singleCount.RecentOpDate
         Next
         FillDone = True
         RaiseEvent Done()
