@@ -45,7 +45,9 @@ Partial Public Class sForceDT
         End Sub
 
         Private Sub fillDataCounts_Done() Handles fillDataCounts.Done
-            IDS_Done = True
+            If fillDataCounts.qResults.done AndAlso fillDataCounts.FillDone Then
+                IDS_Done = True
+            End If
         End Sub
 
         Private Sub GetObjectCounts_sub()
@@ -314,8 +316,8 @@ Partial Public Class sForceDT
         Private m_NonDownloadedIds As New ArrayList
 
         ''' <summary>
-        ''' Runs on the fill thread of the last batch. The dataset locale is put back only here,
-        ''' after the last fill.
+        ''' Runs on the fill thread of the last batch. On success the dataset locale is put back
+        ''' here, after the last fill.
         ''' </summary>
         Private Sub fillData_Done() Handles fillData.Done
             SyncLock IDS_InDataSet
@@ -401,7 +403,10 @@ Partial Public Class sForceDT
             Try
                 ' For an empty list IDS_Done is set but the Done event is never raised, so callers
                 ' must poll IDS_Done.
-                If IDS_IDlist.Length = 0 Then IDS_Done = True
+                If IDS_IDlist.Length = 0 Then
+                    IDS_InDataSet.Locale = OriginalLocale
+                    IDS_Done = True
+                End If
                 For CurrentRetrieveIndex As Integer = 0 To UBound(IDS_IDlist) Step IDS_RetrieveMax
                     currentCount = Math.Min(IDS_RetrieveMax, IDS_IDlist.Length - CurrentRetrieveIndex)
                     ReDim inStringArray(currentCount - 1)
@@ -425,9 +430,9 @@ Partial Public Class sForceDT
                     fillData.PullFields = IDS_pullFields
                     fillData.qResults = returnData
                     ' Marks the last batch so its fill raises Done. With 2500 ids and 1000 per
-                    ' batch, UBound is 2499. At index 2000, 3000 >= 2499 is true; at 1000, 2000 >=
-                    ' 2499 is false.
-                    If CurrentRetrieveIndex + IDS_RetrieveMax >= UBound(IDS_IDlist) Then
+                    ' batch, Length is 2500. At index 2000, 3000 >= 2500 is true; at 1000, 2000 >=
+                    ' 2500 is false.
+                    If CurrentRetrieveIndex + IDS_RetrieveMax >= IDS_IDlist.Length Then
                         fillData.sendDoneWhenFinished = True
                     End If
 
@@ -438,11 +443,17 @@ Partial Public Class sForceDT
                 IDS_Error = True
                 IDS_ErrorMsg = se.Message
                 DTGlobalLogFile.WriteSoapException(se, "Retrieve")
+                SyncLock IDS_InDataSet
+                IDS_InDataSet.Locale = OriginalLocale
+                End SyncLock
                 IDS_Done = True
             Catch ex As Exception
                 IDS_Error = True
                 IDS_ErrorMsg = ex.Message
                 DTGlobalLogFile.WriteException(ex, "Retrieve")
+                SyncLock IDS_InDataSet
+                IDS_InDataSet.Locale = OriginalLocale
+                End SyncLock
                 IDS_Done = True
             End Try
         End Sub
@@ -565,8 +576,10 @@ Partial Public Class sForceDT
             End Try
 
             IDS_InDataSet.Locale = OriginalLocale
-            IDS_Done = True
-            RaiseEvent Done()
+            If Not IDS_Done Then
+                IDS_Done = True
+                RaiseEvent Done()
+            End If
         End Sub
 
         Private Sub LoadXData(ByRef dRow As DataRow, ByRef singleAny As Xml.XmlElement, ByVal pullFields() As String, Optional ByVal Prefix As String = "")
