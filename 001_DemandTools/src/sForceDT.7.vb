@@ -181,6 +181,7 @@ Partial Public Class sForceDT
             Next
             'always put the last thing in
             If IsNothing(outArray) Then
+                If idList.Length = 0 Then Return New Integer() {}
                 ReDim outArray(0)
                 outArray(0) = idList.Length - 1
                 Return outArray
@@ -397,9 +398,9 @@ Partial Public Class sForceDT
         End Sub
         Public Sub killSelect()
             If Not IsNothing(sThread) Then
-                ' A thread sleeping in the 50 ms wait reports WaitSleepJoin, not Running, so it is
-                ' not aborted.
-                If sThread.ThreadState = Threading.ThreadState.Running Then
+                ' A thread sleeping in the 50 ms wait reports WaitSleepJoin, not Running, so any
+                ' live thread is aborted.
+                If sThread.IsAlive Then
                     sThread.Abort()
                 End If
             End If
