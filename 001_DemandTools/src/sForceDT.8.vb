@@ -46,7 +46,7 @@ Partial Public Class sForceDT
                         Dim dRow As DataRow = datTable.NewRow
 
 
-                        Dim fileData() As Byte
+                        Dim fileData() As Byte = Nothing
 
                         For j As Integer = 0 To sfChildren.Length - 1
                             LoadXData(dRow, sfChildren(j), pullfields, exportField, fileData)
@@ -58,7 +58,7 @@ Partial Public Class sForceDT
 
                         'file export
                         If exportField.Length > 0 Then
-                            If fileData.Length > 0 Then
+                            If fileData IsNot Nothing AndAlso fileData.Length > 0 Then
                                 Dim newFilename As String
                                 If extensionField.Length > 0 Then
                                     newFilename = exportDirectory.TrimEnd("\"c) + "\" + Path.GetFileNameWithoutExtension(dRow.Item(exportFileNameField)) + "." + util.DbVarAsString(dRow.Item(extensionField)).Trim(".")
@@ -78,6 +78,8 @@ Partial Public Class sForceDT
                     Next
                 End If
             Catch ex As Exception
+                IDS_Error = True
+                IDS_ErrorMsg = ex.Message
             End Try
         End Sub
 
@@ -100,6 +102,8 @@ Partial Public Class sForceDT
                     End If
                 End If
             Catch ex As Exception
+                IDS_Error = True
+                IDS_ErrorMsg = ex.Message
             End Try
         End Sub
 
@@ -132,6 +136,7 @@ Partial Public Class sForceDT
                         sfRecord = qResults.records(i)
                         sfChildren = sfRecord.Any
                         nameBind.Clear()
+                        FileData = Nothing
 
                         For j As Integer = 0 To sfChildren.Length - 1
                             LoadDsXData(nameBind, sfChildren(j), PullFields, "")
@@ -143,7 +148,7 @@ Partial Public Class sForceDT
 
                         'file export
                         If ExportField.Length > 0 Then
-                            If FileData.Length > 0 Then
+                            If FileData IsNot Nothing AndAlso FileData.Length > 0 Then
                                 Dim newFilename As String
                                 If ExtensionField.Length > 0 Then
                                     newFilename = ExportDirectory.TrimEnd("\"c) + "\" + Path.GetFileNameWithoutExtension(nameBind.Item(ExportFileNameField)) + "." + util.DbVarAsString(nameBind.Item(ExtensionField)).Trim(".")
@@ -166,6 +171,11 @@ Partial Public Class sForceDT
                     End If
                 End If
             Catch ex As Exception
+                StartupGlobals.DTGlobalLogFile.WriteException(ex, "Select")
+                FillDone = True
+                If qResults IsNot Nothing AndAlso qResults.done = True Then
+                    RaiseEvent Done()
+                End If
             End Try
         End Sub
 
@@ -195,6 +205,7 @@ Partial Public Class sForceDT
                 sfChildren = sfRecord.Any
 
                 Dim dRow As DataRow = DatTable.NewRow
+                FileData = Nothing
 
                 For j As Integer = 0 To sfChildren.Length - 1
                     LoadXData(dRow, sfChildren(j), PullFields)
@@ -203,7 +214,7 @@ Partial Public Class sForceDT
                 dRow.Item("id") = sfRecord.Id
 
                 'file export
-                If ExportField.Length > 0 Then
+                If ExportField.Length > 0 AndAlso FileData IsNot Nothing AndAlso FileData.Length > 0 Then
                     Dim newFilename As String
                     If ExtensionField.Length > 0 Then
                         newFilename = ExportDirectory.TrimEnd("\"c) + "\" + Path.GetFileNameWithoutExtension(dRow.Item(ExportFileNameField)) + "." + util.DbVarAsString(dRow.Item(ExtensionField)).Trim(".")
