@@ -254,16 +254,18 @@ Partial Public Class sForceDT
             req.Method = "POST"
             ' GetResponse throws WebException for an error status, so a rejected refresh also ends
             ' in False.
-            Dim response As Net.HttpWebResponse = CType(req.GetResponse(), Net.HttpWebResponse)
-
             Dim results As New Hashtable
-            For Each param As String In New IO.StreamReader(response.GetResponseStream(), Encoding.UTF8).ReadToEnd().Split("&"c)
-                Dim tmpA As String() = param.Split("="c)
-                ' Keys are lowercased so the "access_token", "instance_url" and "id" lookups
-                ' match. A pair without "=" or a repeated key throws, and the catch below turns
-                ' that into False.
-                results.Add(tmpA(0).ToLower(), Net.WebUtility.UrlDecode(tmpA(1)))
-            Next
+            Using response As Net.HttpWebResponse = CType(req.GetResponse(), Net.HttpWebResponse)
+                Using reader As New IO.StreamReader(response.GetResponseStream(), Encoding.UTF8)
+                    For Each param As String In reader.ReadToEnd().Split("&"c)
+                        Dim tmpA As String() = param.Split("="c)
+                        ' Keys are lowercased so the "access_token", "instance_url" and "id" lookups
+                        ' match. A pair without "=" or a repeated key throws, and the catch below turns
+                        ' that into False.
+                        results.Add(tmpA(0).ToLower(), Net.WebUtility.UrlDecode(tmpA(1)))
+                    Next
+                End Using
+            End Using
 
             Return LoginViaToken(results)
 
