@@ -505,11 +505,14 @@ Public Class DataAccess
         _mReturnData.Clear()
 
         Dim rStr As String = ""
-        ' The whole body is URL-encoded before sending.
-        postBody = HttpUtility.UrlEncode(postBody)
+        ' The body is sent as given, as JSON.
 
         ' Create a new WebClient instance.
         Using webClient As New System.Net.WebClient
+            webClient.Headers(HttpRequestHeader.Authorization) = "Bearer " & AuthToken
+            webClient.Headers.Add("OData-MaxVersion", "4.0")
+            webClient.Headers.Add("OData-Version", "4.0")
+            webClient.Headers.Add("Content-Type", "application/json")
             Dim myUri As New Uri(urlString)
 
             Try
@@ -530,20 +533,26 @@ Public Class DataAccess
     Public Sub GetEntityRecords()
         ' Cleared first so a caller polling CurrentLoadDone sees False until this page ends.
         _mCurrentLoadDone = False
-        If _mDoneLoading Then Exit Sub
+        If _mDoneLoading Then
+            _mCurrentLoadDone = True
+            Exit Sub
+        End If
         If IsNothing(_fetchXmlObject) Then
             _mIsError = True
             _mErrorMsg = "Missing FetchXML"
+            _mCurrentLoadDone = True
             RaiseEvent GetEntityRecordsWithFetchXml_Done()
             Exit Sub
         ElseIf _mEntityName.Length.Equals(0) Then
             _mIsError = True
             _mErrorMsg = "Missing Entity Name"
+            _mCurrentLoadDone = True
             RaiseEvent GetEntityRecordsWithFetchXml_Done()
             Exit Sub
         ElseIf _mBaseUri.Length.Equals(0) Then
             _mIsError = True
             _mErrorMsg = "Missing Base URL"
+            _mCurrentLoadDone = True
             RaiseEvent GetEntityRecordsWithFetchXml_Done()
             Exit Sub
         Else
@@ -607,6 +616,7 @@ Public Class DataAccess
                     requestBody.AppendLine("Content-Type: application/json")
                     requestBody.AppendLine("OData-Version: 4.0")
                     requestBody.AppendLine("OData-MaxVersion: 4.0")
+                    requestBody.AppendLine("Prefer: odata.include-annotations=""*""")
                     requestBody.AppendLine()
                     ' The trailing "--" closes the multipart body.
                     requestBody.AppendLine("--" & BatchID & "--")
@@ -740,6 +750,8 @@ Public Class DataAccess
                 _mReturnData.Add(retDict)
             Next
         Catch ex As Exception
+            _mIsError = True
+            _mErrorMsg = "ProcessReturnObjects Exception: " & ex.Message
         End Try
         sWatch.Stop()
     End Sub
@@ -786,6 +798,7 @@ Public Class DataAccess
     Private Async Sub GetEntityRecordsWithFetchXml()
         Using client As New Net.Http.HttpClient()
             _mReturnData.Clear()
+            Try
 
             ' Two minutes per page request.
             client.Timeout = New TimeSpan(0, 2, 0)
@@ -834,6 +847,12 @@ Public Class DataAccess
                 _mErrorMsg = "Invalid http response: " & response.StatusCode
                 _mDoneLoading = True
             End If
+
+            Catch ex As Exception
+                _mDoneLoading = True
+                _mIsError = True
+                _mErrorMsg = "Get Response Error: " & ex.Message
+            End Try
 
             _mCurrentLoadDone = True
             RaiseEvent GetEntityRecordsWithFetchXml_Done()
