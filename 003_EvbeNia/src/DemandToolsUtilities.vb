@@ -40,6 +40,7 @@ Public Class FixNumberRepresentation
             Dim numberSeriesCheck As Boolean = False
             Dim returnString As String = String.Empty
             Dim tmpValue As Integer
+            Dim lastScale As Integer = 0
 
             ' separate each word in inStr
             Dim strElements() As String = inStr.Split(New Char() {})
@@ -59,9 +60,16 @@ Public Class FixNumberRepresentation
 
                         If CInt(outputText.textValue) >= 100 Then
                             ' 100 and above
-                            tmpValue = CInt(tmpArray(arrayPos - 1)) * CInt(outputText.textValue)
-                            ' The Integer product can overflow, e.g. "three thousand million"
-                            ' is 3,000,000,000.
+                            ' Only the group after the last thousand or million is multiplied, so
+                            ' "two thousand three hundred" is 2300 and "twelve hundred thousand" 1200000.
+                            Dim lastGroup As Integer = CInt(tmpArray(arrayPos - 1))
+                            If CInt(outputText.textValue) < 1000 Then
+                                lastGroup = lastGroup Mod CInt(outputText.textValue)
+                            ElseIf lastScale > 0 Then
+                                lastGroup = lastGroup Mod lastScale
+                            End If
+                            tmpValue = CInt(tmpArray(arrayPos - 1)) - lastGroup + lastGroup * CInt(outputText.textValue)
+                            If CInt(outputText.textValue) >= 1000 Then lastScale = CInt(outputText.textValue)
                             tmpArray(arrayPos - 1) = tmpValue.ToString
                         Else
                             ' below 100
@@ -73,6 +81,7 @@ Public Class FixNumberRepresentation
                         ' "twenty first" gives "20 1".
                         ReDim Preserve tmpArray(0 To arrayPos)
                         tmpArray(arrayPos) = outputText.textValue
+                        lastScale = 0
                         arrayPos += 1
                     End If
 
