@@ -483,7 +483,7 @@ Public Class PotentialStreetSuffixes
         add("LANDNG", "Lndg")
         add("LANE", "Ln")
         add("LANES", "Ln")
-        add("LCK", "Lcks")
+        add("LCK", "Lck")
         add("LCKS", "Lcks")
         add("LDG", "Ldg")
         add("LDGE", "Ldg")
