@@ -127,7 +127,7 @@ Public Class ParseStreetBuilder
     Public ReadOnly Property LastAvailableIndex() As Integer
         Get
             ' The Max chain starts at -1, so with every field unset the result is 0.
-            Return Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(-1, fidx_Number), fidx_Name + fidx_NameLength), fidx_Suffix), fidx_PreDirection), fidx_PostDirection), fidx_POBoxType), fidx_POBoxNumber), fidx_SuiteType), fidx_SuiteNumber) + 1
+            Return Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(Math.Max(-1, fidx_Number), fidx_Name + fidx_NameLength - 1), fidx_Suffix), fidx_PreDirection), fidx_PostDirection), fidx_POBoxType), fidx_POBoxNumber), fidx_SuiteType), fidx_SuiteNumber) + 1
         End Get
     End Property
 
