@@ -69,6 +69,7 @@ Public Class GetSystemDSN
         Dim valueList() As String
         Dim whatDSN As DsnDataObj
         Dim kp As RegistryKey
+        Dim parentKey As RegistryKey
         Dim ValueName As String
         ' The characters in this class are removed from both the DSN names and the driver names,
         ' so the names shown can differ from the registry names.
@@ -79,11 +80,17 @@ Public Class GetSystemDSN
             kp = Registry.LocalMachine.OpenSubKey("Software")
 
             If Not (kp Is Nothing) Then
-                kp = kp.OpenSubKey("ODBC")
+                parentKey = kp
+                kp = parentKey.OpenSubKey("ODBC")
+                parentKey.Close()
                 If Not (kp Is Nothing) Then
-                    kp = kp.OpenSubKey("ODBC.INI")
+                    parentKey = kp
+                    kp = parentKey.OpenSubKey("ODBC.INI")
+                    parentKey.Close()
                     If Not (kp Is Nothing) Then
-                        kp = kp.OpenSubKey("ODBC Data Sources")
+                        parentKey = kp
+                        kp = parentKey.OpenSubKey("ODBC Data Sources")
+                        parentKey.Close()
                         If Not (kp Is Nothing) Then
                             valueList = kp.GetValueNames
                             For Each ValueName In valueList
