@@ -17,7 +17,7 @@ Public Class DataColumnInfo
     Private _dsnUid As String = String.Empty
     Private _dsnPwd As String = String.Empty
     ''' <summary>
-    ''' Only the CSV/tab and Excel reader paths write this message; nothing in this class clears it.
+    ''' The CSV/tab and Excel reader paths and the final error handler write this message; nothing in this class clears it.
     ''' </summary>
     Private _errorMsg As String = String.Empty     'This will contain any error message resulting from duplicate headers, etc.
 
@@ -27,8 +27,8 @@ Public Class DataColumnInfo
     Public DsnDriver As String = String.Empty
 
     Public Sub New()
-        ' -1 means "not counted". Any exception in FindColumnsAndCounts is discarded, so on a
-        ' fresh instance a count still at -1 is the only sign of failure.
+        ' -1 means "not counted". Any exception in FindColumnsAndCounts is reported through
+        ' ErrorMsg; on a fresh instance a count still at -1 also shows failure.
         Me._outputCount = -1
         Me._outputColumns = Nothing
     End Sub
@@ -98,7 +98,7 @@ Public Class DataColumnInfo
     ''' <summary>
     ''' Fills ConnectionString, CommandString, OutputColumns and OutputCount, and UseOdbc for DSN
     ''' sources. Any other extension leaves the connection string empty, and the resulting error is
-    ''' discarded.
+    ''' reported through ErrorMsg.
     ''' </summary>
     Public Sub FindColumnsAndCounts()
 
@@ -165,8 +165,8 @@ Public Class DataColumnInfo
             Case ".systemdsn"   'this reads a system dsn
                 Header = ""
                 ' The DSN name is InputFile without its ".systemdsn" extension. "Sales.systemdsn"
-                ' gives "DSN=Sales;Uid=...;Pwd=...;".
-                Filepath = "DSN=" & Me.InputFile.Substring(0, Me.InputFile.Length - Path.GetExtension(Me.InputFile).Length) & ";Uid=" & _dsnUid & ";Pwd=" & _dsnPwd & ";"
+                ' gives "DSN=Sales;Uid={...};Pwd={...};", braced so a ";" in them stays in the value.
+                Filepath = "DSN=" & Me.InputFile.Substring(0, Me.InputFile.Length - Path.GetExtension(Me.InputFile).Length) & ";Uid={" & _dsnUid.Replace("}", "}}") & "};Pwd={" & _dsnPwd.Replace("}", "}}") & "};"
                 sDriver = Filepath & Header
 
         End Select
@@ -192,8 +192,9 @@ Public Class DataColumnInfo
                         sTableName = "[" & Replace(Me.InputTable, "]", "]]") & "]"
                     End If
                     Dim odbcConnectionToCharlie As New OdbcConnection
-                    Dim odbcAdapterToCharlie As OdbcDataAdapter
+                    Dim odbcAdapterToCharlie As OdbcDataAdapter = Nothing
                     Dim odbcCommandToCharlie As New OdbcCommand
+                    Try
 
                     odbcConnectionToCharlie.ConnectionString = sDriver
                     ' Timeout in seconds.
@@ -220,18 +221,20 @@ Public Class DataColumnInfo
                         _outputColumns(iC) = L_ds.Tables(Me.InputTable).Columns(iC).ColumnName
                     Next iC
 
-                    ' CInt throws on a count above Integer.MaxValue. The outer Catch discards that
-                    ' exception, so the column names stay set while the count keeps its prior
-                    ' value.
+                    ' CInt throws on a count above Integer.MaxValue. The outer Catch records that
+                    ' exception's message, so the column names stay set while the count keeps its
+                    ' prior value.
                     _outputCount = _
                         CInt(odbcCommandToCharlie.ExecuteScalar())
 
-                    odbcAdapterToCharlie.Dispose()
+                    Finally
+                    If odbcAdapterToCharlie IsNot Nothing Then odbcAdapterToCharlie.Dispose()
                     odbcAdapterToCharlie = Nothing
                     odbcCommandToCharlie.Dispose()
                     odbcCommandToCharlie = Nothing
                     odbcConnectionToCharlie.Close()
                     odbcConnectionToCharlie = Nothing
+                    End Try
 
                 Case Else
                     ' Made only where OLE DB is used: under Mono an OleDb object fails when it is finalized, used or not.
@@ -249,6 +252,7 @@ Public Class DataColumnInfo
                             ' CSV and tab files are read through DataStreams, not OLE DB.
                             ' ConnectionString is still filled in for callers.
                             Dim csvReader As New DataStreams.Csv.CsvReader(Me.InputFile)
+                            Try
 
                             If Path.GetExtension(Me.InputFile).ToLower.Equals(".tab") Then
                                 csvReader.Settings.Delimiter = vbTab
@@ -296,6 +300,9 @@ Public Class DataColumnInfo
                             While csvReader.ReadRecord
                                 _outputCount += 1
                             End While
+                            Finally
+                                csvReader.Close()
+                            End Try
 
                         Case ".xls"
 
@@ -469,6 +476,7 @@ Public Class DataColumnInfo
             End Select
 
         Catch ex As Exception
+            _errorMsg = ex.Message
         End Try
 
     End Sub
