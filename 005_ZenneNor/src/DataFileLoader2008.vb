@@ -421,6 +421,7 @@ Public Class DataFileLoader2008
                     m_DataImportTable = inputTable
                     UseWorkSheet()
                 Else
+                    m_LoadError = True
                     m_LoadErrorMsg = "Could not find table: " & inputTable
                     Return False
                 End If
@@ -548,6 +549,7 @@ Public Class DataFileLoader2008
 
                 odbc_conn.ConnectionString = connString
                 odbc_conn.Open()
+                Try
                 schemaTable = odbc_conn.GetSchema("Tables")
                 ' For Oracle drivers the owner column is TABLE_SCHEM, or TABLE_OWNER if that
                 ' column is missing, and names are shown as owner.table. For other drivers only
@@ -567,7 +569,7 @@ Public Class DataFileLoader2008
                         ' The trim removes the leading dot when the owner column is empty.
                         tableName = tableName.Trim("."c)
                         ' Only tables owned by the DSN user appear, compared case-insensitively.
-                        If row("TABLE_SCHEM").ToString.ToLower.Equals(Me.dsnUID.ToLower) Then
+                        If row(qualName).ToString.ToLower.Equals(Me.dsnUID.ToLower) Then
                             muWorksheet.Items.Add(tableName)
                         End If
                     Else
@@ -583,7 +585,7 @@ Public Class DataFileLoader2008
                     If dsnDriver.ToLower.IndexOf("oracle") >= 0 Then
                         tableName = row(qualName) & "." & row("TABLE_NAME")
                         tableName = tableName.Trim("."c)
-                        If row("TABLE_SCHEM").ToString.ToLower.Equals(Me.dsnUID.ToLower) Then
+                        If row(qualName).ToString.ToLower.Equals(Me.dsnUID.ToLower) Then
                             muWorksheet.Items.Add(tableName)
                         End If
                     Else
@@ -594,6 +596,10 @@ Public Class DataFileLoader2008
                 Next
                 odbc_conn.Close()
                 odbc_conn = Nothing
+                Catch
+                    odbc_conn.Close()
+                    Throw
+                End Try
             Else
                 Select Case m_Extension.ToLower
                     Case "xls", "xlsx"
@@ -618,11 +624,14 @@ Public Class DataFileLoader2008
                             Dim oleconn As New OleDbConnection
                             oleconn.ConnectionString = connString
                             oleconn.Open()
+                            Try
                             schemaTable = oleconn.GetOleDbSchemaTable(OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
                             For Each row In schemaTable.Rows
                                 muWorksheet.Items.Add(row("TABLE_NAME"))
                             Next
-                            oleconn.Close()
+                            Finally
+                                oleconn.Close()
+                            End Try
                         Finally
                             If Not (IsNothing(xlsconn)) Then
                                 xlsconn.Close()
@@ -777,7 +786,8 @@ Public Class DataFileLoader2008
                     Odbc_Cmd.Connection = Odbc_Conn
 
                     Odbc_Conn.Open()
-                    Odbc_Cmd.ExecuteReader() 'just used to load the schema
+                    Try
+                    Odbc_Cmd.ExecuteReader().Close() 'just used to load the schema
                     m_OriginalImportTable = muWorksheet.SelectedItem
 
                     Dim myAdaptor As New System.Data.Odbc.OdbcDataAdapter(myScalar, Odbc_Conn)
@@ -798,13 +808,15 @@ Public Class DataFileLoader2008
                     myAdaptor.Dispose()
                     myAdaptor = Nothing
                     Odbc_Cmd.Dispose()
-                    Odbc_Conn.Close()
+                    Finally
+                        Odbc_Conn.Close()
+                    End Try
                     Odbc_Conn = Nothing
 
                 Else
                     Select Case m_Extension.ToLower
                         Case "csv", "tab"
-                            Dim MyReader As DataStreams.Csv.CsvReader
+                            Dim MyReader As DataStreams.Csv.CsvReader = Nothing
                             Dim P_delimiter As String
                             Dim myColctr As Integer
                             Dim ColName As String
@@ -864,12 +876,16 @@ Public Class DataFileLoader2008
                                 End If
                                 MyReader.Close()
                             Catch ex As Exception
+                                If Not (IsNothing(MyReader)) Then
+                                    MyReader.Close()
+                                End If
                                 Dim myconn As New System.Data.OleDb.OleDbConnection
                                 Dim Tcmd As New System.Data.OleDb.OleDbCommand
                                 Dim Tcmd2 As New System.Data.OleDb.OleDbCommand
 
                                 myconn.ConnectionString = dataSource
                                 myconn.Open()
+                                Try
                                 Tcmd.CommandText = myScalar
                                 Tcmd.Connection = myconn
                                 m_OriginalImportTable = muWorksheet.SelectedItem
@@ -884,7 +900,9 @@ Public Class DataFileLoader2008
                                 If dataReader.Read Then
                                     TableRowCount = CInt(dataReader(0))
                                 End If
-                                myconn.Close()
+                                Finally
+                                    myconn.Close()
+                                End Try
                             End Try
                         Case "xls", "xlsx"
                             Try
@@ -958,8 +976,10 @@ Public Class DataFileLoader2008
 
                     End Select
                 End If
-                ' The prefix is applied only after the load. The queries and the DataSet table use
-                ' the bare name, and DataImportTable returns the prefixed one from here on.
+                ' The prefix is applied only after the load. The queries use the bare name, the
+                ' DataSet table is renamed to match, and DataImportTable returns the prefixed one
+                ' from here on.
+                m_DataImportDataSet.Tables(m_DataImportTable).TableName = m_TablePrefix & m_DataImportTable
                 m_DataImportTable = m_TablePrefix & m_DataImportTable
             Catch ex As Exception
                 MsgBox("Error Loading data file.  Check to see that the file is not currently open and try again")
@@ -982,6 +1002,7 @@ Public Class DataFileLoader2008
                     RaiseEvent DataLoaded()
                 End If
             Else
+                isDataLoaded = False
                 If Not (DontRaiseEvents) Then
                     RaiseEvent DataLoadError()
                 End If
@@ -1090,8 +1111,8 @@ Public Class DataFileLoader2008
                 Odbc_Conn.Open()
                 ' CloseConnection ties the connection to the reader, so closing the returned
                 ' reader also closes the connection.
-                returnData = Odbc_Cmd.ExecuteReader(CommandBehavior.CloseConnection)
                 Try
+                    returnData = Odbc_Cmd.ExecuteReader(CommandBehavior.CloseConnection)
                     getDataReader = returnData
                 Catch ex As Exception
                     m_LoadError = True
