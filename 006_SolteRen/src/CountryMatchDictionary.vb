@@ -24,11 +24,10 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Public Sub Add(ByVal Key As String, ByVal LongName As String, ByVal TwoCharName As String, ByVal ThreeCharName As String, ByVal ISOCode As Integer)
         Dim ObjCountry As New SingleCountry
-        ' ToLower follows the current culture. Stored keys and lookup arguments only agree when
-        ' both are lowered the same way. Under a culture that lowers "I" to a dotless i, such as
-        ' Turkish, "INT" no longer reaches the hand-lowered key "int". Keys lowered under one
-        ' culture may also be missed after the current culture changes.
-        ObjCountry.Key = Key.ToLower
+        ' ToLowerInvariant ignores the current culture. Stored keys and lookup arguments only
+        ' agree when both are lowered the same way, so both use the invariant culture and
+        ' "INT" reaches the hand-lowered key "int" under every culture.
+        ObjCountry.Key = Key.ToLowerInvariant
         ObjCountry.LongName = LongName
         ObjCountry.TwoCharacterName = TwoCharName
         ObjCountry.ThreeCharacterName = ThreeCharName
@@ -45,7 +44,7 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Default Public ReadOnly Property ContainsKey(ByVal key As String) As Boolean
         Get
-            Return Dictionary.Contains(key.ToLower)
+            Return Dictionary.Contains(key.ToLowerInvariant)
         End Get
     End Property
     'Adding ISO code with existing Capabilities
@@ -79,7 +78,7 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Public ReadOnly Property Item(ByVal Key As String) As SingleCountry
         Get
-            Return CType(Dictionary.Item(Key.ToLower), SingleCountry)
+            Return CType(Dictionary.Item(Key.ToLowerInvariant), SingleCountry)
         End Get
     End Property
     ''' <summary>
@@ -89,7 +88,7 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Public ReadOnly Property get3CharName(ByVal Key As String) As String
         Get
-            Return CType(Dictionary.Item(Key.ToLower), SingleCountry).ThreeCharacterName
+            Return CType(Dictionary.Item(Key.ToLowerInvariant), SingleCountry).ThreeCharacterName
         End Get
     End Property
     ''' <summary>
@@ -98,7 +97,7 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Public ReadOnly Property get2CharName(ByVal Key As String) As String
         Get
-            Return CType(Dictionary.Item(Key.ToLower), SingleCountry).TwoCharacterName
+            Return CType(Dictionary.Item(Key.ToLowerInvariant), SingleCountry).TwoCharacterName
         End Get
     End Property
     ''' <summary>
@@ -107,7 +106,7 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Public ReadOnly Property getISONumber(ByVal Key As String) As String
         Get
-            Return CType(Dictionary.Item(Key.ToLower), SingleCountry).ISONumber.ToString
+            Return CType(Dictionary.Item(Key.ToLowerInvariant), SingleCountry).ISONumber.ToString
         End Get
     End Property
     ''' <summary>
@@ -117,7 +116,7 @@ Public Class CountryMatchDictionary
     ''' </summary>
     Public ReadOnly Property getLongName(ByVal Key As String) As String
         Get
-            Return CType(Dictionary.Item(Key.ToLower), SingleCountry).LongName
+            Return CType(Dictionary.Item(Key.ToLowerInvariant), SingleCountry).LongName
         End Get
     End Property
 #Region "Constructor"
@@ -905,7 +904,7 @@ Public Class CountryMatchDictionary
         Add("ZAMBIA", "Zambia", "ZM", "ZMB", 894) 'expanded 4/23/2010
         Add("ZM", "Zambia", "ZM", "ZMB", 894)
         Add("ZMB", "Zambia", "ZM", "ZMB", 894)
-        Add("ZIMBABWE ", "Zimbabwe ", "ZW", "ZWE", 716) 'expanded 4/23/2010
+        Add("ZIMBABWE", "Zimbabwe ", "ZW", "ZWE", 716) 'expanded 4/23/2010
         Add("ZW", "Zimbabwe ", "ZW", "ZWE", 716)
         Add("ZWE", "Zimbabwe ", "ZW", "ZWE", 716)
         ' From here on the keys are lower-case phonetic forms. Lookups only lower the argument and
