@@ -192,7 +192,7 @@ Public Class ccnCleanStartValueDictionary
     Inherits DictionaryBase
     Public Sub add(ByVal Key As String)
         Dim NewStartEndVal As New StartEndVal(Key, True)
-        If Not Dictionary.Contains(Key) Then
+        If Not Dictionary.Contains(NewStartEndVal.Key) Then
             Dictionary.Add(NewStartEndVal.Key, NewStartEndVal)
         End If
     End Sub
@@ -241,7 +241,7 @@ Public Class ccnCleanEndValueDictionary
     Inherits DictionaryBase
     Public Sub add(ByVal Key As String)
         Dim NewStartEndVal As New StartEndVal(Key, False)
-        If Not Dictionary.Contains(Key) Then
+        If Not Dictionary.Contains(NewStartEndVal.Key) Then
             Dictionary.Add(NewStartEndVal.Key, NewStartEndVal)
         End If
     End Sub
