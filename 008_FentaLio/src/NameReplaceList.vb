@@ -50,6 +50,7 @@ Imports System.Data.OleDb
 
         ReplaceForm.replaceXMLfile = m_LoadDirectory & "namereplacelist.xml"
         ReplaceForm.ShowDialog()
+        ReplaceForm.Dispose()
         ' Reload so that changes saved in the dialog take effect at once.
         ReLoad()
     End Sub
