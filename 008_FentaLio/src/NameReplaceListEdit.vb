@@ -180,6 +180,7 @@ Public Class NameReplaceListEdit
         If ReplaceNameTable.Select("Original = '" & Replace(testVal, "'", "''") & "'").Length > 0 Then
             Dim checkRow As DataRow = ReplaceNameTable.Select("Original = '" & Replace(testVal, "'", "''") & "'")(0)    'Give me the first record
             MsgBox("That value: " & checkRow("Original") & " --> " & checkRow("Update") & " already exists in the replace list", MsgBoxStyle.Information, "Name Matching List")
+            e.Cancel = True
         End If
 
     End Sub
