@@ -83,6 +83,7 @@ Module Utility_Functions
                         Do While xmlValidatingReader.MoveToNextAttribute()
                             xmlTextWriter.WriteAttributeString(xmlValidatingReader.Name, xmlValidatingReader.Value)
                         Loop
+                        xmlValidatingReader.MoveToElement()
                         If xmlValidatingReader.IsEmptyElement Then
                             xmlTextWriter.WriteEndElement()
                         End If
@@ -99,6 +100,7 @@ Module Utility_Functions
                 End Select
             Loop
         Catch ex As Exception
+            Throw
         Finally
             ' We declared the xmlTextWriter variable outside the Try 
             ' block so that we could room in the Finally block. Here, 
