@@ -280,7 +280,12 @@ Public Class replacelist
 
         ' Check it out!
 
-        If checkReplaceList() Then
+        Dim liveSet As DataSet = replaceDataSet
+        replaceDataSet = finalSet
+        Dim listOk As Boolean = checkReplaceList()
+        replaceDataSet = liveSet
+
+        If listOk Then
             ' Changed becomes True only here. Cancel closes the form with it still False.
             Utility_Functions.DataSet2XML(finalSet, charArr, Me.m_replaceXMLfile)
             Me.Changed = True
@@ -297,7 +302,7 @@ Public Class replacelist
 
     ''' <summary>
     ''' Stops at the first problem, sets ReplaceListError for the message box and returns False. It
-    ''' reads replaceDataSet, not the cleaned copy.
+    ''' reads replaceDataSet, which the save handler points at the cleaned copy.
     ''' </summary>
     Private Function checkReplaceList() As Boolean
 
@@ -365,7 +370,7 @@ Public Class replacelist
                 Return False
             End If
 
-            holder = rw("Prefix")
+            holder = rw("Prefix").ToString
 
         Next
 
