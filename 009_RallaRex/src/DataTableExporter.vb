@@ -137,7 +137,7 @@ Public Class DataTableExporter
     Public Function checkFileType(inFile As String) As Boolean
         Try
             Select Case (IO.Path.GetExtension(inFile).ToLower)
-                Case ".csv", ".xls", ".xml", ".dbf", ".xlsx", ".sql", ".accdb"
+                Case ".csv", ".xls", ".xml", ".dbf", ".xlsx", ".sql", ".accdb", ".tab"
                     Return True
                 Case ".mdb"
                     ' Access .mdb files are accepted only in a 32-bit process, the same rule the
@@ -158,7 +158,7 @@ Public Class DataTableExporter
         Set(ByVal value As String())
             'Remember field count for faster runtime
             m_fields = value
-            If Not IsNothing(m_fields) Then m_fieldCount = m_fields.Length
+            If Not IsNothing(m_fields) Then m_fieldCount = m_fields.Length Else m_fieldCount = 0
         End Set
     End Property
     Public Sub addShowField(ByVal newField As String)
