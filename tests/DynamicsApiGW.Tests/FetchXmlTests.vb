@@ -95,6 +95,22 @@ Public Class FetchXmlTests
     End Sub
 
     <Fact>
+    Public Async Function FailedPageRequestEndsLoadWithError() As Threading.Tasks.Task
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Dim da As New DataAccess With {.EntityName = "account", .BaseUri = "http://127.0.0.1:" & port & "/"}
+        da.FetchXmlObject = da.GenerateCountFetchXML("account")
+        Dim finished As New Threading.Tasks.TaskCompletionSource(Of Boolean)
+        AddHandler da.GetEntityRecordsWithFetchXml_Done, Sub() finished.TrySetResult(True)
+        da.GetEntityRecords()
+        Assert.Same(finished.Task, Await Threading.Tasks.Task.WhenAny(finished.Task, Threading.Tasks.Task.Delay(30000)))
+        Assert.True(da.isError)
+        Assert.True(da.Done)
+    End Function
+
+    <Fact>
     Public Sub PagingCookieIsDecodedTwice()
         Dim da As New DataAccess
         Dim json As New JObject(New JProperty("@Microsoft.Dynamics.CRM.fetchxmlpagingcookie", "<cookie pagenumber=""2"" pagingcookie=""%253ccookie%2520page%253d%25221%2522%253e%253c%252fcookie%253e"" />"))
