@@ -22,6 +22,7 @@ Public Class StreetAddressParserTests
     <Theory>
     <InlineData("PO Box 123", "PO BOX 123")>
     <InlineData("two hundred five park ave", "205 park Ave")>
+    <InlineData("two thousand three hundred main st", "2300 main St")>
     <InlineData("55 Fifth Avenue", "55 5th Ave")>
     <InlineData("17796 13 N Wiywen River Dr", "17796-13 N wiywen river Dr")>
     <InlineData("1 Broadway", "1 Broadway Ave")>
