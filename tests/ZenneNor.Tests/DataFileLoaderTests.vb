@@ -18,6 +18,16 @@ Public Class DataFileLoaderTests
     End Sub
 
     <Fact>
+    Public Sub PrefixedTableNameFindsLoadedTable()
+        Dim file As String = Path.Combine(TempDir(), "people.csv")
+        IO.File.WriteAllText(file, "Name" & vbCrLf & "Ann" & vbCrLf)
+        Dim loader As New DataFileLoader2008 With {.TablePrefix = "in_"}
+        Assert.True(loader.loadBatchData(file, ""))
+        Assert.Equal("in_people#csv", loader.DataImportTable)
+        Assert.Equal(New String() {"Name"}, loader.DataImportColumnList)
+    End Sub
+
+    <Fact>
     Public Sub NoLoadModeCountsCsvRowsAndWarnsOfRepeatedHeaders()
         Dim file As String = Path.Combine(TempDir(), "leads.csv")
         IO.File.WriteAllText(file, "Email,Email" & vbCrLf & "a@x.com,b@x.com" & vbCrLf & "c@x.com,d@x.com" & vbCrLf & "e@x.com,f@x.com" & vbCrLf)
