@@ -12,12 +12,12 @@ Public Class StateMatchDictionary
         ' The stored Item keeps whatever Key it already has; only the dictionary key is
         ' lowercased. A key that already exists after lowercasing ("AL" vs "al") throws, and a
         ' null key fails on ToLower.
-        MyBase.Dictionary.Add(Key.ToLower(), Item)
+        MyBase.Dictionary.Add(Key.ToLowerInvariant(), Item)
     End Sub
     Public Sub Add(Key As String, LongName As String, ShortName As String)
         Dim mySingleState As New SingleState()
         ' Lowercased here too so the entry's Key equals the dictionary key it is stored under.
-        mySingleState.Key = Key.ToLower()
+        mySingleState.Key = Key.ToLowerInvariant()
         mySingleState.LongName = LongName
         mySingleState.ShortName = ShortName
         MyBase.Dictionary.Add(mySingleState.Key, mySingleState)
@@ -29,9 +29,7 @@ Public Class StateMatchDictionary
     ''' </summary>
     Default Public ReadOnly Property ContainsKey(ByVal key As String) As Boolean
         Get
-            ' ToLower uses the current culture on both add and lookup, so keys match only while
-            ' the culture stays the same; under Turkish rules "IL" lowercases with a dotless i.
-            Return MyBase.Dictionary.Contains(key.ToLower())
+            Return MyBase.Dictionary.Contains(key.ToLowerInvariant())
         End Get
     End Property
 
@@ -39,7 +37,7 @@ Public Class StateMatchDictionary
     Public ReadOnly Property Item(ByVal Key As String) As SingleState
         Get
             ' A missing key does not throw here; the hashtable gives no entry back.
-            Return CType(MyBase.Dictionary.Item(Key.ToLower), SingleState)
+            Return CType(MyBase.Dictionary.Item(Key.ToLowerInvariant), SingleState)
         End Get
 
     End Property
@@ -48,7 +46,7 @@ Public Class StateMatchDictionary
         Get
             ' The entry is read without a missing-key check, so callers should test ContainsKey
             ' first.
-            Dim mySingleState As SingleState = CType(MyBase.Dictionary.Item(Key.ToLower), SingleState)
+            Dim mySingleState As SingleState = CType(MyBase.Dictionary.Item(Key.ToLowerInvariant), SingleState)
             Return mySingleState.ShortName
         End Get
     End Property
@@ -57,7 +55,7 @@ Public Class StateMatchDictionary
     Public ReadOnly Property getLongName(ByVal Key As String) As String
         Get
             ' Same precondition as getShortName: the key must be present.
-            Dim mySingleState As SingleState = CType(MyBase.Dictionary.Item(Key.ToLower), SingleState)
+            Dim mySingleState As SingleState = CType(MyBase.Dictionary.Item(Key.ToLowerInvariant), SingleState)
             Return mySingleState.LongName
         End Get
     End Property
@@ -109,8 +107,8 @@ Public Class StateMatchDictionary
     ''' "california" and "calif" with their built-in names.
     ''' </summary>
     Private Sub addOverrideState(key As String, LongName As String, ShortName As String)
-        If MyBase.Dictionary.Contains(key.ToLower) Then
-            MyBase.Dictionary.Remove(key.ToLower)
+        If MyBase.Dictionary.Contains(key.ToLowerInvariant) Then
+            MyBase.Dictionary.Remove(key.ToLowerInvariant)
         End If
         Me.Add(key, LongName, ShortName)
     End Sub
