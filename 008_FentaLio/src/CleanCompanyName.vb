@@ -55,6 +55,7 @@ Public Class CleanCompanyName
         End If
         ccnEdt.replaceXMLfile = m_LoadDir + "replacelist.xml"
         ccnEdt.ShowDialog()
+        ccnEdt.Dispose()
         ' Reload only when the dialog reports a change, which rebuilds all three dictionaries from
         ' the file.
         If ccnEdt.Changed Then
