@@ -26,4 +26,20 @@ Public Class ISOCountryMatcherTests
         Assert.False(countries("atlantis"))
         Assert.Throws(Of NullReferenceException)(Function() countries.get2CharName("atlantis"))
     End Sub
+
+    <Fact>
+    Public Sub ZimbabweIsFoundByItsName()
+        Assert.Equal("ZW", New SolteRen.ISOCountryMatcher().getFixedCountry2CharName("Zimbabwe"))
+    End Sub
+
+    <Fact>
+    Public Sub LookupsHoldUnderATurkishCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("tr-TR")
+        Try
+            Assert.Equal("IN", New SolteRen.ISOCountryMatcher().getFixedCountry2CharName("india"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
 End Class
