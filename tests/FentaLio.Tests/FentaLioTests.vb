@@ -47,6 +47,13 @@ Public Class FentaLioTests
     End Sub
 
     <Fact>
+    Public Sub EndWordsDifferingOnlyBySpacesDoNotStopTheListLoading()
+        IO.File.WriteAllText(listDir & "replacelist.xml", "<NewDataSet><ReplaceVal><acctText>corporation</acctText><replacetext>corp</replacetext></ReplaceVal>" &
+                             "<EndVal><EndText>inc</EndText></EndVal><EndVal><EndText>inc </EndText></EndVal><EndVal><EndText>co</EndText></EndVal></NewDataSet>")
+        Assert.Equal("acme", New FentaLio.CleanCompanyName(listDir).CleanName("Acme Co"))
+    End Sub
+
+    <Fact>
     Public Sub BuildsCleanedNameMatchKey()
         Dim keys As New FentaLio.AlvoRix_keymatch(listDir)
         Assert.Equal("acme", keys.getMapValueExtended("The Acme Corporation, Inc.", "Cleaned Account Name", AlphaClean:=True))
