@@ -112,6 +112,20 @@ Public Class DataTableExporterTests
     End Sub
 
     <Fact>
+    Public Sub ClearedShowFieldsExportEveryColumn()
+        Dim dte As New DataTableExporter(",", """", Text.Encoding.UTF8, False) With {.dataTable = Accounts(), .ShowFields = {"Id"}}
+        dte.ShowFields = Nothing
+        dte.FileName = IO.Path.Combine(dir, "all.csv")
+        dte.saveData()
+        Assert.Equal("Id,Name,Amount,Active,Created", IO.File.ReadAllLines(dte.FileName)(0))
+    End Sub
+
+    <Fact>
+    Public Sub TabFileFromTheDialogIsAccepted()
+        Assert.True(New DataTableExporter().checkFileType("out.tab"))
+    End Sub
+
+    <Fact>
     Public Sub FailedSaveSetsErrorAndNextSaveClearsIt()
         Dim dte As New DataTableExporter With {.showError = False, .dataTable = Accounts()}
         dte.FileName = IO.Path.Combine(dir, "missing", "out.csv")
