@@ -200,9 +200,15 @@ Partial Public Class sForceDT
             objects(nodeCount) = sfUtility.buildSobject(fieldList, valueList, ObjType, row("Id"), Nothing)
             nodeCount += 1
         Next
-        ' All re-parented children go out in one update call, mixing parent-only and
-        ' parent-plus-owner records.
-        CType(globalSforce, SforceService).update(objects)
+        ' Re-parented children go out in update calls of up to 200 records, mixing parent-only
+        ' and parent-plus-owner records.
+        If Not IsNothing(objects) Then
+            For chunkStart As Integer = 0 To objects.Length - 1 Step 200
+                Dim chunk(Math.Min(200, objects.Length - chunkStart) - 1) As salesforce.Sforce.sObject
+                Array.Copy(objects, chunkStart, chunk, 0, chunk.Length)
+                DTGlobalLogFile.LogSalesforceSaveResult(CType(globalSforce, SforceService).update(chunk), "Update")
+            Next
+        End If
 
     End Sub
 
@@ -345,7 +351,7 @@ Partial Public Class sForceDT
         Try
             queryResults = CType(globalSforce, SforceService).query(soqlStr)
             While queryOK
-                For nodeCount As Integer = 0 To queryResults.records.GetUpperBound(0)
+                For nodeCount As Integer = 0 To If(IsNothing(queryResults.records), -1, queryResults.records.GetUpperBound(0))
                     queryResult = queryResults.records(nodeCount)
                     objInfo = queryResult.Any
                     childRow = childTable.NewRow
@@ -382,10 +388,11 @@ Partial Public Class sForceDT
                     queryResults = CType(globalSforce, SforceService).queryMore(queryResults.queryLocator)
                 End If
             End While
-            ' Errors are swallowed. Rows added before a failure stay in the table, but
+            ' Errors are logged. Rows added before a failure stay in the table, but
             ' AcceptChanges is not reached for them.
             childTable.AcceptChanges()
         Catch ex As Exception
+            DTGlobalLogFile.WriteException(ex, "")
         End Try
 
     End Sub
@@ -404,7 +411,7 @@ Partial Public Class sForceDT
         Try
             queryResults = CType(globalSforce, SforceService).query(soqlStr)
             While queryOK
-                For nodeCount As Integer = 0 To queryResults.records.GetUpperBound(0)
+                For nodeCount As Integer = 0 To If(IsNothing(queryResults.records), -1, queryResults.records.GetUpperBound(0))
                     queryResult = queryResults.records(nodeCount)
                     objInfo = queryResult.Any
                     childRow = childTable.NewRow
@@ -442,6 +449,7 @@ Partial Public Class sForceDT
             End While
             childTable.AcceptChanges()
         Catch ex As Exception
+            DTGlobalLogFile.WriteException(ex, "")
         End Try
 
     End Sub
