@@ -254,6 +254,33 @@ Public Class MassImpactTests
         Assert.Equal(0, tool.SetCond181.sc_SetDataSet.Tables(0).Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub Update_stops_when_the_restore_file_cannot_be_written()
+        Dim m = NewMarker()
+        Dim ids = CreateAccounts({"Name=" & m & "One"})
+        Dim tool = ToolOnStep2("Account", "Name", "Description")
+        tool.wc3.AddToWhere("Name", "starts with", m, True)
+        AddRule(tool, "Description", 0, "No restore file")
+        Review(tool)
+        Dim files = StartupGlobals.DTGlobalFiles
+        Dim restoreDir = files.baseDirRestoreFiles
+        ' A file where the restore folder should be: nothing can be written in it.
+        Dim notAFolder = IO.Path.GetTempFileName
+        files.baseDirRestoreFiles = notAFolder & "\"
+        Try
+            Dim shown = Answering(DialogResult.Yes, Sub()
+                                                        tool.UiButtonNext.PerformClick()
+                                                        Assert.True(Pump(Function() tool.UiButtonNext.Visible, 60), "update did not end")
+                                                    End Sub)
+            Assert.StartsWith("Could not create restore file so update will stop", shown.Last)
+        Finally
+            files.baseDirRestoreFiles = restoreDir
+            IO.File.Delete(notAFolder)
+        End Try
+        Assert.Equal("", Field(ids(0), "Description"))
+        StartupGlobals.globalSforce.delete(ids)
+    End Sub
+
 #End Region
 
 #Region "Rules the jobs rest on"
