@@ -281,6 +281,19 @@ Public Class MassImpactTests
         StartupGlobals.globalSforce.delete(ids)
     End Sub
 
+    <Fact>
+    Public Sub A_failed_download_leaves_the_way_back()
+        Dim tool = ToolOnStep2("Account", "Name", "Description")
+        tool.wc3.AddToWhere("NoSuchField__c", "=", "x", True)
+        AddRule(tool, "Description", 0, "x")
+        Dim shown = Answering(DialogResult.OK, Sub()
+                                                   tool.UiButtonNext.PerformClick()
+                                                   Assert.True(Pump(Function() tool.UiButtonPrev.Visible, 30), "no way back")
+                                               End Sub)
+        Assert.StartsWith("Error accessing data.", shown.Single)
+        Assert.False(tool.UiButtonNext.Visible)
+    End Sub
+
 #End Region
 
 #Region "Rules the jobs rest on"
