@@ -107,7 +107,7 @@ Partial Public Class SingleTableDedupe26
         GridEXDupes.SetDataBinding(_vistaLinkedDataSet, _dedupeObject)
 
         ' The saved first row is restored only if it still exists after rebinding.
-        If _gridExDupesFirstRowDisplay <= GridEXDupes.RowCount Then
+        If _gridExDupesFirstRowDisplay < GridEXDupes.RowCount Then
             GridEXDupes.FirstRow = _gridExDupesFirstRowDisplay
         End If
 
