@@ -10,6 +10,7 @@ Public Class SingleTableDedupeTests
     Private Shared ReadOnly Shown As New List(Of String)
     Private Shared Watcher As Timer
     Private Shared ReadOnly Hosts As New List(Of Form)
+    Private Shared SaveAs As String = ""
 
     ''' <summary>Each test's windows close, and its box watcher stops, before the next test.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -51,6 +52,12 @@ Public Class SingleTableDedupeTests
         Watcher = New Timer With {.Interval = 100}
         AddHandler Watcher.Tick, Sub()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
+                                         Dim fd = TryCast(f.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f), FileDialog)
+                                         If fd IsNot Nothing Then
+                                             CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fd), ComboBox).Text = SaveAs
+                                             CType(GetType(FileDialog).GetField("openSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fd), Button).PerformClick()
+                                             Continue For
+                                         End If
                                          Dim fi = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                          Shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                                          If TypeOf f.AcceptButton Is Button Then CType(f.AcceptButton, Button).PerformClick() Else f.DialogResult = DialogResult.OK
@@ -303,6 +310,46 @@ Public Class SingleTableDedupeTests
         Assert.Null(Field("Account", ids(1), "Name"))
         Assert.Equal("555-0102", Field("Account", ids(0), "Phone"))
         Assert.Equal(ids(0), Field("Contact", child, "AccountId"))
+    End Sub
+
+    <Fact>
+    Public Sub FailedMergeCheckStopsTheMergeWithPromptsOff()
+        Dim m = NewMarker()
+        Dim ids = Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
+        Dim tool = OpenTool()
+        Choose(tool, m)
+        Find(tool)
+        ApplyRule(tool)
+        tool.UiCheckBoxFieldRules.Checked = True ' and no field rule checked
+        tool.ShowPrompts = False
+        StartupGlobals.DTGlobalUserVars.IsTrial = False
+        Try
+            tool.ButtonNext.PerformClick()
+            Pump(Function() False, 3)
+        Finally
+            StartupGlobals.DTGlobalUserVars.IsTrial = True
+        End Try
+        Assert.Empty(Shown)
+        Assert.NotNull(Field("Account", ids(1), "Name"))
+    End Sub
+
+    <Fact>
+    Public Sub MasterNonMasterExportTakesAnEmptyLogField()
+        Dim m = NewMarker()
+        Dim ids = Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "std-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim tool = OpenTool()
+        Choose(tool, m)
+        Find(tool)
+        ApplyRule(tool)
+        tool.UiCheckBoxExtraField.Checked = True
+        tool.UiComboBoxLogField.Text = "Phone" ' empty in both records
+        SaveAs = IO.Path.Combine(dir, "pairs.csv")
+        GetType(SingleTableDedupe26).GetMethod("SaveMasterSlaveData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tool, Nothing)
+        Dim text = IO.File.ReadAllText(IO.Directory.GetFiles(dir, "pairs*").Single)
+        Assert.Contains(ids(0), text)
+        Assert.Contains(ids(1), text)
     End Sub
 
     <Fact>
