@@ -497,8 +497,8 @@ Public Class sfBulkDataJob
         Dim recordCount As Integer = 0
         Dim requests As LoadRequest()
         Dim tasks As New List(Of Task(Of LoadRequest))
-        ' Errors inside are caught without logging and the temp path is still returned, so a
-        ' failure yields a partial or empty file.
+        ' Errors inside are logged and set Success to False, and the temp path is still returned,
+        ' so a failure yields a partial or empty file.
         Try
             ' Only batches that processed at least one record get a download task, so the task
             ' index counts those batches, not all batches.
@@ -540,7 +540,10 @@ Public Class sfBulkDataJob
             Next
             inCsvWriter.Close()
         Catch ex As Exception
-
+            DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Building request file", "", "Error: " & ex.Message)
+            DTGlobalLogFile.IncrementErrorCount()
+            Success = False
+            inCsvWriter.Close()
         End Try
 
 
@@ -558,8 +561,8 @@ Public Class sfBulkDataJob
 
         Dim recordCount As Integer = 0
         Dim tasks As New List(Of Task(Of LoadRequest))
-        ' Errors are caught without logging, and the path of a possibly partial file is still
-        ' returned.
+        ' Errors are logged and set Success to False, and the path of a possibly partial file is
+        ' still returned.
         Try
 
 
@@ -632,7 +635,10 @@ Public Class sfBulkDataJob
             Next
             outCsvWriter.Close()
         Catch ex As Exception
-
+            DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Building results file", "", "Error: " & ex.Message)
+            DTGlobalLogFile.IncrementErrorCount()
+            Success = False
+            outCsvWriter.Close()
         End Try
 
 
@@ -743,7 +749,10 @@ Public Class sfBulkDataJob
             Next
             outCsvWriter.Close()
         Catch ex As Exception
-
+            DTGlobalLogFile.QuickWriteLogEntry("Bulk API", "Accessing CSV results", "", "Error: " & ex.Message)
+            DTGlobalLogFile.IncrementErrorCount()
+            Success = False
+            outCsvWriter.Close()
         End Try
 
 
@@ -760,6 +769,8 @@ Public Class sfBulkDataJob
         Success = True
         BatchTimer = New System.Timers.Timer
         BatchTimer.Interval = _batchTimerinterval
+        ' Each tick restarts the timer when it ends, so status requests never overlap.
+        BatchTimer.AutoReset = False
         AddHandler BatchTimer.Elapsed, AddressOf ObjectTimerTick
         BatchTimer.Start()
     End Sub
@@ -775,6 +786,8 @@ Public Class sfBulkDataJob
             ' _mBulkDone becomes True only after the BatchesDone handlers return, so BulkDone
             ' still reads False inside a handler.
             _mBulkDone = True
+        Else
+            BatchTimer.Start()
         End If
     End Sub
 
@@ -891,6 +904,7 @@ Public Class sfBulkDataJob
         localFile = New FileStream(fileName, FileMode.Open, FileAccess.Read)
         ReDim byteArray(localFile.Length - 1)
         localFile.Read(byteArray, 0, localFile.Length)
+        localFile.Close()
 
         result = SfdcBulkDataObj.BatchInfo.FromXml(PostXmlData(byteArray, insertBatchURl, "text/csv; charset=UTF-8"))
         AddBatchId(result.id, sentRecords)
@@ -984,6 +998,7 @@ Public Class sfBulkDataJob
                 attachmentBodyStreamReader.ReadLine() ' ignore line which contains column headers
             End If
             fullBody.Append(attachmentBodyStreamReader.ReadToEnd)
+            attachmentBodyResponse.Close()
             firstRead = False
 
         Next
@@ -1030,6 +1045,7 @@ Public Class sfBulkDataJob
             Do While attachmentBodyStreamReader.ReadRecord
                 attachmentBodyStreamWriter.WriteRecord(attachmentBodyStreamReader.Values)
             Loop
+            attachmentBodyResponse.Close()
 
 
         Next
@@ -1104,6 +1120,7 @@ Public Class sfBulkDataJob
             'compile a temp file
             thisResultFile = IO.Path.GetTempFileName
             SaveStreamToFile(attachmentBodyStream, thisResultFile)
+            attachmentBodyResponse.Close()
 
 
             attachmentBodyStreamReader = New CsvReader(thisResultFile, ","c, System.Text.Encoding.UTF8)
@@ -1142,6 +1159,9 @@ Public Class sfBulkDataJob
                     dataBase.Close()
                 End If
                 Exit Sub
+            Finally
+                attachmentBodyStreamReader.Close()
+                IO.File.Delete(thisResultFile)
             End Try
 
             If _mAbortTableLoad Then
@@ -1205,6 +1225,9 @@ Public Class sfBulkDataJob
                 dataBase.Close()
             End If
             Exit Sub
+        Finally
+            attachmentBodyStreamReader.Close()
+            IO.File.Delete(thisResultFile)
         End Try
 
 
@@ -1370,6 +1393,7 @@ Public Class sfBulkDataJob
             fileEncoding = System.Text.Encoding.Default
         End If
 
+        Dim resultIds As String() = ResultDetails(batchId)
         ' ExclusiveReadWrite keeps other connections out of the database for the whole load. Every
         ' exit path below closes and disposes both the table and the database.
         Dim vistaDatabase As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(dbName, VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)
@@ -1377,7 +1401,7 @@ Public Class sfBulkDataJob
 
         Dim getResult As Boolean
 
-        For Each thisResult As String In ResultDetails(batchId)
+        For Each thisResult As String In resultIds
 
             attachmentBodyRequest = DirectCast(WebRequest.Create("https://" & ServerInstance & ".salesforce.com/services/async/" & DTGlobalPrims.BulkApiVersion & "/job/" & _mCurrentJob.id & "/batch/" & batchId & "/result/" & thisResult), HttpWebRequest)
             attachmentBodyRequest.Timeout = 300000
@@ -1544,19 +1568,19 @@ Public Class sfBulkDataJob
 
         'Boolean fields
         '1 Boolean
-        '2 Byte
         '102 dbByte
 
         'integer fields
+        '2 Byte
         '3 dbInteger
         '4 dbLong
-        '6 dbSingle
         '103 dbAutoIncrInteger
         '104 dbInteger
         '105 dbAutoIncLong
 
         'floating point
         '5 dbDouble
+        '6 dbSingle
         '7 dbCurrency
         '20 dbDecimal
         '106 dbFloat
@@ -1569,14 +1593,14 @@ Public Class sfBulkDataJob
         Select Case intype
             Case 10, 12, 109
                 Return inStr
-            Case 1, 2, 102
+            Case 1, 102
                 ' CBool accepts "True" or "False" in any case, or numeric text; other text throws.
                 Return CBool(inStr)
-            Case 3, 4, 6, 103, 104, 105
+            Case 2, 3, 4, 103, 104, 105
                 ' CInt works within the 32-bit range and rounds fractions. Larger values throw
                 ' OverflowException, which the caller logs as a single-record failure.
                 Return CInt(inStr)
-            Case 5, 7, 20, 106, 108
+            Case 5, 6, 7, 20, 106, 108
                 Return CDbl(inStr)
             Case 8
                 Return Convert.ToDateTime(inStr)
@@ -1592,9 +1616,7 @@ Public Class sfBulkDataJob
         For thisCharPos = 0 To rawLine.Length - 1
             thisChar = rawLine(thisCharPos)
             returnValue.Append(thisChar)
-            returnValue.Append(",")
         Next
-        returnValue.Length -= 1
         Return returnValue.ToString
 
     End Function
