@@ -51,7 +51,7 @@ Public Class WelcomScreen2
 
                 ' The dates are formatted in the invariant culture, so "/" stays a slash whatever the
                 ' machine's date separator.
-                tmp1 += "?OrgId=" & DTGlobalUserVars.OrganizationID & "&UserId=" & DTGlobalUserVars.CurrentUserID & "&ValidTo=" & DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "&ValidFrom=" & DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "&CurrentUserEmail=" & DTGlobalUserVars.CurrentUserEmail & "&ToolVersion=" & DTGlobalPrims.ToolVersion
+                tmp1 += "?OrgId=" & DTGlobalUserVars.OrganizationID & "&UserId=" & DTGlobalUserVars.CurrentUserID & "&ValidTo=" & DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "&ValidFrom=" & DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "&CurrentUserEmail=" & Uri.EscapeDataString(If(DTGlobalUserVars.CurrentUserEmail, "")) & "&ToolVersion=" & DTGlobalPrims.ToolVersion
                 AxWebBrowserToday.Navigate(tmp1)
             End If
         End Set
