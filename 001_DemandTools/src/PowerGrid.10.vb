@@ -648,7 +648,7 @@ Partial Public Class PowerGrid
             Dim depTarg As String = DTGlobalPrims.TodayScreenURL.Trim(New Char() {"/"c})
             depTarg = String.Concat(depTarg, "?OrgId=", DTGlobalUserVars.OrganizationID, "&UserId=", DTGlobalUserVars.CurrentUserID, _
                                      "&ValidTo=", DTGlobalUserVars.ValidTo.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture), "&ValidFrom=", DTGlobalUserVars.ValidFrom.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture), _
-                                     "&CurrentUserEmail=", DTGlobalUserVars.CurrentUserEmail, "&ToolVersion=", DTGlobalPrims.ToolVersion)
+                                     "&CurrentUserEmail=", Uri.EscapeDataString(If(DTGlobalUserVars.CurrentUserEmail, "")), "&ToolVersion=", DTGlobalPrims.ToolVersion)
             PowerGridTodayWebBrowser.Navigate(depTarg)
             ExplorerBar1.Groups(0).Text = "Return to PowerGrid"
         Else
