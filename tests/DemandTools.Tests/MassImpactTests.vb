@@ -334,6 +334,15 @@ Public Class MassImpactTests
     End Sub
 
     <Fact>
+    Public Sub Not_like_with_several_values_excludes_every_pattern()
+        ProgramSession.EnsureLoggedIn()
+        Dim wc As New WhereCond3 With {.wc_Object = "Account"}
+        wc.SetupWhere()
+        wc.AddToWhere("Name", "not like", "a%|b%", True)
+        Assert.Equal("((((NOT Name like 'a%') AND (NOT Name like 'b%'))))", wc.wc_SOQL)
+    End Sub
+
+    <Fact>
     Public Sub Evaluator_computes_formulas_as_Visual_Basic_does()
         ProgramSession.EnsureLoggedIn()
         Dim ev As New Evaluator
