@@ -431,6 +431,16 @@ Public Class SingleTableDedupeTests
     End Sub
 
     <Fact>
+    Public Sub VersionOneBeforeTodayOnADatetimeFieldComparesWithADatetime()
+        Dim tool = OpenTool()
+        tool.UiComboBoxDedupeObject.Text = "Account"
+        tool.UiButtonUseObject.PerformClick()
+        tool.WhereCondObject.AddWhereItem("CreatedDate -> Before Today")
+        tool.WhereCondObject.buildSOQL()
+        Assert.Matches("^WHERE \(\(\(CreatedDate < \d{4}-\d\d-\d\dT\d\d:\d\d:\d\dZ\)\)\)$", tool.WhereCondObject.SOQLstring)
+    End Sub
+
+    <Fact>
     Public Sub MatchKeysGroupRecordsByTheMatchTypesOfFentaLio()
         Dim store As New FoundDuplicates
         Dim tool = OpenTool()
