@@ -96,6 +96,14 @@ Public Class DataColumnInfo
     End Property
 
     ''' <summary>
+    ''' The user id and password of a DSN connection string, each braced (a "}" doubled) so that a
+    ''' ";" in them stays in the value: ";Uid={...};Pwd={...};".
+    ''' </summary>
+    Friend Shared Function OdbcCredentials(ByVal uid As String, ByVal pwd As String) As String
+        Return ";Uid={" & uid.Replace("}", "}}") & "};Pwd={" & pwd.Replace("}", "}}") & "};"
+    End Function
+
+    ''' <summary>
     ''' Fills ConnectionString, CommandString, OutputColumns and OutputCount, and UseOdbc for DSN
     ''' sources. Any other extension leaves the connection string empty, and the resulting error is
     ''' reported through ErrorMsg.
@@ -166,7 +174,7 @@ Public Class DataColumnInfo
                 Header = ""
                 ' The DSN name is InputFile without its ".systemdsn" extension. "Sales.systemdsn"
                 ' gives "DSN=Sales;Uid={...};Pwd={...};", braced so a ";" in them stays in the value.
-                Filepath = "DSN=" & Me.InputFile.Substring(0, Me.InputFile.Length - Path.GetExtension(Me.InputFile).Length) & ";Uid={" & _dsnUid.Replace("}", "}}") & "};Pwd={" & _dsnPwd.Replace("}", "}}") & "};"
+                Filepath = "DSN=" & Me.InputFile.Substring(0, Me.InputFile.Length - Path.GetExtension(Me.InputFile).Length) & OdbcCredentials(_dsnUid, _dsnPwd)
                 sDriver = Filepath & Header
 
         End Select

@@ -538,7 +538,7 @@ Public Class DataFileLoader2008
                     ' "Sales.SystemDSN" is 15 characters, minus 9, minus 1, leaves 5, giving
                     ' "Sales".
                     pathName = "DSN=" & muInputFile.Text.Substring(0, muInputFile.Text.Length - Me.Extension.Length - 1) &
-                    ";Uid={" & dsnUID.Replace("}", "}}") & "};Pwd={" & dsnPwd.Replace("}", "}}") & "};"
+                    DataColumnInfo.OdbcCredentials(dsnUID, dsnPwd)
                     connString = pathName & dat
             End Select
 
@@ -755,7 +755,7 @@ Public Class DataFileLoader2008
                     m_useODBC = True
                     params = ""
                     Dim pathName As String = "DSN=" & muInputFile.Text.Substring(0, muInputFile.Text.Length - Me.Extension.Length - 1) &
-                    ";Uid={" & dsnUID.Replace("}", "}}") & "};Pwd={" & dsnPwd.Replace("}", "}}") & "};"
+                    DataColumnInfo.OdbcCredentials(dsnUID, dsnPwd)
                     dataSource = pathName & params
             End Select
 
@@ -1080,7 +1080,7 @@ Public Class DataFileLoader2008
                 m_useODBC = True
                 params = ""
                 Dim pathName As String = "DSN=" & muInputFile.Text.Substring(0, muInputFile.Text.Length - Me.Extension.Length - 1) &
-                ";Uid={" & dsnUID.Replace("}", "}}") & "};Pwd={" & dsnPwd.Replace("}", "}}") & "};"
+                DataColumnInfo.OdbcCredentials(dsnUID, dsnPwd)
                 connString = pathName & params
 
         End Select
