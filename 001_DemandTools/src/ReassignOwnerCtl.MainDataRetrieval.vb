@@ -183,7 +183,6 @@ Partial Public Class ReassignOwnerCtl
             Dim xcount As Integer
             xcount = DataFileLoader20081.DataImportDataSet.Tables(DataFileLoader20081.DataImportTable).Rows.Count - IdList.Length
             Dim anEntry As New DTGlobals.LogFileEntry
-            anEntry = New DTGlobals.LogFileEntry
             anEntry.Action = "Reassign Ownership"
             anEntry.DemandToolsComponent = "Reassign Ownership"
             anEntry.ErrorMessage = "There were " & CStr(xcount) & " rows in the input data source that were ignored because they were not valid ID's or they were duplicate ID's"
@@ -646,7 +645,6 @@ Partial Public Class ReassignOwnerCtl
                 Dim xcount As Integer
                 xcount = Me.DataFileLoader20081.DataImportDataSet.Tables(Me.DataFileLoader20081.DataImportTable).Rows.Count - Me.MainDataSet.Tables(Me.RoObject).Rows.Count
                 Dim anEntry As New DTGlobals.LogFileEntry
-                anEntry = New DTGlobals.LogFileEntry
                 anEntry.Action = "Reassign Ownership"
                 anEntry.DemandToolsComponent = "Reassign Ownership"
                 anEntry.ErrorMessage = "Reassign Ownership Input Data file has " & CStr(xcount) & " rows that could not be matched to a Salesforce object"

@@ -295,7 +295,6 @@ Partial Public Class ReassignOwnerCtl
         '-------------------------------------------------------------------------
         'Log the process beginning
         Dim logEntry As New DTGlobals.LogFileEntry
-        logEntry = New DTGlobals.LogFileEntry
         logEntry.Action = "Reassign Ownership"
         logEntry.DemandToolsComponent = "Reassign Ownership"
         logEntry.ErrorMessage = "Reassign Ownership Started"

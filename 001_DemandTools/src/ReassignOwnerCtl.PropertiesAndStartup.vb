@@ -172,7 +172,6 @@ Partial Public Class ReassignOwnerCtl
             nextPrevAsync(0)
         Else
             Dim log As New DTGlobals.LogFileEntry
-            log = New DTGlobals.LogFileEntry
             log.Action = "Batch Reassign Owners"
             log.DemandToolsComponent = "Reassign Owners"
             log.ErrorMessage = "No records were found to reassign"
