@@ -21,8 +21,7 @@ Partial Public Class mc18
         If CurrentPage < 1 Then CurrentPage = 1
         If CurrentPage > 4 Then CurrentPage = 1
 
-        Dim newStep As Integer = CurrentPage
-        Select Case newStep
+        Select Case CurrentPage
             Case 1
                 __Page1.BringToFront()
                 UiButtonPrev.Visible = False
@@ -78,8 +77,7 @@ Partial Public Class mc18
     End Function
 
     Private Async Function UpdateDataProcess() As Task
-        Dim usedFunctions As List(Of String) = New List(Of String)
-        usedFunctions = GetFunctionsUsed()
+        Dim usedFunctions As List(Of String) = GetFunctionsUsed()
         ' The usage record is awaited before the update starts, so an exception here stops the
         ' update from running.
         Await StartupGlobals.DTGlobalGoogleAnalytics.PushAsync("Run", "MassImpact", "Update Records button clicked", String.Join("|", usedFunctions))
