@@ -199,29 +199,29 @@ Public Class DataColumnInfo
                     Else
                         sTableName = "[" & Replace(Me.InputTable, "]", "]]") & "]"
                     End If
-                    Dim odbcConnectionToCharlie As New OdbcConnection
-                    Dim odbcAdapterToCharlie As OdbcDataAdapter = Nothing
-                    Dim odbcCommandToCharlie As New OdbcCommand
+                    Dim dsnConnection As New OdbcConnection
+                    Dim schemaAdapter As OdbcDataAdapter = Nothing
+                    Dim countCommand As New OdbcCommand
                     Try
 
-                    odbcConnectionToCharlie.ConnectionString = sDriver
+                    dsnConnection.ConnectionString = sDriver
                     ' Timeout in seconds.
-                    odbcConnectionToCharlie.ConnectionTimeout = 120
-                    odbcCommandToCharlie.CommandText = _
+                    dsnConnection.ConnectionTimeout = 120
+                    countCommand.CommandText = _
                         "Select count (*) from " & sTableName
-                    odbcCommandToCharlie.Connection = _
-                        odbcConnectionToCharlie
-                    odbcConnectionToCharlie.Open()
+                    countCommand.Connection = _
+                        dsnConnection
+                    dsnConnection.Open()
 
-                    odbcAdapterToCharlie = _
+                    schemaAdapter = _
                         New OdbcDataAdapter( _
                         "Select * from " & sTableName, _
-                        odbcConnectionToCharlie)
+                        dsnConnection)
 
                     ' The DataSet table gets the name InputTable, so the Tables(Me.InputTable)
                     ' lookups below depend on passing that same name here. Only the schema is
                     ' read, not rows.
-                    odbcAdapterToCharlie.FillSchema(L_ds, SchemaType.Source, Me.InputTable)
+                    schemaAdapter.FillSchema(L_ds, SchemaType.Source, Me.InputTable)
 
                     ' A table with no columns gives ReDim to -1, an empty array.
                     ReDim _outputColumns(L_ds.Tables(Me.InputTable).Columns.Count() - 1)
@@ -233,15 +233,15 @@ Public Class DataColumnInfo
                     ' exception's message, so the column names stay set while the count keeps its
                     ' prior value.
                     _outputCount = _
-                        CInt(odbcCommandToCharlie.ExecuteScalar())
+                        CInt(countCommand.ExecuteScalar())
 
                     Finally
-                    If odbcAdapterToCharlie IsNot Nothing Then odbcAdapterToCharlie.Dispose()
-                    odbcAdapterToCharlie = Nothing
-                    odbcCommandToCharlie.Dispose()
-                    odbcCommandToCharlie = Nothing
-                    odbcConnectionToCharlie.Close()
-                    odbcConnectionToCharlie = Nothing
+                    If schemaAdapter IsNot Nothing Then schemaAdapter.Dispose()
+                    schemaAdapter = Nothing
+                    countCommand.Dispose()
+                    countCommand = Nothing
+                    dsnConnection.Close()
+                    dsnConnection = Nothing
                     End Try
 
                 Case Else
