@@ -676,7 +676,7 @@ Public Class DataFileLoader2008
     Private Sub UseWorkSheet(Optional DontRaiseEvents As Boolean = False)
         Dim params As String
         Dim dataSource As String
-        Dim myScalar As String = ""
+        Dim selectAllQuery As String = ""
 
         ' No-load mode reads only the column names and row count through DataColumnInfo. It also
         ' copies out the connection and command strings so the host can read the data itself.
@@ -764,9 +764,9 @@ Public Class DataFileLoader2008
             ' Oracle names are schema-qualified and are not bracketed. The other providers need
             ' brackets for names with spaces, $ or #.
             If dsnDriver.ToLower.IndexOf("oracle") >= 0 Then
-                myScalar = "Select * from " & m_DataImportTable
+                selectAllQuery = "Select * from " & m_DataImportTable
             Else
-                myScalar = "Select * from [" & m_DataImportTable & "]"
+                selectAllQuery = "Select * from [" & m_DataImportTable & "]"
             End If
 
             Try
@@ -782,7 +782,7 @@ Public Class DataFileLoader2008
                     ' The ODBC connection wait is 120 seconds.
                     Odbc_Conn.ConnectionTimeout = 120
 
-                    Odbc_Cmd.CommandText = myScalar
+                    Odbc_Cmd.CommandText = selectAllQuery
                     Odbc_Cmd.Connection = Odbc_Conn
 
                     Odbc_Conn.Open()
@@ -790,7 +790,7 @@ Public Class DataFileLoader2008
                     Odbc_Cmd.ExecuteReader().Close() 'just used to load the schema
                     m_OriginalImportTable = muWorksheet.SelectedItem
 
-                    Dim myAdaptor As New System.Data.Odbc.OdbcDataAdapter(myScalar, Odbc_Conn)
+                    Dim myAdaptor As New System.Data.Odbc.OdbcDataAdapter(selectAllQuery, Odbc_Conn)
 
                     ' For Oracle, Fill runs without a table name and the single resulting table is
                     ' renamed. The DataSet was created fresh for this load, so that table is
@@ -880,23 +880,23 @@ Public Class DataFileLoader2008
                                     MyReader.Close()
                                 End If
                                 Dim myconn As New System.Data.OleDb.OleDbConnection
-                                Dim Tcmd As New System.Data.OleDb.OleDbCommand
-                                Dim Tcmd2 As New System.Data.OleDb.OleDbCommand
+                                Dim selectCmd As New System.Data.OleDb.OleDbCommand
+                                Dim countCmd As New System.Data.OleDb.OleDbCommand
 
                                 myconn.ConnectionString = dataSource
                                 myconn.Open()
                                 Try
-                                Tcmd.CommandText = myScalar
-                                Tcmd.Connection = myconn
+                                selectCmd.CommandText = selectAllQuery
+                                selectCmd.Connection = myconn
                                 m_OriginalImportTable = muWorksheet.SelectedItem
-                                Dim myAdaptor As New System.Data.OleDb.OleDbDataAdapter(myScalar, myconn)
+                                Dim myAdaptor As New System.Data.OleDb.OleDbDataAdapter(selectAllQuery, myconn)
                                 myAdaptor.FillSchema(m_DataImportDataSet, SchemaType.Source, m_DataImportTable)
                                 myAdaptor.Fill(m_DataImportDataSet, m_DataImportTable)
                                 ' The row count shown comes from a separate count query against
                                 ' the source, not from the filled table.
-                                Tcmd2.CommandText = "Select count(*) from [" & m_DataImportTable & "]"
-                                Tcmd2.Connection = myconn
-                                Dim dataReader = Tcmd2.ExecuteReader
+                                countCmd.CommandText = "Select count(*) from [" & m_DataImportTable & "]"
+                                countCmd.Connection = myconn
+                                Dim dataReader = countCmd.ExecuteReader
                                 If dataReader.Read Then
                                     TableRowCount = CInt(dataReader(0))
                                 End If
@@ -925,22 +925,22 @@ Public Class DataFileLoader2008
 
                             Catch ex As Exception
                                 Dim myconn As New System.Data.OleDb.OleDbConnection
-                                Dim Tcmd As New System.Data.OleDb.OleDbCommand
-                                Dim Tcmd2 As New System.Data.OleDb.OleDbCommand
+                                Dim selectCmd As New System.Data.OleDb.OleDbCommand
+                                Dim countCmd As New System.Data.OleDb.OleDbCommand
 
                                 LabelLoading.Visible = True
                                 System.Windows.Forms.Application.DoEvents()
                                 myconn.ConnectionString = dataSource
                                 myconn.Open()
-                                Tcmd.CommandText = myScalar
-                                Tcmd.Connection = myconn
+                                selectCmd.CommandText = selectAllQuery
+                                selectCmd.Connection = myconn
                                 m_OriginalImportTable = muWorksheet.SelectedItem
-                                Dim myAdaptor As New System.Data.OleDb.OleDbDataAdapter(myScalar, myconn)
+                                Dim myAdaptor As New System.Data.OleDb.OleDbDataAdapter(selectAllQuery, myconn)
                                 myAdaptor.FillSchema(m_DataImportDataSet, SchemaType.Source, m_DataImportTable)
                                 myAdaptor.Fill(m_DataImportDataSet, m_DataImportTable)
-                                Tcmd2.CommandText = "Select count(*) from [" & m_DataImportTable & "]"
-                                Tcmd2.Connection = myconn
-                                Dim dataReader = Tcmd2.ExecuteReader
+                                countCmd.CommandText = "Select count(*) from [" & m_DataImportTable & "]"
+                                countCmd.Connection = myconn
+                                Dim dataReader = countCmd.ExecuteReader
                                 If dataReader.Read Then
                                     TableRowCount = CInt(dataReader(0))
                                 End If
@@ -949,24 +949,24 @@ Public Class DataFileLoader2008
                             End Try
                         Case Else
                             Dim myconn As New System.Data.OleDb.OleDbConnection
-                            Dim Tcmd As New System.Data.OleDb.OleDbCommand
-                            Dim Tcmd2 As New System.Data.OleDb.OleDbCommand
+                            Dim selectCmd As New System.Data.OleDb.OleDbCommand
+                            Dim countCmd As New System.Data.OleDb.OleDbCommand
 
                             LabelLoading.Visible = True
                             System.Windows.Forms.Application.DoEvents()
                             myconn.ConnectionString = dataSource
                             myconn.Open()
-                            Tcmd.CommandText = myScalar
-                            Tcmd.Connection = myconn
+                            selectCmd.CommandText = selectAllQuery
+                            selectCmd.Connection = myconn
                             m_OriginalImportTable = muWorksheet.SelectedItem
-                            Dim myAdaptor As New System.Data.OleDb.OleDbDataAdapter(myScalar, myconn)
+                            Dim myAdaptor As New System.Data.OleDb.OleDbDataAdapter(selectAllQuery, myconn)
                             myAdaptor.FillSchema(m_DataImportDataSet, SchemaType.Source, m_DataImportTable)
                             myAdaptor.Fill(m_DataImportDataSet, m_DataImportTable)
 
-                            Tcmd2.CommandText = "Select count(*) from [" & m_DataImportTable & "]"
-                            Tcmd2.Connection = myconn
+                            countCmd.CommandText = "Select count(*) from [" & m_DataImportTable & "]"
+                            countCmd.Connection = myconn
 
-                            Dim dataReader = Tcmd2.ExecuteReader
+                            Dim dataReader = countCmd.ExecuteReader
 
                             If dataReader.Read Then
                                 TableRowCount = CInt(dataReader(0))
@@ -1020,7 +1020,7 @@ Public Class DataFileLoader2008
         ' Nothing. The caller owns the reader and must close it.
         Dim params As String
         Dim dataSource As String
-        Dim myScalar As String
+        Dim selectAllQuery As String
 
         'reset some parameters returned back to host application
         Dim connString As String = ""
@@ -1088,11 +1088,11 @@ Public Class DataFileLoader2008
         m_DataImportTable = muWorksheet.SelectedItem
         m_DataImportTable = Me.cleanTableName(m_DataImportTable)
         If dsnDriver.ToLower.IndexOf("oracle") >= 0 Then
-            myScalar = "Select * from " & m_DataImportTable
+            selectAllQuery = "Select * from " & m_DataImportTable
         ElseIf Extension.ToLower.StartsWith("xls") And Not (m_DataImportTable.ToLower.EndsWith("$")) Then
-            myScalar = "Select * from [" & m_DataImportTable & "$]"
+            selectAllQuery = "Select * from [" & m_DataImportTable & "$]"
         Else
-            myScalar = "Select * from [" & m_DataImportTable & "]"
+            selectAllQuery = "Select * from [" & m_DataImportTable & "]"
         End If
 
         Try
@@ -1104,7 +1104,7 @@ Public Class DataFileLoader2008
                 Odbc_Conn.ConnectionString = connString
                 Odbc_Conn.ConnectionTimeout = 120
 
-                Odbc_Cmd.CommandText = myScalar
+                Odbc_Cmd.CommandText = selectAllQuery
                 Odbc_Cmd.Connection = Odbc_Conn
 
                 Dim returnData As System.Data.Odbc.OdbcDataReader
@@ -1136,15 +1136,15 @@ Public Class DataFileLoader2008
                     Case Else
 
                         Dim myconn As New System.Data.OleDb.OleDbConnection
-                        Dim Tcmd As New System.Data.OleDb.OleDbCommand
+                        Dim selectCmd As New System.Data.OleDb.OleDbCommand
 
                         myconn.ConnectionString = connString
                         myconn.Open()
-                        Tcmd.CommandText = myScalar
-                        Tcmd.Connection = myconn
+                        selectCmd.CommandText = selectAllQuery
+                        selectCmd.Connection = myconn
                         Try
 
-                            getDataReader = Tcmd.ExecuteReader(CommandBehavior.CloseConnection)
+                            getDataReader = selectCmd.ExecuteReader(CommandBehavior.CloseConnection)
                         Catch ex As Exception
                             m_LoadError = True
                             m_LoadErrorMsg = "Error loading data: " & ex.Message
