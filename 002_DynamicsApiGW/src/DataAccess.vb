@@ -351,7 +351,7 @@ Public Class DataAccess
             End If
 
             filterContainer.PopulateFromDataTable(filterDataTable)
-            For Each filterObj As FilterObjects In filterContainer.FIlterObjectsList
+            For Each filterObj As FilterObjects In filterContainer.FilterObjectsList
                 If filterObj.ParentObject.Length.Equals(0) Then
                     xmlDoc.AddEntityFilterAndCondition(filterObj.FilterConds.ToArray)
                 Else
@@ -414,7 +414,7 @@ Public Class DataAccess
             End If
             filterContainer = New FilterObjectContainer
             filterContainer.PopulateFromDataTable(filterDataTable)
-            For Each filterObj As FilterObjects In filterContainer.FIlterObjectsList
+            For Each filterObj As FilterObjects In filterContainer.FilterObjectsList
                 If filterObj.ParentObject.Length.Equals(0) Then
                     xmlDoc.AddEntityFilterAndCondition(filterObj.FilterConds.ToArray)
                 Else

@@ -3,10 +3,10 @@
 ''' one entry per parent object and relationship, each with its conditions.
 ''' </summary>
 Public Class FilterObjectContainer
-    Public FIlterObjectsList As New List(Of FilterObjects)
+    Public FilterObjectsList As New List(Of FilterObjects)
 
     ''' <summary>
-    ''' Appends to FIlterObjectsList without clearing it. Rows with an empty Field are skipped; a
+    ''' Appends to FilterObjectsList without clearing it. Rows with an empty Field are skipped; a
     ''' piped relationship resolves as in SelectObjectContainer, to the first candidate that
     ''' prefixes the field.
     ''' </summary>
@@ -21,7 +21,7 @@ Public Class FilterObjectContainer
             End If
             If IsNothing(current) OrElse current.ParentObject <> parent OrElse current.ReferenceObject <> joinOn.ToLower Then
                 current = New FilterObjects With {.ParentObject = parent, .ReferenceObject = joinOn.ToLower, .FilterConds = New List(Of BasicCondition)}
-                FIlterObjectsList.Add(current)
+                FilterObjectsList.Add(current)
             End If
             current.FilterConds.Add(New BasicCondition With {.condAttibute = field, .condOperator = srcRow.Item("Operator").ToString, .condValue = srcRow.Item("Value").ToString})
         Next
