@@ -77,8 +77,7 @@ Public Class CleanCompanyName
         Dim BF As New BinaryFormatter
         BF.Serialize(stmData, Me)
         stmData.Position = 0
-        Dim copy As CleanCompanyName = BF.Deserialize(stmData)
-        Return copy
+        Return BF.Deserialize(stmData)
     End Function
     Private Function l_CleanName(ByVal baseVal As String, Optional ByVal justStartEnd As Boolean = False) As String
         If justStartEnd Then
