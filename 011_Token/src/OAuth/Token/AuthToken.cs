@@ -562,8 +562,7 @@ namespace OAuth.Token
             // otherwise offer older protocols.
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
             var response = await client.SendAsync(request);
-            var responseString = await response.Content.ReadAsStringAsync();
-            return responseString;
+            return await response.Content.ReadAsStringAsync();
         }
 
         /// <summary>
