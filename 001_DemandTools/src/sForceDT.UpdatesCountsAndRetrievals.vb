@@ -104,7 +104,7 @@ Partial Public Class sForceDT
         objects(0) = sobj
         DTGlobalLogFile.LogSobjectInformation(sobj, "Update")
         Try
-            results = CType(globalSforce, SforceService).create(objects)
+            results = globalSforce.create(objects)
             DTGlobalLogFile.LogSalesforceSaveResult(results, "Insert")
 
         Catch ex As SoapException
@@ -206,7 +206,7 @@ Partial Public Class sForceDT
             For chunkStart As Integer = 0 To objects.Length - 1 Step 200
                 Dim chunk(Math.Min(200, objects.Length - chunkStart) - 1) As salesforce.Sforce.sObject
                 Array.Copy(objects, chunkStart, chunk, 0, chunk.Length)
-                DTGlobalLogFile.LogSalesforceSaveResult(CType(globalSforce, SforceService).update(chunk), "Update")
+                DTGlobalLogFile.LogSalesforceSaveResult(globalSforce.update(chunk), "Update")
             Next
         End If
 
@@ -284,7 +284,7 @@ Partial Public Class sForceDT
             Dim tmpQueryString As String = "SELECT id FROM Contact WHERE accountID = '" & util.SFDCescapeSingleQuotes(accountID) & "'"
             ' size is the total number of matches reported by the server, not just the first
             ' batch. Any error returns 0, so 0 can also mean the query failed.
-            Return CType(globalSforce, SforceService).query(tmpQueryString).size
+            Return globalSforce.query(tmpQueryString).size
         Catch ex As Exception
             Return 0
         End Try
@@ -298,7 +298,7 @@ Partial Public Class sForceDT
             ' ExtraSOQL is appended verbatim after the quoted id. It has to start with a space and
             ' a connective such as AND.
             tmpQueryString = "SELECT id FROM " + ObjectType + " WHERE accountID = '" & util.SFDCescapeSingleQuotes(accountID) & "'" & ExtraSOQL
-            Return CType(globalSforce, SforceService).query(tmpQueryString).size
+            Return globalSforce.query(tmpQueryString).size
         Catch ex As Exception
             Return 0
         End Try
@@ -310,7 +310,7 @@ Partial Public Class sForceDT
         Dim tmpQueryString As String
         Try
             tmpQueryString = "SELECT id FROM " + ObjectType + " WHERE " + IdField + " = '" & util.SFDCescapeSingleQuotes(IdValue) & "'"
-            Return CType(globalSforce, SforceService).query(tmpQueryString).size
+            Return globalSforce.query(tmpQueryString).size
         Catch ex As Exception
             Return 0
         End Try
@@ -323,7 +323,7 @@ Partial Public Class sForceDT
         Dim resultSet As QueryResult
         Try
             tmpQueryString = "select count(Id), sum(recordcount) FROM duplicaterecordset where duplicateruleid = '" & util.SFDCescapeSingleQuotes(idValue) & "'"
-            resultSet = CType(globalSforce, SforceService).query(tmpQueryString)
+            resultSet = globalSforce.query(tmpQueryString)
             ' An aggregate query returns a single record whose values follow the select order:
             ' index 0 is the count and index 1 is the sum.
             groupCount = util.DbVarAsInteger(resultSet.records(0).Any(0).InnerText)
@@ -349,7 +349,7 @@ Partial Public Class sForceDT
         Dim childCount As Double = 0
 
         Try
-            queryResults = CType(globalSforce, SforceService).query(soqlStr)
+            queryResults = globalSforce.query(soqlStr)
             While queryOK
                 For nodeCount As Integer = 0 To If(IsNothing(queryResults.records), -1, queryResults.records.GetUpperBound(0))
                     queryResult = queryResults.records(nodeCount)
@@ -385,7 +385,7 @@ Partial Public Class sForceDT
                     queryOK = False
                 Else
                     ' queryMore fetches the next page until the server reports done.
-                    queryResults = CType(globalSforce, SforceService).queryMore(queryResults.queryLocator)
+                    queryResults = globalSforce.queryMore(queryResults.queryLocator)
                 End If
             End While
             ' Errors are logged. Rows added before a failure stay in the table, but
@@ -409,7 +409,7 @@ Partial Public Class sForceDT
         Dim queryOK As Boolean = True
 
         Try
-            queryResults = CType(globalSforce, SforceService).query(soqlStr)
+            queryResults = globalSforce.query(soqlStr)
             While queryOK
                 For nodeCount As Integer = 0 To If(IsNothing(queryResults.records), -1, queryResults.records.GetUpperBound(0))
                     queryResult = queryResults.records(nodeCount)
@@ -444,7 +444,7 @@ Partial Public Class sForceDT
                 If queryResults.done Then
                     queryOK = False
                 Else
-                    queryResults = CType(globalSforce, SforceService).queryMore(queryResults.queryLocator)
+                    queryResults = globalSforce.queryMore(queryResults.queryLocator)
                 End If
             End While
             childTable.AcceptChanges()
@@ -460,7 +460,7 @@ Partial Public Class sForceDT
         Dim tmpQueryString As String
         Try
             tmpQueryString = "SELECT id FROM " + ObjectType + " WHERE " + matchIdField + " = '" & util.SFDCescapeSingleQuotes(Id) & "'"
-            Return CType(globalSforce, SforceService).query(tmpQueryString).size
+            Return globalSforce.query(tmpQueryString).size
         Catch ex As Exception
             Return 0
         End Try
@@ -469,7 +469,7 @@ Partial Public Class sForceDT
     Public Function CountAccountOps(ByVal accountID As String) As Integer
         Try
             Dim tmpQueryString As String = "SELECT id FROM Opportunity WHERE accountID = '" & util.SFDCescapeSingleQuotes(accountID) & "'"
-            Return CType(globalSforce, SforceService).query(tmpQueryString).size
+            Return globalSforce.query(tmpQueryString).size
         Catch ex As Exception
             Return 0
         End Try
@@ -600,7 +600,7 @@ Partial Public Class sForceDT
         End If
 
         Try
-            query = CType(globalSforce, SforceService).query(useQuery)
+            query = globalSforce.query(useQuery)
             While queryOK    'Handles the maximum 500 objects limit for Salesforce
                 If query.size >= 1 Then
                     ' Each page is appended to retlist, so the caller gets every page as one
@@ -610,7 +610,7 @@ Partial Public Class sForceDT
                 If query.done Then
                     queryOK = False
                 Else
-                    query = CType(globalSforce, SforceService).queryMore(query.queryLocator)
+                    query = globalSforce.queryMore(query.queryLocator)
                 End If
             End While
         Catch ex As Exception
@@ -644,9 +644,9 @@ Partial Public Class sForceDT
         Try
             If useQueryAll Then
                 ' queryAll also returns deleted and archived records.
-                queryResults = CType(globalSforce, SforceService).queryAll(useQuery)
+                queryResults = globalSforce.queryAll(useQuery)
             Else
-                queryResults = CType(globalSforce, SforceService).query(useQuery)
+                queryResults = globalSforce.query(useQuery)
             End If
             While queryOK
                 If queryResults.size >= 1 AndAlso Not IsNothing(queryResults.records) Then
@@ -656,12 +656,12 @@ Partial Public Class sForceDT
                     ' report 0, 20, 40, 60 and 80. The configured batch size is used as an
                     ' estimate of the page size.
                     m_PercentDone = CInt(100 * (count / queryResults.size))
-                    count += CType(globalSforce, SforceService).QueryOptionsValue.batchSize
+                    count += globalSforce.QueryOptionsValue.batchSize
                 End If
                 If queryResults.done Then
                     queryOK = False
                 Else
-                    queryResults = CType(globalSforce, SforceService).queryMore(queryResults.queryLocator)
+                    queryResults = globalSforce.queryMore(queryResults.queryLocator)
                 End If
             End While
             Return True
