@@ -71,7 +71,6 @@ Partial Public Class sForceDT
     ''' returns "" when there is no record, the field is absent or any exception is raised.
     ''' </summary>
     Public Function SOQLintoSingleField(SOQL As String, retField As String) As String
-        Dim x As Integer
         Dim useSoql As String
         If globalUseOrgControl Then
             useSoql = sfUtility.addRecordTypeLimit(SOQL)
@@ -79,10 +78,9 @@ Partial Public Class sForceDT
             useSoql = SOQL
         End If
         Try
-            x = 0
             Dim elems As XmlElement()
             ' An empty result makes this index throw. The Catch below turns that into "".
-            elems = SOQLtoSObjectArray(useSoql)(x).Any
+            elems = SOQLtoSObjectArray(useSoql)(0).Any
 
             For Each elem As XmlElement In elems
                 If elem.LocalName.ToLower.Equals(retField.ToLower) Then
@@ -100,15 +98,13 @@ Partial Public Class sForceDT
     ''' instead of a query.
     ''' </summary>
     Public Function RetreiveSingleField(Table As String, idVal As String, retField As String) As String
-        Dim x As Integer
         Dim tempIds(0) As String
         tempIds(0) = idVal
         Dim tempRecords As SObject()
         Try
-            x = 0
             Dim elems As XmlElement()
             tempRecords = globalSforce.retrieve(retField, Table, tempIds)
-            elems = tempRecords(x).Any
+            elems = tempRecords(0).Any
 
             For Each elem As XmlElement In elems
                 If elem.LocalName.ToLower.Equals(retField.ToLower) Then
@@ -270,7 +266,6 @@ Partial Public Class sForceDT
             TableName = ObjTable
         End If
         Try
-            Dim tempFieldList As String
             Dim RetObjects As SObject()
             Dim tempIDs() As String
             Dim curIDi As Integer
@@ -279,8 +274,7 @@ Partial Public Class sForceDT
                 NumIds = Math.Min(DTGlobalPrims.RetrieveMax, ObjIDs.Length - curIDi)
                 ReDim tempIDs(NumIds - 1)
                 Array.Copy(ObjIDs, curIDi, tempIDs, 0, NumIds)
-                tempFieldList = fieldList
-                RetObjects = globalSforce.retrieve(tempFieldList, ObjTable, tempIDs)
+                RetObjects = globalSforce.retrieve(fieldList, ObjTable, tempIDs)
 
                 sfUtility.sObject2DataSet(RetObjects, datSet, TableName)
             Next
