@@ -49,7 +49,7 @@ Partial Public Class SingleTableDedupe26
                 ReDim Preserve displayFields(UBound(displayFields) + 1)
                 displayFields(UBound(displayFields)) = fieldName
                 ReDim Preserve displayFieldTypes(UBound(displayFieldTypes) + 1)
-                displayFieldTypes(UBound(displayFieldTypes)) = sfUtility.findFieldType(_dedupeObject, fieldName.Split(CType(".", Char)))
+                displayFieldTypes(UBound(displayFieldTypes)) = sfUtility.findFieldType(_dedupeObject, fieldName.Split("."c))
             End If
         Next
 
@@ -433,7 +433,7 @@ Partial Public Class SingleTableDedupe26
                 ReDim Preserve displayFields(UBound(displayFields) + 1)
                 displayFields(UBound(displayFields)) = fieldName
                 ReDim Preserve displayFieldTypes(UBound(displayFieldTypes) + 1)
-                displayFieldTypes(UBound(displayFieldTypes)) = sfUtility.findFieldType(_dedupeObject, fieldName.Split(CType(".", Char)))
+                displayFieldTypes(UBound(displayFieldTypes)) = sfUtility.findFieldType(_dedupeObject, fieldName.Split("."c))
             End If
         Next
 

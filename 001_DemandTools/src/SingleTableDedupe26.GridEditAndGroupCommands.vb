@@ -59,7 +59,7 @@ Partial Public Class SingleTableDedupe26
 
         ' This counts the dot-separated parts: "Name" is 1, "Owner.Name" is 2, and
         ' "Account.Owner.Name" is 3 and is refused.
-        Dim EditLevel As Integer = UpdateField.Split(CType(".", Char)).Length
+        Dim EditLevel As Integer = UpdateField.Split("."c).Length
 
         If EditLevel > 2 Then
             'this is field.subfield.<something> or greater ... don't support that
@@ -82,7 +82,7 @@ Partial Public Class SingleTableDedupe26
 
         ElseIf EditLevel = 2 Then
             'check subobject
-            Dim pieces() As String = UpdateField.Split(CType(".", Char))
+            Dim pieces() As String = UpdateField.Split("."c)
             Dim fetchArray As String() = {"Owner", "RecordType"}
 
             If InListArray(pieces(0), fetchArray, False) Then
@@ -199,7 +199,7 @@ Partial Public Class SingleTableDedupe26
         Dim UpdateField As String
         UpdateField = GridEXDupes.CurrentColumn.DataMember
 
-        Dim EditLevel As Integer = UpdateField.Split(CType(".", Char)).Length
+        Dim EditLevel As Integer = UpdateField.Split("."c).Length
 
         If EditLevel > 2 Then
             'this is field.subfield.<something> or greater ... don't support that
@@ -220,7 +220,7 @@ Partial Public Class SingleTableDedupe26
 
         ElseIf EditLevel = 2 Then
             'check subobject
-            Dim pieces() As String = UpdateField.Split(CType(".", Char))
+            Dim pieces() As String = UpdateField.Split("."c)
             Dim fetchArray As String() = {"Owner", "RecordType"}
 
             If InListArray(pieces(0), fetchArray, False) Then
