@@ -684,13 +684,11 @@ Partial Public Class SingleTableDedupe26
     End Sub
 
     Private Function GetUpdateIfEmptyFields() As String()
-        Dim returnstring As String() = checkListBoxDT_UpdateFields.CheckedItemTagArray
-        Return returnstring
+        Return checkListBoxDT_UpdateFields.CheckedItemTagArray
     End Function
 
     Private Function GetMergeFields() As String()
-        Dim returnstring As String() = checkListBoxDT_MergeFields.CheckedItemTagArray
-        Return returnstring
+        Return checkListBoxDT_MergeFields.CheckedItemTagArray
     End Function
 
 #End Region
