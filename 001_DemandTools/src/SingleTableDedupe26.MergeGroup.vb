@@ -11,11 +11,11 @@ Partial Class SingleTableDedupe26
     Private Sub MergeGroup(Optional showEndMsg As Boolean = False)
         Dim skeyIcon As DTConstants.ImageIdx
         Dim updateFields(), updateFieldsOwnerValue(), updateFieldsLogValue() As String
-        Dim masterOwnerID As String = ""
-        Dim mergeLogFieldValue As String
+        Dim masterId As String = ""
+        Dim masterOwnerId As String
         Dim slaves() As String
-        Dim scouter As Integer = 0
-        Dim beater As New sForceDT.BatchUpdateObjects
+        Dim slaveCount As Integer = 0
+        Dim masterUpdate As New sForceDT.BatchUpdateObjects
         'do all time checks here so that scheduled tasks will be stopped by updates
         Dim tOK As Boolean = True
         'service duty must check to ensure that the login has not expired, if expired it will attempt to re-login
@@ -42,7 +42,7 @@ Partial Class SingleTableDedupe26
 
         _dtMergeObjs.ShowEndMsg = showEndMsg
 
-        beater.tableName = _dedupeObject
+        masterUpdate.tableName = _dedupeObject
 
         StatusCtl.Stat_StatusTextOnly()
         StatusCtl.Stat_Status = "Updating merge fields on master"
@@ -68,9 +68,9 @@ Partial Class SingleTableDedupe26
         Select Case skeyIcon
             Case DTConstants.ImageIdx.SingleTable_GoldObject, DTConstants.ImageIdx.SingleTable_GoldRedObject
                 ' get and assign globals for status if this merge by field rules
-                GetMasterSlavesVista(skey, masterOwnerID, slaves)
+                GetMasterSlavesVista(skey, masterId, slaves)
                 ' An empty master or a missing slave list logs a failure and skips the group.
-                If masterOwnerID.Length = 0 Or IsNothing(slaves) Then
+                If masterId.Length = 0 Or IsNothing(slaves) Then
                     _lfData = New DTGlobals.LogFileEntry(Text, "Deduplication by group failed", _dedupeObject, "", "", "", "", "", "Master not selected or no servant objects")
                     DTGlobalLogFile.IncrementErrorCount()
                     DTGlobalLogFile.WriteLog(_lfData)
@@ -81,25 +81,25 @@ Partial Class SingleTableDedupe26
                         If IsNothing(_mergeData.RetrieveFieldList) = False AndAlso _mergeData.RetrieveFieldList.Length > 0 Then
                             If UiCheckBoxFieldRules.Checked _
                                 Then
-                                Merge_GetUpdateMergeDataVistaFieldRules(masterOwnerID,
+                                Merge_GetUpdateMergeDataVistaFieldRules(masterId,
                                                                         slaves,
                                                                         _mergeData.FieldRulesDataSet,
                                                                         "tempload",
                                                                         updateFields,
                                                                         updateFieldsOwnerValue,
                                                                         updateFieldsLogValue,
-                                                                        mergeLogFieldValue)
+                                                                        masterOwnerId)
                             Else
                                 ' This path does not fill updateFieldsLogValue, so it stays
                                 ' Nothing when passed to addUpdateObject below.
-                                Merge_GetUpdateMergeDataVistaUIRules(masterOwnerID,
+                                Merge_GetUpdateMergeDataVistaUIRules(masterId,
                                                                      slaves,
                                                                      _mergeData.UpdateList,
                                                                      _mergeData.MergeList,
                                                                      "tempload",
                                                                      updateFields,
                                                                      updateFieldsOwnerValue,
-                                                                     mergeLogFieldValue)
+                                                                     masterOwnerId)
                             End If
                         End If
                     Catch ex As Exception
@@ -111,12 +111,12 @@ Partial Class SingleTableDedupe26
                 End If
             Case DTConstants.ImageIdx.STD_Override
                 ' custom merge data is present, parse it
-                CustomMergeParse(_foundDupeStorage.Item(skey).CustomMergeData, masterOwnerID, mergeLogFieldValue, updateFields, updateFieldsOwnerValue,
+                CustomMergeParse(_foundDupeStorage.Item(skey).CustomMergeData, masterId, masterOwnerId, updateFields, updateFieldsOwnerValue,
                                  updateFieldsLogValue)
                 Dim allMergeObjects As String()
                 allMergeObjects = GetIDsVista(skey, True, -1)
                 ' The custom master must be one of the group's own IDs. Otherwise the group fails.
-                If Not InListArray(masterOwnerID, allMergeObjects, False) Then
+                If Not InListArray(masterId, allMergeObjects, False) Then
                     _lfData = New DTGlobals.LogFileEntry(Text, "Deduplication by group failed", _dedupeObject, "", "", "", "", "", "Master not part of selected objects")
                     DTGlobalLogFile.IncrementErrorCount()
                     DTGlobalLogFile.WriteLog(_lfData)
@@ -126,15 +126,15 @@ Partial Class SingleTableDedupe26
                 ' Every group ID other than the master becomes a slave, and repeats of the master
                 ' ID are skipped.
                 For Each tID As String In allMergeObjects
-                    If tID.Equals(masterOwnerID) = False Then
-                        ReDim Preserve slaves(scouter)
-                        slaves(scouter) = tID
-                        scouter += 1
+                    If tID.Equals(masterId) = False Then
+                        ReDim Preserve slaves(slaveCount)
+                        slaves(slaveCount) = tID
+                        slaveCount += 1
                     End If
                 Next
 
                 ' A group holding only the master has nothing to merge.
-                If scouter = 0 Then
+                If slaveCount = 0 Then
                     _lfData = New DTGlobals.LogFileEntry(Text, "Deduplication by group failed", _dedupeObject, "", "", "", "", "", "No Objects to merge")
                     DTGlobalLogFile.IncrementErrorCount()
                     DTGlobalLogFile.WriteLog(_lfData)
@@ -156,26 +156,26 @@ Partial Class SingleTableDedupe26
             If Not IsNothing(updateFields) And Not UiCheckBoxUseSalesforceMerge.Checked Then
                 DTGlobalLogFile.WriteFlistDlistUpdate(updateFields,
                                                       updateFieldsOwnerValue,
-                                                      masterOwnerID,
+                                                      masterId,
                                                       _dedupeObject,
                                                       "Updating fields on Master Object")
-                beater.addUpdateObject(masterOwnerID, updateFields, updateFieldsOwnerValue, updateFieldsLogValue, "")
-                beater.forceUpdate()
+                masterUpdate.addUpdateObject(masterId, updateFields, updateFieldsOwnerValue, updateFieldsLogValue, "")
+                masterUpdate.forceUpdate()
 
                 ' A failed master update stops this group before any slave is logged or merged.
-                If beater.updateResults.ErrorCount > 0 Then
+                If masterUpdate.updateResults.ErrorCount > 0 Then
                     DTGlobalLogFile.QuickWriteLogEntry("Singe Table Dedupe",
                                                        "Updating fields on master object",
                                                        _dedupeObject,
                                                        "Could not update fields on master object, merge for this object stopped. Error: " &
-                                                           beater.updateResults.ErrorText)
+                                                           masterUpdate.updateResults.ErrorText)
                     EndMergeGroup(True)
                     Exit Sub
                 End If
 
                 ' The local VistaDB copy is updated only after the remote update succeeded, which
                 ' keeps the two in step.
-                Merge_NonSFDCUpdateMasterFieldsVista(masterOwnerID, updateFields, updateFieldsOwnerValue, updateFieldsLogValue)
+                Merge_NonSFDCUpdateMasterFieldsVista(masterId, updateFields, updateFieldsOwnerValue, updateFieldsLogValue)
             End If
 
             StatusCtl.Stat_Status = "Logging merge objects"
@@ -187,7 +187,7 @@ Partial Class SingleTableDedupe26
             End If
             ' False means the group's records could not be read, most likely because the master is
             ' gone, so the group is ended without merging.
-            If LogSlaveMerges(masterOwnerID, slaves, logField) = False Then
+            If LogSlaveMerges(masterId, slaves, logField) = False Then
                 EndMergeGroup(True)
                 Exit Sub
             End If
@@ -206,7 +206,7 @@ Partial Class SingleTableDedupe26
             ' object, and only when the global option is set.
             If _dedupeObject.ToLower.Equals("contact") Then
                 If StartupGlobals.DTGlobalPrims.STD_ReparentContactsPreMerge = True Then
-                    ReParentContactsVista(masterOwnerID, slaves)
+                    ReParentContactsVista(masterId, slaves)
                 End If
             End If
 
@@ -214,8 +214,8 @@ Partial Class SingleTableDedupe26
             _dtMergeObjs.Reset()
             _dtMergeObjs.PassThroughStatus = "Key: " & _mergeGroupKey
             _dtMergeObjs.FixInactive = InactiveException()
-            _dtMergeObjs.MasterID = masterOwnerID
-            _dtMergeObjs.MasterOwnerID = mergeLogFieldValue
+            _dtMergeObjs.MasterID = masterId
+            _dtMergeObjs.MasterOwnerID = masterOwnerId
             _dtMergeObjs.SlaveIDs = slaves
             _dtMergeObjs.Objecttype = _dedupeObject
             _dtMergeObjs.childObjectTable = _childObjectDataTable
