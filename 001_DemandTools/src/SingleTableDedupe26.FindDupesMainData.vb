@@ -141,16 +141,16 @@ Partial Public Class SingleTableDedupe26
     ''' </summary>
     Private Sub DupeTimerBulkTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dupeTimerBulk.Tick
 
-        Dim lonNow As System.DateTime
-        Dim lonDelta As TimeSpan
+        Dim currentTime As System.DateTime
+        Dim elapsed As TimeSpan
 
-        lonNow = DateTime.Now
-        lonDelta = lonNow.Subtract(_getRecsBulk.IDS_startTime)
+        currentTime = DateTime.Now
+        elapsed = currentTime.Subtract(_getRecsBulk.IDS_startTime)
 
         StatusCtl.Stat_Status = _getRecsBulk.IDS_Status
         StatusCtl.Stat_max = _getRecsBulk.IDS_totalCount
         StatusCtl.Stat_currentValue = _getRecsBulk.IDS_curCount
-        StatusCtl.Stat_totalTime = lonDelta.Hours.ToString("00") & ":" & lonDelta.Minutes.ToString("00") & ":" & lonDelta.Seconds.ToString("00")
+        StatusCtl.Stat_totalTime = elapsed.Hours.ToString("00") & ":" & elapsed.Minutes.ToString("00") & ":" & elapsed.Seconds.ToString("00")
 
         ' Cancellation is checked before completion, so a cancel wins even on the tick where the
         ' selection has finished. The wizard returns to step 0.
@@ -352,15 +352,15 @@ Partial Public Class SingleTableDedupe26
     ''' </summary>
     Private Sub CompareObjectTimerTick(sender As Object, e As EventArgs) Handles CompareObjectTimer.Tick
 
-        Dim lonNow As System.DateTime
-        Dim lonDelta As TimeSpan
+        Dim currentTime As System.DateTime
+        Dim elapsed As TimeSpan
 
-        lonNow = DateTime.Now
-        lonDelta = lonNow.Subtract(_compareGetIds.IDS_startTime)
+        currentTime = DateTime.Now
+        elapsed = currentTime.Subtract(_compareGetIds.IDS_startTime)
 
         StatusCtl.Stat_max = _compareGetIds.IDS_totalCount
         StatusCtl.Stat_currentValue = _compareGetIds.IDS_curCount
-        StatusCtl.Stat_totalTime = lonDelta.Hours.ToString("00") & ":" & lonDelta.Minutes.ToString("00") & ":" & lonDelta.Seconds.ToString("00")
+        StatusCtl.Stat_totalTime = elapsed.Hours.ToString("00") & ":" & elapsed.Minutes.ToString("00") & ":" & elapsed.Seconds.ToString("00")
 
         If StatusCtl.IsCancelled Then
             CompareObjectTimer.Enabled = False
@@ -516,15 +516,15 @@ Partial Public Class SingleTableDedupe26
     ''' </summary>
     Private Sub DupeTimerTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dupeTimer.Tick
 
-        Dim lonNow As System.DateTime
-        Dim lonDelta As TimeSpan
+        Dim currentTime As System.DateTime
+        Dim elapsed As TimeSpan
 
-        lonNow = DateTime.Now
-        lonDelta = lonNow.Subtract(_getRecs.IDS_startTime)
+        currentTime = DateTime.Now
+        elapsed = currentTime.Subtract(_getRecs.IDS_startTime)
 
         StatusCtl.Stat_max = _getRecs.IDS_totalCount
         StatusCtl.Stat_currentValue = _getRecs.IDS_curCount
-        StatusCtl.Stat_totalTime = lonDelta.Hours.ToString("00") & ":" & lonDelta.Minutes.ToString("00") & ":" & lonDelta.Seconds.ToString("00")
+        StatusCtl.Stat_totalTime = elapsed.Hours.ToString("00") & ":" & elapsed.Minutes.ToString("00") & ":" & elapsed.Seconds.ToString("00")
 
         If StatusCtl.IsCancelled Then
             dupeTimer.Enabled = False
