@@ -36,7 +36,7 @@ Partial Public Class PowerGrid
 		' Rows with a blank Field are skipped, and columns are added in index order.
 		For Each dr As DataRow In CurrentLayout.ColumnDataSet.Tables(m_Object).Select("Field <> ''", "index")
 			'make sure the field is still in the metadata table
-			If sfUtility.colExists(CType(GRIDdataSet.Tables(m_Object), DataTable), dr("Field")) Then
+			If sfUtility.colExists(GRIDdataSet.Tables(m_Object), dr("Field")) Then
 				gc = gt.Columns.Add(dr("Field"))
 				gc.DataMember = dr("Field")
 				If DbVarAsString(dr("Field")).ToLower.Equals("pg_score") Then
@@ -217,14 +217,14 @@ Partial Public Class PowerGrid
 
 		For Each fld As String In getFields
 			' Fields already in the layout keep their existing row, index and width.
-			If Not sfUtility.fieldExists(CType(CurrentLayout.ColumnDataSet.Tables(m_Object), DataTable), "Field", fld) Then
+			If Not sfUtility.fieldExists(CurrentLayout.ColumnDataSet.Tables(m_Object), "Field", fld) Then
 				dr = CurrentLayout.ColumnDataSet.Tables(m_Object).NewRow
 				dr("Field") = fld
 				dr("Index") = newIndex
 				dr("Visible") = True
 				dr("Width") = defaultWidth
 				Dim fldIsUpdateable As Boolean
-				fldIsUpdateable = sfUtility.getFieldUpdateable(CType(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), DataTable), fld)
+				fldIsUpdateable = sfUtility.getFieldUpdateable(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), fld)
 				' ReadOnly follows the metadata's updateable flag for the field.
 				dr("ReadOnly") = Not (fldIsUpdateable)
 				dr("AlvoRixField") = False
@@ -283,8 +283,8 @@ Partial Public Class PowerGrid
 			nr = getFieldDataSet.Tables("FieldSelect").NewRow
 			nr("Order") = index
 			nr("Field") = dr("Field")
-			nr("Label") = getMetaFieldVariableExtended(CType(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), DataTable), dr("Field"), "Label")
-			nr("SoapType") = DbVarAsInteger(getMetaFieldVariableExtended(CType(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), DataTable), dr("Field"), "SoapType"))
+			nr("Label") = getMetaFieldVariableExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), dr("Field"), "Label")
+			nr("SoapType") = DbVarAsInteger(getMetaFieldVariableExtended(StartupGlobals.DTGlobalMetaData.MetaDataTable(m_Object), dr("Field"), "SoapType"))
 			index = index + 1
 			getFieldDataSet.Tables("FieldSelect").Rows.Add(nr)
 		Next
