@@ -205,8 +205,7 @@ Partial Public Class PowerGrid
                 If NoURLEnrichDataSet Then
                     Return Nothing
                 End If
-                Dim loDataSet As DataTable = URLDataSet.Tables("PowerGRID_Enrich")
-                Return availableEnrichments(loDataSet, m_Object, eField, getFields)
+                Return availableEnrichments(URLDataSet.Tables("PowerGRID_Enrich"), m_Object, eField, getFields)
             Catch ex As Exception
                 Return Nothing
             End Try
