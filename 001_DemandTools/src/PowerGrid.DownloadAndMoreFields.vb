@@ -420,7 +420,7 @@ Partial Public Class PowerGrid
         Dim CheckFields() As String = Nothing
         Dim idx As Integer = 0
         For Each col As Janus.Windows.GridEX.GridEXColumn In pGrid.CurrentTable.Columns
-            If Not CBool(col.DataMember.ToLower.Equals("pg_score")) AndAlso col.Visible Then          'do this because PG_Score is a calculated field and is excluded, but the column is visible
+            If Not col.DataMember.ToLower.Equals("pg_score") AndAlso col.Visible Then          'do this because PG_Score is a calculated field and is excluded, but the column is visible
                 ReDim Preserve CheckFields(idx)
                 CheckFields(idx) = col.DataMember
                 idx += 1
