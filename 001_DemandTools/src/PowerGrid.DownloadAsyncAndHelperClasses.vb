@@ -124,7 +124,7 @@ Public Class FieldLookups
             ' Keys are the lowercase object and field joined by an underscore, e.g. Account and
             ' Industry give "account_industry". The exists and two-part Item lookups build the
             ' same form.
-            fieldKey = CStr(util.DbVarAsString(Member.Item("sfdcobject")) & "_" & util.DbVarAsString(Member.Item("refField"))).ToLower
+            fieldKey = (util.DbVarAsString(Member.Item("sfdcobject")) & "_" & util.DbVarAsString(Member.Item("refField"))).ToLower
             ' A second configuration row for the same object and field is ignored, and the first
             ' one wins.
             If IsNothing(Me.Dictionary.Item(fieldKey)) Then
