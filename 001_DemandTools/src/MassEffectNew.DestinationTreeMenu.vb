@@ -30,7 +30,7 @@ Partial Public Class MassEffectNew
             ' this is primary logic for field mapping.
             ' We need to trap for dragging on to source, dragging to detail and lookup baesd fields,
 
-            Select Case CType(sender, Object).name.ToString
+            Select Case sender.name.ToString
                 Case "TvDestination"
                     If util.CheckMasterNode(targetNode) Then
                         MsgBox("You already have a mapping to one of the other salesforce object types.  You can only assign mappings to one salesforce object at a time", MsgBoxStyle.Information, "Mapping Error")
@@ -63,7 +63,7 @@ Partial Public Class MassEffectNew
                     End If
             End Select
 
-            If CType(sender, Object).name = "TvDestination" Then
+            If sender.name = "TvDestination" Then
                 ' do the update, breaking the reference between the tree and the data
                 movenode.StateImageIndex = 5
                 ' The field icon steps up only on its first mapping child, for example 2 to 3 or
