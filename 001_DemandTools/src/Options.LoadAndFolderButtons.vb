@@ -115,7 +115,7 @@ Partial Public Class Options
 
     End Sub
 
-    Private Sub PoxySettings_Click(sender As System.Object, e As System.EventArgs) Handles UiButtonProxyServerSettings.Click
+    Private Sub ProxySettings_Click(sender As System.Object, e As System.EventArgs) Handles UiButtonProxyServerSettings.Click
         Dim ProxySetting2 As New ProxySetting()
         util.SetFormStyle(DTGlobalPrims.VisualStyleInformationDT, ProxySetting2, ProxySetting2.officeFormAdornerDT)
         ProxySetting2.ShowDialog()
