@@ -282,10 +282,10 @@ Partial Public Class Options
         End Select
         ' The Janus enum values are written as integers, so loading must convert them back from
         ' numbers.
-        SaveSetting("DemandTools", "Globals", "VisualStyle", CInt(DTGlobalPrims.VisualStyleInformationDT.VisualStyle))
-        SaveSetting("DemandTools", "Globals", "VisualStyleOfficeColourScheme", CInt(DTGlobalPrims.VisualStyleInformationDT.OfficeColorScheme))
-        SaveSetting("DemandTools", "Globals", "FormAdornerVisualStyle", CInt(DTGlobalPrims.VisualStyleInformationDT.FormAdornerVisualStyle))
-        SaveSetting("DemandTools", "Globals", "FormAdornerVisualStyleOfficeColorScheme", CInt(DTGlobalPrims.VisualStyleInformationDT.FormAdornerVisualStyleOfficeColorScheme))
+        SaveSetting("DemandTools", "Globals", "VisualStyle", DTGlobalPrims.VisualStyleInformationDT.VisualStyle)
+        SaveSetting("DemandTools", "Globals", "VisualStyleOfficeColourScheme", DTGlobalPrims.VisualStyleInformationDT.OfficeColorScheme)
+        SaveSetting("DemandTools", "Globals", "FormAdornerVisualStyle", DTGlobalPrims.VisualStyleInformationDT.FormAdornerVisualStyle)
+        SaveSetting("DemandTools", "Globals", "FormAdornerVisualStyleOfficeColorScheme", DTGlobalPrims.VisualStyleInformationDT.FormAdornerVisualStyleOfficeColorScheme)
 
         ' Unchecking the option also wipes the stored long-term token, both in memory and in the
         ' registry, so it is not used for a later login.
