@@ -93,7 +93,7 @@ Partial Public Class PowerGrid
     Public Sub StartupControl()
         If StartupGlobals.DTGlobalPrims.PowerGridOnly Then
             ExplorerBar1.Groups.Item(0).Visible = True
-            PowerGridTodayVisable = False
+            PowerGridTodayVisible = False
             TogglePowerGridToday(False)
         Else
             ExplorerBar1.Groups.Item(0).Visible = False
@@ -241,10 +241,10 @@ Partial Public Class PowerGrid
 
             'Scorevalue
             whereSnippet = "PG_Score > " & JunkFilterUI1.JunkFilterDataSet.Tables("AlvoRix__Meta").Select("TableName = '" & filterTable.TableName & "'")(0).Item("ScoreValue").ToString()
-            Dim drNeedsSelectiion() As DataRow
+            Dim drNeedsSelection() As DataRow
 
-            drNeedsSelectiion = GRIDdataSet.Tables(m_Object).Select(whereSnippet)
-            For Each drow As DataRow In drNeedsSelectiion
+            drNeedsSelection = GRIDdataSet.Tables(m_Object).Select(whereSnippet)
+            For Each drow As DataRow In drNeedsSelection
                 ' Only rows above the threshold are marked. Rows below it keep whatever
                 ' selection-set value they already had.
                 drow.Item("AlvoRix__SelectionSet") = JunkFilterUI1.SelectionSetIndex

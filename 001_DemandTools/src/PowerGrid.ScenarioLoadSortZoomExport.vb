@@ -27,7 +27,7 @@ Partial Public Class PowerGrid
         TogglePowerGridToday(True)
         Dim PowerGridCriteria As New PowerGRID_Scenario
         Dim dtdatastore As New DTdataStore
-        Dim deserialedObject As Object = Nothing
+        Dim deserializedObject As Object = Nothing
         If DataLoaded Then
             Dim changes As cellChangeDictionary
             changes = PostData_findChangedData(False)
@@ -43,8 +43,8 @@ Partial Public Class PowerGrid
             If LoadScenario.ShowDialog = Windows.Forms.DialogResult.OK Then
                 SortOrder1.Reset()
                 LoadAdditionalData = False
-                dtdatastore.DeSerializeFromFile(LoadScenario.FileName, deserialedObject, PowerGridCriteria.GetType())
-                PowerGridCriteria = DirectCast(deserialedObject, DTdataStore.PowerGRID_Scenario)
+                dtdatastore.DeSerializeFromFile(LoadScenario.FileName, deserializedObject, PowerGridCriteria.GetType())
+                PowerGridCriteria = DirectCast(deserializedObject, DTdataStore.PowerGRID_Scenario)
                 ' Stops before the download dialog opens if the saved object is not in this
                 ' instance.
                 If Not DTGlobalMetaData.SalesforceObjectDictionary(PowerGridCriteria.sfdcObject) Then
@@ -639,10 +639,10 @@ Partial Public Class PowerGrid
     ''' MM/dd/yyyy.
     ''' </summary>
     Private Sub TogglePowerGridToday(Optional ByVal forceShowUI As Boolean = False)
-        PowerGridTodayVisable = Not PowerGridTodayVisable
-        If forceShowUI Then PowerGridTodayVisable = False
+        PowerGridTodayVisible = Not PowerGridTodayVisible
+        If forceShowUI Then PowerGridTodayVisible = False
 
-        If PowerGridTodayVisable Then
+        If PowerGridTodayVisible Then
             PowerGridTodayWebBrowser.BringToFront()
 
             Dim depTarg As String = DTGlobalPrims.TodayScreenURL.Trim(New Char() {"/"c})

@@ -130,7 +130,7 @@ Partial Public Class PowerGrid
 
     Private setProperCase As New NameCase(False)
     Private ExtraFieldLookups As FieldLookups
-    Private PowerGridTodayVisable As Boolean = False
+    Private PowerGridTodayVisible As Boolean = False
 
 
     Private m_CurrentScenarioFile As String = ""
