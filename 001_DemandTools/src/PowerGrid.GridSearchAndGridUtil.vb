@@ -595,7 +595,6 @@ Partial Public Class PowerGrid
 #End Region
 
     Private Sub pGrid_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pGrid.MouseWheel
-        Dim tmpVoid As Boolean = My.Computer.Keyboard.CtrlKeyDown
     End Sub
 
 End Class
