@@ -470,9 +470,9 @@ Partial Public Class PowerGrid
             Clnum += ")"
 
             For Each row As System.Data.DataRow In GRIDdataSet.Tables(m_Object).Select("AlvoRix__SelectionSet IN " & Clnum)
-                Dim T As DataRowState = row.RowState
+                Dim stateBefore As DataRowState = row.RowState
                 row("AlvoRix__SelectionSet") = -1
-                If T = DataRowState.Unchanged Then row.AcceptChanges()
+                If stateBefore = DataRowState.Unchanged Then row.AcceptChanges()
             Next
 
             ResumeGridEvents()
@@ -496,11 +496,11 @@ Partial Public Class PowerGrid
 
         SuspendGridExBinding()
         For Each row As System.Data.DataRow In GRIDdataSet.Tables(m_Object).Rows
-            Dim T As DataRowState = row.RowState
+            Dim stateBefore As DataRowState = row.RowState
             row("AlvoRix__SelectionSet") = -1
             ' Same rule as clearing checked sets: only rows that were Unchanged are accepted, so a
             ' reset alone never shows up as a pending change.
-            If T = DataRowState.Unchanged Then row.AcceptChanges()
+            If stateBefore = DataRowState.Unchanged Then row.AcceptChanges()
         Next
         ResumeGridExBinding()
         pGrid.Refresh()
