@@ -269,15 +269,15 @@ Partial Public Class PowerGrid
         ' The backup is written before any update is queued, so the original AccountIds can be
         ' restored even if the move is cancelled or fails partway.
         Dim backupFileName As String = util.getBackupFileName("PowerGRIDAccountMove", m_Object)
-        Dim exx As New DataTableExporter(StartupGlobals.DTGlobalPrims.CSV_Delimeter, _
+        Dim backupExporter As New DataTableExporter(StartupGlobals.DTGlobalPrims.CSV_Delimeter, _
                                                StartupGlobals.DTGlobalPrims.CSV_TextQualifier, _
                                                StartupGlobals.DTGlobalPrims.CSV_Encoding, _
                                                StartupGlobals.DTGlobalPrims.WrapCSVtextInDoubleQuotes, _
                                                False)
-        exx.dataTable = ds.Tables("Contact")
-        exx.TableName = "Contact"
-        exx.FileName = backupFileName
-        exx.saveData()
+        backupExporter.dataTable = ds.Tables("Contact")
+        backupExporter.TableName = "Contact"
+        backupExporter.FileName = backupFileName
+        backupExporter.saveData()
 
         StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("PowerGrid", _
                                                                 "Move Contact to new Account", _
