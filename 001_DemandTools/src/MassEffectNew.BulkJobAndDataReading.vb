@@ -451,7 +451,6 @@ Partial Public Class MassEffectNew
         Dim reader As IO.FileStream = Nothing
         Try
             reader = New IO.FileStream(objFileName, IO.FileMode.Open, IO.FileAccess.Read)
-            Dim strBase64 As String
 
             Dim FileSize As Integer
 
@@ -463,9 +462,7 @@ Partial Public Class MassEffectNew
             reader.Read(byData, 0, FileSize)
             reader.Close()
 
-            strBase64 = Convert.ToBase64String(byData, Base64FormattingOptions.None)
-
-            Return strBase64
+            Return Convert.ToBase64String(byData, Base64FormattingOptions.None)
 
         Catch ex As Exception
             If reader IsNot Nothing Then reader.Close()
