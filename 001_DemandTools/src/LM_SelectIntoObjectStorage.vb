@@ -489,8 +489,8 @@ Public Class LM_SelectIntoObjectStorage
 
         ' The URL and session come from the global binding that is already logged in. This URL
         ' replaces any EndpointURL set above.
-        sfdcBinding.Url = DirectCast(StartupGlobals.globalSforce, SforceService).Url
-        sfdcBinding.SessionHeaderValue.sessionId = DirectCast(StartupGlobals.globalSforce, SforceService).SessionHeaderValue.sessionId
+        sfdcBinding.Url = StartupGlobals.globalSforce.Url
+        sfdcBinding.SessionHeaderValue.sessionId = StartupGlobals.globalSforce.SessionHeaderValue.sessionId
 
         sfdcBinding.QueryOptionsValue = New QueryOptions()
         ' The number of records asked for per query or queryMore call.

@@ -425,7 +425,7 @@ Module sfUtility
         ' Refreshes session data 180 seconds before the session would expire, or at once when
         ' forced. For example, a 7200-second session is refreshed after 7020 seconds.
         If forceReLogin Or timeSinceLastLogin.TotalSeconds > DTGlobalUserVars.SessionSecondsValid - 180 Then
-            myRes = CType(globalSforce, SforceService).getUserInfo
+            myRes = globalSforce.getUserInfo
             DTGlobalUserVars.SessionSecondsValid = myRes.sessionSecondsValid
             DTGlobalUserVars.SessionStartTime = Now
             ' The timer is set 10 seconds short of the session length, in milliseconds. For
@@ -504,7 +504,7 @@ Module sfUtility
         Dim td As salesforce.Sforce.DescribeSObjectResult
         Dim i As Integer = 0
         Try
-            td = CType(globalSforce, SforceService).describeSObject(tableName)
+            td = globalSforce.describeSObject(tableName)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Metadata Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
@@ -551,7 +551,7 @@ Module sfUtility
         Dim td As salesforce.Sforce.DescribeSObjectResult
         Dim i As Integer = 0
         Try
-            td = CType(globalSforce, SforceService).describeSObject(tableName)
+            td = globalSforce.describeSObject(tableName)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Metadata Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
@@ -619,7 +619,7 @@ Module sfUtility
         Dim td As salesforce.Sforce.DescribeSObjectResult
         Dim i As Integer = 0
         Try
-            td = CType(globalSforce, SforceService).describeSObject(tableName)
+            td = globalSforce.describeSObject(tableName)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Metadata Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

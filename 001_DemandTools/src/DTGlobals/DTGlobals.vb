@@ -142,7 +142,7 @@ Public Class RecordTypeDictionary
     Sub New()
         'We want to pull them into a special collection for ease.
         '-------------------------------------------------------------------------------------------------------------------
-        Dim qr As QueryResult = CType(StartupGlobals.globalSforce, SforceService).query("SELECT Id, createdbyid, createddate,description,developername,isactive,lastmodifieddate,name,sobjecttype FROM RecordType")
+        Dim qr As QueryResult = StartupGlobals.globalSforce.query("SELECT Id, createdbyid, createddate,description,developername,isactive,lastmodifieddate,name,sobjecttype FROM RecordType")
         Dim rec As sObject
         'Now, we need to put this into a RecordTypeDictionary.
         '----------------------------------------------------------------------------------------------------------------------------
@@ -177,7 +177,7 @@ Public Class RecordTypeDictionary
                 If qr.done Then
                     done = False
                 Else
-                    qr = CType(StartupGlobals.globalSforce, SforceService).queryMore(qr.queryLocator)
+                    qr = StartupGlobals.globalSforce.queryMore(qr.queryLocator)
                 End If
             Loop
         End If
