@@ -532,11 +532,11 @@ Partial Public Class SingleTableDedupe26
 
                             ' Codes 28, 29 and 30 are the only ones labelled. Every other value
                             ' becomes "Not Set".
-                            If masterIconValue = 28 Then
+                            If masterIconValue = DTConstants.ImageIdx.STD_Master Then
                                 row.Item("AlvoRix_MasterIcon") = "Master"
-                            ElseIf masterIconValue = 29 Then
+                            ElseIf masterIconValue = DTConstants.ImageIdx.STD_Slave Then
                                 row.Item("AlvoRix_MasterIcon") = "Non Master"
-                            ElseIf masterIconValue = 30 Then
+                            ElseIf masterIconValue = DTConstants.ImageIdx.STD_Override Then
                                 row.Item("AlvoRix_MasterIcon") = "Custom Merge Set"
                             Else
                                 row.Item("AlvoRix_MasterIcon") = "Not Set"
@@ -666,7 +666,7 @@ Partial Public Class SingleTableDedupe26
                         thisKey = CStr(reader("AlvoRix_dupeKey"))
                         If Not _lastKey.Equals(thisKey) Then
 
-                            If DbVarAsInteger(reader("alvorix_Icon")).Equals(28) Then
+                            If DbVarAsInteger(reader("alvorix_Icon")).Equals(DTConstants.ImageIdx.STD_Master) Then
 
                                 _thisMaster = CStr(reader("id"))
                                 If _saveLogData Then
@@ -682,7 +682,7 @@ Partial Public Class SingleTableDedupe26
 
                         Else
 
-                            If DbVarAsInteger(reader("alvorix_Icon")).Equals(29) Then
+                            If DbVarAsInteger(reader("alvorix_Icon")).Equals(DTConstants.ImageIdx.STD_Slave) Then
 
                                 _thisServant = CStr(reader("id"))
                                 If _saveLogData Then

@@ -445,8 +445,8 @@ Partial Public Class SingleTableDedupe26
             whereClause.Append("NOT AlvoRix_Use AND ")
         End If
         If onlyAuto Then
-            ' onlyAuto limits the update to rows whose icon is 31.
-            whereClause.Append("AlvoRix_Icon = " & CStr(31) & " AND ")
+            ' onlyAuto limits the update to rows whose icon is 31 (STD_Auto).
+            whereClause.Append("AlvoRix_Icon = " & DTConstants.ImageIdx.STD_Auto & " AND ")
         End If
         If whereClause.Length > 0 Then
             ' This drops the trailing "AND " (4 characters). For example, "AlvoRix_Use AND
