@@ -834,7 +834,7 @@ Public Class EmailConnect
                 Dim dtFields1() As String = {UiComboBoxVerificationStatus.SelectedValue, UiComboBoxVerificationDate.SelectedValue}
                 result = New DemandTools.DTGlobals.LogFileEntry
                 result.Action = "EmailConnect Started updating status to SalesForce"
-                result.DemandToolsComponent = CType(Me, UserControl).Text
+                result.DemandToolsComponent = Me.Text
                 result.SalesforceObject = m_Object
                 StartupGlobals.DTGlobalLogFile.WriteLog(result)
                 StartupGlobals.DTGlobalLogFile.ForceWriteLog()

@@ -333,7 +333,7 @@ Public Class EvalFunctions
 
 			' Leading 0s and 1s are dropped as trunk or country prefixes before the digits are
 			' counted, so "1-555-123-4567" becomes "5551234567".
-			While (input.StartsWith(CStr(0)) Or input.StartsWith(CStr(1)))
+			While (input.StartsWith("0") Or input.StartsWith("1"))
 				input = input.Substring(1)
 			End While
 

@@ -17,7 +17,7 @@ Partial Public Class ReassignOwnerCtl
         Catch ex As Exception
             ' Any failure, such as a missing table, relation or column, reports zero instead of
             ' raising.
-            Return CStr(0)
+            Return "0"
         End Try
     End Function
 
