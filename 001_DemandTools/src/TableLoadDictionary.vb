@@ -132,14 +132,14 @@ Public Class TableLoadDictionary
     End Property
 
     ''' <summary>
-    ''' Any table whose status converts to 2, 3 or 4 keeps this False, and an empty dictionary
-    ''' reports True.
+    ''' Any table whose status is InProgress, LoadingTable or BatchDoneHold (2 to 4) keeps this
+    ''' False, and an empty dictionary reports True.
     ''' </summary>
     Public ReadOnly Property LoadDone As Boolean
         Get
             For Each bulkTable As BulkAPI.BulkLoadTable In Dictionary.Values
                 Select Case CInt(bulkTable.LoadStatus)
-                    Case 2 To 4
+                    Case DTConstants.BulkLoadTableStatus.InProgress To DTConstants.BulkLoadTableStatus.BatchDoneHold
                         Return False
                 End Select
             Next
