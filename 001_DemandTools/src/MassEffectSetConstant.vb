@@ -237,7 +237,7 @@ Public Class MassEffectSetConstant
             Me.Height = 165
         Else
             Select Case soapType
-                Case 3 To 5 'Double, Integer, String
+                Case salesforce.Sforce.soapType.xsddouble To salesforce.Sforce.soapType.xsdstring 'Double, Integer, String
                     ' A non-empty value list means a picklist-style field. Without one, a plain
                     ' text box is shown.
                     If pickValues.Length > 0 Then
@@ -275,7 +275,7 @@ Public Class MassEffectSetConstant
                             TbValue.Visible = True
                         End If
                     End If
-                Case 0 ' ID
+                Case salesforce.Sforce.soapType.tnsID
                     ' Owner and audit fields, and any reference to User, get the list of active
                     ' users and queues instead of a raw Id box.
                     If util.InListArray(fieldName, OwnerSubs, False) Or util.DbVarAsString(util.getMetaFieldValue(DTGlobalMetaData.MetaDataTable(m_ObjectType), fieldName, "reference")).ToLower.Equals("user") Then
@@ -298,13 +298,13 @@ Public Class MassEffectSetConstant
                             TbValue.Visible = True
                         End If
                     End If
-                Case 2 'boolean
+                Case salesforce.Sforce.soapType.xsdboolean
                     Me.checkListBoxDT_Value.Visible = True
                     multiSelect = False
                     Me.checkListBoxDT_Value.MultiCheck = multiSelect
                     fillTrueFalse()
                     Me.Height = checkBoxHeight
-                Case 6, 7 ' Date, DateTime
+                Case salesforce.Sforce.soapType.xsddate, salesforce.Sforce.soapType.xsddateTime
                     If Not m_HideLoadDateButton Then
                         Me.UiButtonLoadDate.Visible = True
                     End If
