@@ -227,7 +227,7 @@ Public Class WhereCond_newUI
         Dim returnString As String
 
         Select Case soapType
-            Case 5  'string
+            Case salesforce.Sforce.soapType.xsdstring
                 Select Case util.DbVarAsString(drow("displayType")).ToLower
                     Case "picklist"
                         returnString = makePickOr(fName, CbCompare.SelectedItem.Text, ClbValue)
@@ -243,16 +243,16 @@ Public Class WhereCond_newUI
                         soqlOut = makeLike(fName, CbCompare.SelectedItem.Text, TbValue.Text)
                 End Select
 
-            Case 3  'decimal
+            Case salesforce.Sforce.soapType.xsddouble
                 soqlOut = fName & " " & CbCompare.SelectedItem.Text & " " & makeRealNumber(TbValue.Text)
 
-            Case 4  'double
+            Case salesforce.Sforce.soapType.xsdint
                 soqlOut = fName & " " & CbCompare.SelectedItem.Text & " " & makeNumber(TbValue.Text)
 
-            Case 2  '  boolean
+            Case salesforce.Sforce.soapType.xsdboolean
                 soqlOut = makePickOr(fName, CbCompare.SelectedItem.Text, ClbValue, True)
 
-            Case 6, 7  ' date
+            Case salesforce.Sforce.soapType.xsddate, salesforce.Sforce.soapType.xsddateTime
                 Select Case util.DbVarAsString(drow("displayType")).ToLower
                     Case "date"
                         ' Relative date operators start with "->". The value control is ignored,
@@ -271,7 +271,7 @@ Public Class WhereCond_newUI
                         End If
                 End Select
 
-            Case 0 'ID
+            Case salesforce.Sforce.soapType.tnsID
 
                 If util.InListArray(fName, OwnerSubs, False) Then
                     soqlOut = makePickOr(fName, CbCompare.SelectedItem.Text, ClbValue)
@@ -483,7 +483,7 @@ Public Class WhereCond_newUI
                 Dim soapType As salesforce.Sforce.soapType = CType(drow("soapType"), salesforce.Sforce.soapType)
 
                 Select Case soapType
-                    Case 5  'string
+                    Case salesforce.Sforce.soapType.xsdstring
                         Select Case util.DbVarAsString(drow("displayType")).ToLower
                             Case "picklist"
                                 CbCompare.Items.Add("=")
@@ -504,7 +504,7 @@ Public Class WhereCond_newUI
                                 CbCompare.Items.Add("NOT Contains")
                         End Select
 
-                    Case 3, 4  'decimal, double
+                    Case salesforce.Sforce.soapType.xsddouble, salesforce.Sforce.soapType.xsdint
                         CbCompare.Items.Add("=")
                         CbCompare.Items.Add("!=")
                         CbCompare.Items.Add("<")
@@ -512,7 +512,7 @@ Public Class WhereCond_newUI
                         CbCompare.Items.Add(">")
                         CbCompare.Items.Add(">=")
 
-                    Case 6, 7  'date, datetime
+                    Case salesforce.Sforce.soapType.xsddate, salesforce.Sforce.soapType.xsddateTime
                         CbCompare.Items.Add("=")
                         CbCompare.Items.Add("!=")
                         CbCompare.Items.Add("<")
@@ -547,11 +547,11 @@ Public Class WhereCond_newUI
                         CbCompare.Items.Add("-> Next 60 Days")
                         CbCompare.Items.Add("-> Next 90 Days")
 
-                    Case 2   'boolean
+                    Case salesforce.Sforce.soapType.xsdboolean
                         CbCompare.Items.Add("=")
                         CbCompare.Items.Add("!=")
 
-                    Case 0     '  id
+                    Case salesforce.Sforce.soapType.tnsID
                         CbCompare.Items.Add("=")
                         CbCompare.Items.Add("!=")
 
@@ -575,7 +575,7 @@ Public Class WhereCond_newUI
 
         Select Case soapType
 
-            Case 3, 4, 5   'decimal, double, string
+            Case salesforce.Sforce.soapType.xsddouble, salesforce.Sforce.soapType.xsdint, salesforce.Sforce.soapType.xsdstring
                 If pickValues.Length > 0 Then
                     multiSelect = True
                     ClbValue.Visible = True
@@ -586,7 +586,7 @@ Public Class WhereCond_newUI
                 End If
 
 
-            Case 0    'probably need to make OR statements for PickList Values but only in a Record Type Context
+            Case salesforce.Sforce.soapType.tnsID    'probably need to make OR statements for PickList Values but only in a Record Type Context
                 If util.InListArray(fieldName, OwnerSubs, False) Then
                     If fieldText.ToLower.EndsWith(" fullname") Then
                         ClbValue.Visible = True
@@ -610,12 +610,12 @@ Public Class WhereCond_newUI
                     TbValue.Visible = True
                 End If
 
-            Case 2    'boolean
+            Case salesforce.Sforce.soapType.xsdboolean
                 ClbValue.Visible = True
                 multiSelect = False
                 fillTrueFalse()
 
-            Case 6, 7   'date, datetime
+            Case salesforce.Sforce.soapType.xsddate, salesforce.Sforce.soapType.xsddateTime
                 If displayType.ToLower.Equals("date") Then
                     ' Date fields show a short date; datetime fields also show the time in a
                     ' custom format.
@@ -898,7 +898,7 @@ Public Class WhereCond_newUI
         Dim isTime As Boolean
         Try
             ' Only soapType 7 counts as datetime. A failed lookup also falls back to datetime.
-            If m_metaTable.Select("field = '" & fName & "'")(0)("soapType") = 7 Then   'datetime
+            If m_metaTable.Select("field = '" & fName & "'")(0)("soapType") = salesforce.Sforce.soapType.xsddateTime Then
                 isTime = True
             Else
                 isTime = False
