@@ -1416,7 +1416,7 @@ Public Class FieldAnalyze
         Dim validate As Boolean = True
 
         If fieldName.ToLower.Equals("alvorix__fieldpopulation") Then
-            soaptype = 3
+            soaptype = DmLocate.dmSoapType.decimal
             scale = 0
         Else
             soaptype = CInt(getMetaFieldValue(DTGlobalMetaData.MetaDataTable(_mSfdcObject), fieldName, "soaptype"))
@@ -1488,7 +1488,7 @@ Public Class FieldAnalyze
         Dim labelField As String
 
         If fieldName.ToLower.Equals("alvorix__fieldpopulation") Then
-            soapType = 3
+            soapType = DmLocate.dmSoapType.decimal
         Else : soapType = CInt(getMetaFieldValue(DTGlobalMetaData.MetaDataTable(_mSfdcObject), fieldName, "soaptype"))
         End If
 
