@@ -79,9 +79,8 @@ Partial Public Class MassEffectNew
         'fill the restore table
         Dim QC As String
         Dim soapType As Integer = util.getSoapType(StartupGlobals.DTGlobalMetaData.MetaDataTable(sfObject), matchField, 5)
-        ' String and datetime match values are quoted in the IN list, and other types are sent
-        ' bare.
-        If soapType = 0 Or soapType = 5 Then
+        ' Id and string match values are quoted in the IN list, and other types are sent bare.
+        If soapType = salesforce.Sforce.soapType.tnsID Or soapType = salesforce.Sforce.soapType.xsdstring Then
             QC = "'"
         Else
             QC = ""
@@ -211,10 +210,10 @@ Partial Public Class MassEffectNew
 
         'add the key field
         matchField = mappingCol.KeyNode.MatchField
-        'soapType = 0 = string, 5 = datetime
+        'soapType 0 is an id and 5 a string: both are quoted
         Dim QC As String
         Dim soapType As Integer = util.getSoapType(StartupGlobals.DTGlobalMetaData.MetaDataTable(sfObject), matchField, 5)
-        If soapType = 0 Or soapType = 5 Then
+        If soapType = salesforce.Sforce.soapType.tnsID Or soapType = salesforce.Sforce.soapType.xsdstring Then
             QC = "'"
         Else
             QC = ""
