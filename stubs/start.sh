@@ -89,7 +89,7 @@ for section, pairs in (("globals", (("EndPoint", endpoint), ("UseEndpointURL", "
 PY
 
 # The licence service address of the built program (App.config names port 8780).
-CONFIG="$ROOT/001_DemandTools/src/bin/Debug/net48/DemandTools.exe.config"
+CONFIG="$ROOT/src/DemandTools/bin/Debug/net48/DemandTools.exe.config"
 if [[ -f "$CONFIG" ]]; then sed -i "s#http://localhost:[0-9]*/licence/#http://localhost:$HTTP_PORT/licence/#" "$CONFIG"; fi
 
 cat <<EOF
@@ -106,7 +106,7 @@ EOF
 
 if [[ "${1:-}" == "run" ]]; then
   shift
-  EXE="$ROOT/001_DemandTools/src/bin/Debug/net48/DemandTools.exe"
+  EXE="$ROOT/src/DemandTools/bin/Debug/net48/DemandTools.exe"
   [[ -f "$EXE" ]] || { echo "$EXE not built yet" >&2; exit 1; }
   cd "$ROOT"
   MONO_IOMAP=all exec xvfb-run -a -s "-screen 0 1600x1000x24" mono "$EXE" "$@"
