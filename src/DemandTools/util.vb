@@ -1072,7 +1072,7 @@ Partial Module util
 
     Public Sub copyDataRow(ByRef FromRow As DataRow, ByRef ToRow As DataRow)
         For idx As Integer = 0 To FromRow.ItemArray.Length - 1
-            ToRow.ItemArray(idx) = FromRow.ItemArray(idx)
+            ToRow(idx) = FromRow(idx)
         Next
     End Sub
     ''' <summary>

@@ -462,4 +462,13 @@ Public Class SingleTableDedupeTests
         Assert.Equal({"1", "2", "3"}, groups.Items.Cast(Of DupeSet).First.Ids.Cast(Of String).OrderBy(Function(x) x).ToArray)
     End Sub
 
+    <Fact>
+    Public Sub CopyDataRowCopiesEveryValueIntoTheTargetRow()
+        Dim t As New DataTable
+        t.Columns.Add("Id") : t.Columns.Add("Name")
+        Dim fromRow = t.Rows.Add("001A", "Acme"), toRow = t.NewRow
+        util.copyDataRow(fromRow, toRow)
+        Assert.Equal(New Object() {"001A", "Acme"}, toRow.ItemArray)
+    End Sub
+
 End Class
