@@ -1209,7 +1209,6 @@ Partial Module util
     Public Sub getAllSubs(ByVal baseDir As String, ByRef arList As ArrayList)
         arList.Add(baseDir)
         For Each dname As String In System.IO.Directory.GetDirectories(baseDir)
-            arList.Add(dname)
             getAllSubs(dname, arList)
         Next
     End Sub

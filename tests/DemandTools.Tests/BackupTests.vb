@@ -187,4 +187,13 @@ Public Class BackupTests
         msgs.AddRange(Answering(Sub() tool.ButtonExport.PerformClick()))
         Assert.Equal({"You must select at least one table to export", "You must provide a file to export to"}, msgs)
     End Sub
+
+    <Fact>
+    Public Sub FolderTreeListsEachFolderOnce()
+        Dim dir = NewFolder()
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "a", "b"))
+        Dim found As New ArrayList
+        util.getAllSubs(dir, found)
+        Assert.Equal({dir, IO.Path.Combine(dir, "a"), IO.Path.Combine(dir, "a", "b")}, found.Cast(Of String))
+    End Sub
 End Class
