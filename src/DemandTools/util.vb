@@ -392,7 +392,7 @@ Partial Module util
 
     Public Sub SaveStreamToFile(ByRef inStream As IO.Stream, ByVal outFileName As String)
         Try
-            Using outputStream As IO.Stream = IO.File.OpenWrite(outFileName)
+            Using outputStream As IO.Stream = IO.File.Create(outFileName)
                 ' This Using disposes inStream, so the caller's stream is closed once the copy
                 ' ends. Any exception is swallowed and leaves a partial file.
                 Using input As IO.Stream = inStream

@@ -196,4 +196,12 @@ Public Class BackupTests
         util.getAllSubs(dir, found)
         Assert.Equal({dir, IO.Path.Combine(dir, "a"), IO.Path.Combine(dir, "a", "b")}, found.Cast(Of String))
     End Sub
+
+    <Fact>
+    Public Sub SavingOverALongerFileLeavesOnlyTheNewContent()
+        Dim file = IO.Path.Combine(NewFolder(), "result.csv")
+        IO.File.WriteAllText(file, "old content that is longer")
+        util.SaveStreamToFile(New IO.MemoryStream(Text.Encoding.ASCII.GetBytes("new")), file)
+        Assert.Equal("new", IO.File.ReadAllText(file))
+    End Sub
 End Class
