@@ -419,7 +419,7 @@ Partial Module util
     ''' WriteTo writes the whole buffer, whatever the stream's Position.
     ''' </summary>
     Public Sub SaveMemoryStream(ByRef ms As IO.MemoryStream, ByVal fileName As String)
-        Dim outStream As System.IO.FileStream = System.IO.File.OpenWrite(fileName)
+        Dim outStream As System.IO.FileStream = System.IO.File.Create(fileName)
         ms.WriteTo(outStream)
         outStream.Flush()
         outStream.Close()

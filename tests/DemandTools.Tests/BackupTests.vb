@@ -203,5 +203,8 @@ Public Class BackupTests
         IO.File.WriteAllText(file, "old content that is longer")
         util.SaveStreamToFile(New IO.MemoryStream(Text.Encoding.ASCII.GetBytes("new")), file)
         Assert.Equal("new", IO.File.ReadAllText(file))
+        IO.File.WriteAllText(file, "old content that is longer")
+        util.SaveMemoryStream(New IO.MemoryStream(Text.Encoding.ASCII.GetBytes("new")), file)
+        Assert.Equal("new", IO.File.ReadAllText(file))
     End Sub
 End Class
