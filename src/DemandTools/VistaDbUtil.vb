@@ -172,20 +172,23 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
         End Try
     End Function
 
+    ''' <summary>
+    ''' The reader owns its connection, which closes when the caller closes the reader. The reader
+    ''' comes back already on its first row. Nothing means failure.
+    ''' </summary>
     Public Function VistaReaderDataFromSql(dbFile As String, sqlText As String) As VistaDBDataReader
         Dim nConstr As String = "Data Source='" & escapeSingleQuotes(dbFile, False) & "'"
+        Dim nCon As New VistaDBConnection(nConstr)
         Try
-            Using nCon As New VistaDBConnection(nConstr)
-                nCon.Open()
-                Using vCommand As New VistaDBCommand
-                    vCommand.CommandText = sqlText
-                    vCommand.Connection = nCon
-                    Dim tempReader As VistaDBDataReader = vCommand.ExecuteReader
-                    tempReader.Read()
-                    Return tempReader
-                End Using
-            End Using
+            nCon.Open()
+            Dim vCommand As New VistaDBCommand
+            vCommand.CommandText = sqlText
+            vCommand.Connection = nCon
+            Dim tempReader As VistaDBDataReader = vCommand.ExecuteReader(CommandBehavior.CloseConnection)
+            tempReader.Read()
+            Return tempReader
         Catch ex As Exception
+            nCon.Close()
             DTGlobalLogFile.QuickWriteLogEntry("VistaSingleDataFromSql", "Fail", "", ex.Message)
             Return Nothing
         End Try

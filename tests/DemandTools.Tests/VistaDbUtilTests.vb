@@ -28,4 +28,29 @@ Public Class VistaDbUtilTests
         Assert.Equal(CInt(most), VistaDbUtil.VistaSingleDataFromSql(file, "SELECT MAX(NumberOfEmployees) FROM Account"))
     End Sub
 
+    Private Shared Function NewWorkFile() As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".vdb5")
+        Dim err As String = ""
+        Assert.True(VistaDbUtil.BuildVistaDb(file, err), err)
+        Return file
+    End Function
+
+    Private Shared Sub WaitFor(done As Func(Of Boolean))
+        Dim stopAt = Now.AddSeconds(30)
+        Do Until done() OrElse Now > stopAt
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub ReaderFromAFileStaysOpenUntilTheCallerClosesIt()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = NewWorkFile()
+        Assert.True(VistaDbUtil.RunVistaSql(file, "CREATE TABLE Sample (Name NVARCHAR(20))"))
+        Assert.True(VistaDbUtil.RunVistaSql(file, "INSERT INTO Sample (Name) VALUES ('First')"))
+        Using reader = VistaDbUtil.VistaReaderDataFromSql(file, "SELECT Name FROM Sample")
+            Assert.Equal("First", reader(0))
+        End Using
+    End Sub
+
 End Class
