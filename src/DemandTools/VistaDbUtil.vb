@@ -731,7 +731,7 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
             If Not BulkJob.Success Then
                 DTGlobalLogFile.QuickWriteLogEntry("Single Table Dedupe", "BulkLoadTable", IDS_inTable, "Bulk load failed.  Check output database or CSV file to see if all records loaded")
                 DTGlobalLogFile.IncrementErrorCount()
-                IDS_Error = False
+                IDS_Error = True
                 IDS_ErrorMsg = "Batch job failed. Check Salesforce Bulk Job Monitor"
                 BulkJob.CloseJob()
                 IDS_BulkLoadStatus = DTConstants.BulkLoadTableStatus.Failed

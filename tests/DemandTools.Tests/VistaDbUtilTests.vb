@@ -53,4 +53,17 @@ Public Class VistaDbUtilTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FailedBulkQueryJobIsAnError()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = NewWorkFile()
+        Dim err As String = ""
+        Assert.True(VistaDbUtil.BuildVistaTableFromColumns(file, "Account", {"Id", "Name"}, err), err)
+        Dim bulk As New VistaDbUtil.SelectIntoVistaDbBulk With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_PullFields = {"Id", "Name"}, .IDS_SqlString = "SELECT Id, NoSuchField__c FROM Account"}
+        bulk.SelectIntoVista()
+        WaitFor(Function() bulk.IDS_Done)
+        Assert.Equal(DTConstants.BulkLoadTableStatus.Failed, bulk.IDS_BulkLoadStatus)
+        Assert.True(bulk.IDS_Error)
+    End Sub
+
 End Class
