@@ -1028,8 +1028,9 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
         Public Event Done()
 
         ''' <summary>
-        ''' Nothing entries, for IDs that came back empty, are skipped. CurrentFillDone is set only
-        ''' after every row is posted, and Done is raised only when SendDoneWhenFinished is set.
+        ''' Nothing entries, for IDs that came back empty, are skipped. CurrentFillDone is set after
+        ''' every row is posted or when an error ends the fill, and Done is raised only when
+        ''' SendDoneWhenFinished is set.
         ''' </summary>
         Public Sub FillDataSet()
             Try
@@ -1062,6 +1063,8 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
                 If SendDoneWhenFinished Then RaiseEvent Done()
             Catch ex As Exception
                 DTGlobalDumpFile.WriteObjectData("Fill Vista DataSet", ex, 2)
+                CurrentFillDone = True
+                If SendDoneWhenFinished Then RaiseEvent Done()
             End Try
         End Sub
 

@@ -66,4 +66,16 @@ Public Class VistaDbUtilTests
         Assert.True(bulk.IDS_Error)
     End Sub
 
+    <Fact>
+    Public Sub RetrieveWhoseValueDoesNotFitItsColumnStillEnds()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = NewWorkFile()
+        Assert.True(VistaDbUtil.RunVistaSql(file, "CREATE TABLE Account (Id NVARCHAR(18), Name INT)"))
+        Dim ids = StartupGlobals.globalSforce.query("SELECT Id FROM Account LIMIT 3").records.Select(Function(r) r.Id).ToArray
+        Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_pullFields = {"Id", "Name"}, .IDS_IDlist = ids}
+        fill.SelectIntoDataSet()
+        WaitFor(Function() fill.IDS_Done)
+        Assert.True(fill.IDS_Done)
+    End Sub
+
 End Class
