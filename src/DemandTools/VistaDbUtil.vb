@@ -989,14 +989,14 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
         ''' <summary>
         ''' Closes the table and database opened in RetrieveIntoDataSetSub, then raises Done. It
         ''' runs on the thread that raised the event: a fill thread, or the retrieve thread on
-        ''' error.
+        ''' error, when either may not have opened.
         ''' </summary>
         Private Sub fillData_Done() Handles fillData.Done
-            sfdcTable.Close()
-            sfdcTable.Dispose()
+            sfdcTable?.Close()
+            sfdcTable?.Dispose()
             sfdcTable = Nothing
-            dbObj.Close()
-            dbObj.Dispose()
+            dbObj?.Close()
+            dbObj?.Dispose()
             dbObj = Nothing
             IDS_Done = True
 

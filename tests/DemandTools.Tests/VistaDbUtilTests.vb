@@ -78,4 +78,17 @@ Public Class VistaDbUtilTests
         Assert.True(fill.IDS_Done)
     End Sub
 
+    <Fact>
+    Public Sub RetrieveIntoAMissingWorkFileEndsWithAnError()
+        ProgramSession.EnsureLoggedIn()
+        Dim ids = StartupGlobals.globalSforce.query("SELECT Id FROM Account LIMIT 1").records.Select(Function(r) r.Id).ToArray
+        Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".vdb5"), .IDS_inTable = "Account", .IDS_pullFields = {"Id"}, .IDS_IDlist = ids}
+        Dim raised As Boolean = False
+        AddHandler fill.Done, Sub() raised = True
+        fill.SelectIntoDataSet()
+        WaitFor(Function() raised)
+        Assert.True(raised)
+        Assert.True(fill.IDS_Error)
+    End Sub
+
 End Class
