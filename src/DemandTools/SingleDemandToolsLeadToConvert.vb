@@ -346,7 +346,7 @@ Public Class SingleDemandToolsLeadToConvert
         dList(5) = ContactId
         dList(6) = LeadSettings.AdditionalTaskPriority
         dList(7) = LeadSettings.AdditionalTaskSetReminder
-        dList(8) = getTaskDate(LeadSettings.AdditionalTaskDueDate, "yyyy-MM-ddTHH:mm:ssZ")
+        dList(8) = getTaskDate(LeadSettings.AdditionalTaskDueDate, "yyyy-MM-ddTHH:mm:sszzz")
         dList(9) = LeadSettings.AdditionalTaskStatus
     End Sub
 

@@ -287,6 +287,25 @@ Public Class LeadConversionTests
     End Sub
 
     <Fact>
+    Public Sub AdditionalTaskReminderKeepsItsMomentOffUtc()
+        ProgramSession.EnsureLoggedIn()
+        Dim tz = Environment.GetEnvironmentVariable("TZ")
+        Environment.SetEnvironmentVariable("TZ", "Asia/Kolkata")
+        TimeZoneInfo.ClearCachedData()
+        Try
+            Dim lead As New SingleDemandToolsLeadToConvert With {.CurrentLeadOwnerId = StartupGlobals.DTGlobalUserVars.CurrentUserID,
+                .LeadSettings = New DTdataStore.LM_LeadSettings With {.AdditionalTaskDueDate = "Tomorrow", .AdditionalTaskSetReminder = True}}
+            Dim fields As String() = Nothing, values As String() = Nothing
+            lead.CreateExtraTaskFieldsAndData(fields, values)
+            Dim reminder = DateTimeOffset.Parse(values(Array.IndexOf(fields, "ReminderDateTime")), Globalization.CultureInfo.InvariantCulture)
+            Assert.InRange((reminder.UtcDateTime - DateTime.UtcNow.AddDays(1)).TotalMinutes, -1, 1)
+        Finally
+            Environment.SetEnvironmentVariable("TZ", tz)
+            TimeZoneInfo.ClearCachedData()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ConvertDialogsFindContactsAndAccounts()
         Dim m = "LC" & Guid.NewGuid.ToString("N").Substring(0, 10)
         Dim acct = Create("Account", {"Name=" & m & " Search"})(0)
