@@ -392,7 +392,7 @@ Public Class sfBulkDataJob
         Dim allFields() As String
         Dim requestCsv As CsvReader
         ' A non-empty sendDataFile supplies the sent rows. Otherwise they are downloaded again
-        ' from the server for every batch that processed records.
+        ' from the server for every batch that sent records.
         If sendDataFile.Length > 0 Then
             requestCsv = New CsvReader(sendDataFile, ","c, System.Text.Encoding.UTF8)
         Else
@@ -500,10 +500,11 @@ Public Class sfBulkDataJob
         ' Errors inside are logged and set Success to False, and the temp path is still returned,
         ' so a failure yields a partial or empty file.
         Try
-            ' Only batches that processed at least one record get a download task, so the task
-            ' index counts those batches, not all batches.
+            ' Only batches that sent at least one record get a download task, so the task index
+            ' counts those batches, not all batches. A batch that processed none still gets its
+            ' rows, to pair with the filler rows GetSaveBulkCsvResultsPar writes for it.
             For Each batchCount As SentBatchCount In CurrentBatchIds
-                If Me(batchCount.BatchId).numberRecordsProcessed > 0 Then
+                If batchCount.SentRecords > 0 Then
                     ReDim Preserve requests(recordCount)
                     Dim thisRequest As New LoadRequest
                     requests(recordCount) = thisRequest
@@ -520,10 +521,9 @@ Public Class sfBulkDataJob
             Task.WaitAll(tasks.ToArray)
             recordCount = 0
             ' This pass must skip exactly the same batches as the first so that tasks(recordCount)
-            ' belongs to this batch. After the job completes, Me(...) reads the cached list, so
-            ' both passes see the same counts.
+            ' belongs to this batch.
             For Each batchCount As SentBatchCount In CurrentBatchIds
-                If Me(batchCount.BatchId).numberRecordsProcessed > 0 Then
+                If batchCount.SentRecords > 0 Then
                     batchCsv = New CsvReader(tasks(recordCount).Result.DataStream, System.Text.Encoding.UTF8)
                     batchCsv.ReadHeaders()
                     ' The header comes from the first downloaded batch only; later batches are

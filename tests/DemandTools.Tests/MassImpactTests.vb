@@ -191,6 +191,31 @@ Public Class MassImpactTests
     End Sub
 
     <Fact>
+    Public Sub Results_rebuilt_from_the_server_pair_with_their_rows_when_a_batch_processed_none()
+        Dim m = NewMarker().Trim
+        ProgramSession.EnsureLoggedIn()
+        Dim job As New sfBulkDataJob
+        job.CurrentJob.operation = SfdcBulkDataObj.OperationEnum.insert
+        job.CurrentJob.object = "Account"
+        job.CurrentJob.contentType = SfdcBulkDataObj.ContentType.CSV
+        job.CreateJob()
+        ' The first batch names a field Account lacks, so it fails with none of its two rows processed.
+        Assert.NotNull(job.AddInsertBatchStream(New IO.MemoryStream(Text.Encoding.UTF8.GetBytes("Name,NoSuchField__c" & vbLf & m & "A,x" & vbLf & m & "B,y" & vbLf)), 2))
+        Assert.NotNull(job.AddInsertBatchStream(New IO.MemoryStream(Text.Encoding.UTF8.GetBytes("Name,Site" & vbLf & m & "C,z" & vbLf)), 1))
+        job.CloseJob()
+        job.StartBatchTimer()
+        Assert.True(Pump(Function() job.BulkDone, 30), "batches did not end")
+
+        Dim res = job.CheckFailSuccessRecords(True, False, False)
+        Assert.Equal(2, res.FailCount)
+        Assert.Equal(1, res.SuccessCount)
+        Dim rows = IO.File.ReadAllLines(res.AllFile)
+        Assert.Equal(4, rows.Length)
+        Assert.Matches("^""?" & m & "C""?,""?z""?,""?001\w+""?,""?true", rows(3))
+        StartupGlobals.globalSforce.delete({rows(3).Split(","c)(2).Trim(""""c)})
+    End Sub
+
+    <Fact>
     Public Sub Scenario_saves_loads_and_runs_in_batch()
         Dim m = NewMarker()
         Dim ids = CreateAccounts({"Name=" & m & "One"}, {"Name=" & m & "Two"})
