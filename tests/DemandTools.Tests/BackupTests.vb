@@ -175,6 +175,22 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub BulkTableWhoseCsvCannotBeWrittenFails()
+        ProgramSession.EnsureLoggedIn()
+        Dim dir = NewFolder()
+        Dim tables As New TableLoadDictionary With {.CsvDirectory = dir}
+        tables.add("UserRole")
+        Dim table = tables.bltItem("UserRole")
+        Assert.True(Pump(Function() table.LoadStatus = DTConstants.BulkLoadTableStatus.BatchDoneHold, 30))
+        ' The folder is gone by the time the rows are written.
+        IO.Directory.Delete(dir)
+        table.ProcessTableLoad()
+        Assert.True(Pump(Function() tables.LoadDone, 30))
+        Assert.Equal(DTConstants.BulkLoadTableStatus.Failed, table.LoadStatus)
+        Assert.Equal(1, tables.nonSuccessTables)
+    End Sub
+
+    <Fact>
     Public Sub MassBackupOffersQueryableObjectsAndShowsItsMessages()
         Dim tool = Hosted(New MassBackup)
         tool.mcLoad()

@@ -402,8 +402,8 @@ Public Class BulkLoadTable
 
     ''' <summary>
     ''' Runs on its own thread, so Done is raised here off the UI thread. The final status comes
-    ''' only from BulkJob.Success; an exception during the load is logged and counted but does not
-    ''' by itself mark the load Failed.
+    ''' only from BulkJob.Success; an exception during the load is logged, counted and clears it,
+    ''' so the load is marked Failed.
     ''' </summary>
     Public Sub ProcessTableLoadThread()
         _mLoadingStarted = True
@@ -426,6 +426,7 @@ Public Class BulkLoadTable
                 StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("BulkAPI", "BulkLoadTable", _mSfdcObject, "Error: " & ex.Message)
                 StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("BulkAPI", "BulkLoadTable", _mSfdcObject, "Check the output database or CSV file to see if any records loaded")
                 StartupGlobals.DTGlobalLogFile.IncrementErrorCount()
+                BulkJob.Success = False
             End Try
         Else
             StartupGlobals.DTGlobalLogFile.QuickWriteLogEntry("BulkTableLoad", "Load data to database", _mSfdcObject, "There were 0 records for this table")
