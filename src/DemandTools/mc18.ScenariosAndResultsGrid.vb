@@ -162,11 +162,15 @@ Partial Public Class mc18
                     Return errorMsg
                 End Try
             Case GetType(Boolean).ToString.ToLower
-                ' This branch has no Try, so text CBool cannot read raises out of DbVarset and is
-                ' not counted in ErrorCount. Valid input comes back as "true" or "false".
-                Dim boolVal As Boolean
-                boolVal = CBool(newVal)
-                DbVarset = boolVal.ToString.ToLower
+                ' Valid input comes back as "true" or "false".
+                Try
+                    Dim boolVal As Boolean
+                    boolVal = CBool(newVal)
+                    DbVarset = boolVal.ToString.ToLower
+                Catch ex As Exception
+                    ErrorCount += 1
+                    Return errorMsg
+                End Try
             Case Else
                 DbVarset = newVal
         End Select

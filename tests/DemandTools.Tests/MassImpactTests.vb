@@ -342,6 +342,21 @@ Public Class MassImpactTests
     End Sub
 
     <Fact>
+    Public Sub Text_that_is_not_a_checkbox_value_is_marked_as_an_error()
+        Dim m = NewMarker()
+        Dim tool = ToolOnStep2("Contact", "LastName", "DoNotCall")
+        Dim el = New Xml.XmlDocument().CreateElement("LastName")
+        el.InnerText = m & "Maybe"
+        Dim id = StartupGlobals.globalSforce.create({New sObject With {.type = "Contact", .Any = {el}}})(0).id
+        tool.wc3.AddToWhere("LastName", "starts with", m, True)
+        AddRule(tool, "DoNotCall", 2, "LastWord({LastName})")
+        Dim shown = String.Join(" | ", Answering(DialogResult.OK, Sub() Review(tool)))
+        Assert.StartsWith("There were 1 potential errors found on the update data.", shown)
+        Assert.Equal("Records to change: 0", tool.LabelObjectsChange.Text)
+        StartupGlobals.globalSforce.delete({id})
+    End Sub
+
+    <Fact>
     Public Sub Where_conditions_become_soql()
         ProgramSession.EnsureLoggedIn()
         Dim wc As New WhereCond3 With {.wc_Object = "Account"}
