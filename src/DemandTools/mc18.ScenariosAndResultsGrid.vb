@@ -262,7 +262,11 @@ Partial Public Class mc18
         Dim ScenarioInfo As DTdataStore.Mc18 = New DTdataStore.Mc18
         Dim infoOBJ As Object = Nothing
 
-        deSerializeOBJ.DeSerializeFromFile(fName, infoOBJ, ScenarioInfo.GetType)
+        If Not deSerializeOBJ.DeSerializeFromFile(fName, infoOBJ, ScenarioInfo.GetType) Then
+            util.dtBatchMsgBox(ShowPrompts, "Scenario cannot be loaded - Error loading scenario", "MassImpact", "Load Scenario")
+            If BatchMode Then util.EndDemandTools(False)
+            Return
+        End If
 
         ScenarioInfo = CType(infoOBJ, DTdataStore.Mc18)
 

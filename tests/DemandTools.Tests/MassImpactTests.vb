@@ -357,6 +357,17 @@ Public Class MassImpactTests
     End Sub
 
     <Fact>
+    Public Sub A_scenario_file_that_cannot_be_read_is_reported()
+        Dim tool = OpenTool()
+        Dim scenario = IO.Path.Combine(IO.Path.GetTempPath, NewMarker.Trim & ".MIxml")
+        IO.File.WriteAllText(scenario, "not a scenario")
+        Dim shown = Answering(DialogResult.OK, Sub() tool.Scenario_loadScenario(scenario))
+        Assert.Contains("Scenario cannot be loaded", shown.Single)
+        Assert.Equal("", tool.CurrentScenarioFile)
+        IO.File.Delete(scenario)
+    End Sub
+
+    <Fact>
     Public Sub Where_conditions_become_soql()
         ProgramSession.EnsureLoggedIn()
         Dim wc As New WhereCond3 With {.wc_Object = "Account"}
