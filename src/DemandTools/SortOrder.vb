@@ -40,9 +40,6 @@ Public Class SortOrder
             Me.SortColumn2.Text = "None"
             Me.SortColumn3.Text = "None"
 
-            ' This runs after the lists are rebuilt, so a second Reset leaves only "None" and
-            ' "PG_Score".
-            m_getFields = Nothing
             m_sortedOrders = Nothing
         Catch ex As Exception
 

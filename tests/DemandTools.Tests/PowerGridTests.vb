@@ -243,6 +243,25 @@ Public Class PowerGridTests
     End Sub
 
     <Fact>
+    Public Sub SortKeepsTheGridFieldsWhenScenarioLoadsAreCancelled()
+        Dim m = Marker(), ids = NewAccounts(m, 1), file = OutFile(m & "scenario.PGxml")
+        Dim grid = OpenGrid()
+        Download(grid, "Account", {"Name", "BillingCity"}, "Name", "starts with", m)
+        Answering(Sub() grid.UiButtonSaveScenario.PerformClick(), FileDialog(file))
+        ' Each time the download dialog of the loaded scenario is closed unused: the grid stays.
+        For i = 1 To 2
+            Answering(Sub() grid.UiButtonLoadScenario.PerformClick(), FileDialog(file),
+                      Function(f)
+                          If Not TypeOf f Is DownloadData Then Return False
+                          f.Close()
+                          Return True
+                      End Function)
+        Next
+        Assert.Equal(1, grid.pGrid.RowCount)
+        Assert.Equal({"None", "Id", "Name", "BillingCity", "PG_Score"}, grid.SortOrder1.SortColumn1.SortField.Items.Cast(Of Janus.Windows.EditControls.UIComboBoxItem).Select(Function(i) i.Text).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub MergeRowsLeavesOneRecord()
         Dim m = Marker(), ids = NewAccounts(m, 2)
         Dim grid = OpenGrid()
