@@ -339,9 +339,9 @@ Public Class FindMatches
     '   Start timer
     DownLoadTimer = New System.Timers.Timer()
     DownLoadTimer.Interval = 1000
-    ' Completion is detected only by polling fIdsGet every 1000 ms. System.Timers.Timer raises
-    ' Elapsed on a thread-pool thread, so everything reached from ObjectTimerTick runs off the UI
-    ' thread.
+    ' Completion is detected only by polling fIdsGet every 1000 ms. Elapsed is raised on the Find
+    ' IDs control's thread, so everything reached from ObjectTimerTick runs on the UI thread.
+    DownLoadTimer.SynchronizingObject = hst_snMain.FindIDsNewMainControl
     AddHandler DownLoadTimer.Elapsed, New System.Timers.ElapsedEventHandler(AddressOf ObjectTimerTick)
     DownLoadTimer.Start()
 
@@ -378,7 +378,6 @@ Public Class FindMatches
 
   Private Sub DownLoadsfDataDone()
     If fIdsGet.IDS_Error Then
-      ' Reached from the timer thread, so this box is shown off the UI thread.
       MsgBox("An error occurred downloading Data.  The message from salesforce is: " & fIdsGet.IDS_ErrorMsg, MsgBoxStyle.Exclamation, "Error downloading data")
       m_Status = "Error"
     Else
@@ -439,6 +438,7 @@ Public Class FindMatches
     '   Start timer
     DisplayDownloadTimer = New System.Timers.Timer()
     DisplayDownloadTimer.Interval = 1000
+    DisplayDownloadTimer.SynchronizingObject = hst_snMain.FindIDsNewMainControl
     AddHandler DisplayDownloadTimer.Elapsed, New System.Timers.ElapsedEventHandler(AddressOf DisplayDownloadTick)
     DisplayDownloadTimer.Start()
 

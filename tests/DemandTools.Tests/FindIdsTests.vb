@@ -174,6 +174,20 @@ Public Class FindIdsTests
     End Sub
 
     <Fact>
+    Public Sub TheSearchFinishesOnTheWindowThread()
+        Dim m = "Zq" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        CreateAccounts(m & " Trading")
+        Dim tool = Prepare(InputFile(m & " Trading"), False, "Exact")
+        Dim search = GetType(FindIDs_2).GetField("_doData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim doneOn As Integer = -1
+        tool.UiButtonFindMatches.PerformClick()
+        Assert.True(Pump(Function() search.GetValue(tool) IsNot Nothing, 10))
+        AddHandler CType(search.GetValue(tool), FindMatches).Done, Sub() doneOn = Threading.Thread.CurrentThread.ManagedThreadId
+        Assert.True(Pump(Function() tool.GridEXFIDS.DataSource IsNot Nothing, 30))
+        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, doneOn)
+    End Sub
+
+    <Fact>
     Public Sub BulkModeMatchesInTheWorkDatabase()
         Dim m = "Zq" & Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim id = CreateAccounts(m & " Bulk").Single
