@@ -249,7 +249,7 @@ Public Class AlvoRix_keymatch
 
     Public ReadOnly Property relaxedDomainMatch As String
         Get
-            m_currentValue = f_DomainValue(m_currentValue)
+            m_currentValue = f_relaxedDomainMatch(m_currentValue)
             Return m_currentValue
         End Get
     End Property

@@ -79,6 +79,13 @@ Public Class FentaLioTests
     End Sub
 
     <Fact>
+    Public Sub RelaxedDomainPropertyGivesTheRelaxedDomainKey()
+        Dim keys As New FentaLio.AlvoRix_keymatch(listDir)
+        GetType(FentaLio.AlvoRix_keymatch).GetField("m_currentValue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(keys, "jane@Mail.Acme.com")
+        Assert.Equal("Mail", keys.relaxedDomainMatch)
+    End Sub
+
+    <Fact>
     Public Sub TransposeFuzzyAndBlankHandling()
         Dim keys As New FentaLio.AlvoRix_keymatch(listDir)
         Assert.Equal("acme_smith", keys.getMapValueExtended("Smith Acme", "Exact", Transpose:=True))
