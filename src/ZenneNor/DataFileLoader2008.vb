@@ -426,7 +426,9 @@ Public Class DataFileLoader2008
                     Return False
                 End If
             End If
-            Return True
+            ' A load sets LoadError in UseWorkSheet when it fails or finds no rows; no-load mode
+            ' records only a warning.
+            Return DontLoadData OrElse Not m_LoadError
         Catch ex As Exception
             m_LoadError = True
             m_LoadErrorMsg = ex.Message

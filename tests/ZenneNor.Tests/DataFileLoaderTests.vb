@@ -63,6 +63,15 @@ Public Class DataFileLoaderTests
         Assert.Equal("Could not find table: Contacts", loader.LoadErrorMsg)
     End Sub
 
+    <Fact>
+    Public Sub CsvWithNoRowsIsReportedAsFailed()
+        Dim file As String = Path.Combine(TempDir(), "empty.csv")
+        IO.File.WriteAllText(file, "Name,City" & vbCrLf)
+        Dim loader As New DataFileLoader2008
+        Assert.False(loader.loadBatchData(file, ""))
+        Assert.Equal("Input file and table has no data", loader.LoadErrorMsg)
+    End Sub
+
     ''' <summary>Writes a one-sheet workbook; a cell that parses as a number is stored as one.</summary>
     Private Shared Sub WriteWorkbook(file As String, sheet As String, header As String(), rows As String()())
         Dim ns As String = "http://schemas.openxmlformats.org/"
