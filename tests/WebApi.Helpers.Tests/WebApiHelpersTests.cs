@@ -175,4 +175,15 @@ public class WebApiHelpersTests
         Assert.Equal("http://localhost/api/data/v9.0/contacts(emailaddress1='ann@example.com')", (string)json["primarycontactid@odata.bind"]);
         Assert.Equal("http://localhost/api/data/v9.0/accounts(accountnumber='A-1')", (string)json["customerid_account@odata.bind"]);
     }
+
+    [Fact]
+    public void AddFields_NullCustomerReferenceClearsBothCustomerTypes()
+    {
+        var update = new UpdateObject("contacts", Guid.Parse(Id));
+        update.AddFields(new List<string> { "parentcustomerid" }, new List<object> { null }, new List<XrmDataType> { XrmDataType.Customer });
+
+        var json = JObject.Parse(update.SerializeToJson());
+        Assert.Equal(JTokenType.Null, json["parentcustomerid_account"].Type);
+        Assert.Equal(JTokenType.Null, json["parentcustomerid_contact"].Type);
+    }
 }

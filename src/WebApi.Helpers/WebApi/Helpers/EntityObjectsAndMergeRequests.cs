@@ -1108,7 +1108,13 @@ namespace WebApi.Helpers
 
         public void AddCustomerReference(string fieldName, CustomerReference lookup)
         {
-            if (lookup == null || lookup.EntitySetName == null)
+            if (lookup == null)
+            {
+                // With no reference there is no customer type, so the field is cleared for both types.
+                this.AddCustomerNullReference(fieldName, CustomerType.account);
+                this.AddCustomerNullReference(fieldName, CustomerType.contact);
+            }
+            else if (lookup.EntitySetName == null)
             {
                 // The key is the field name, "_", and the customer type, so each customer type is
                 // a separate field.
