@@ -62,8 +62,8 @@ Public Class AccountIdToLeadField
 
 
         ' This same filter sizes the progress bar and the Id array in SaveRestoreData, so keep
-        ' them identical.
-        mActiveLeadRowCount = _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__StepNumber <> 999").Length
+        ' them identical. It takes every lead that the Account and Contact loops below update.
+        mActiveLeadRowCount = _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND (CRMfusion__MatchId LIKE '001*' OR CRMfusion__MatchId LIKE '003*')").Length
 
         ' Runs before the zero-row check, so an interactive run with no field chosen stops here
         ' even when no leads are checked.
@@ -210,7 +210,7 @@ Public Class AccountIdToLeadField
     Private Function SaveRestoreData(ByVal FieldName As String) As String
         Dim mSaveFile As String = GetUniqueFileNameWithDate(DTGlobalFiles.baseDirRestoreFilesFull & "LCRestore_" & ".csv")
         ' With zero rows the upper bound is -1, which gives an empty array.
-        Dim mSelectedLeadIds(_mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__StepNumber <> 999").Length - 1) As String
+        Dim mSelectedLeadIds(_mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND (CRMfusion__MatchId LIKE '001*' OR CRMfusion__MatchId LIKE '003*')").Length - 1) As String
         Dim j As Integer = 0
         Dim Str() As String
         Dim mPortableDT As New sForceDT
@@ -225,7 +225,7 @@ Public Class AccountIdToLeadField
         BuildDumpDataTable(mDataSet, "Lead", Str, "")
 
 
-        For Each mActiveLeadRow As DataRow In _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND CRMfusion__StepNumber <> 999")
+        For Each mActiveLeadRow As DataRow In _mLeadConvertDataSet.Tables("Lead").Select("CRMfusion__Use AND (CRMfusion__MatchId LIKE '001*' OR CRMfusion__MatchId LIKE '003*')")
             mSelectedLeadIds(j) = mActiveLeadRow("Id")
             j += 1
         Next

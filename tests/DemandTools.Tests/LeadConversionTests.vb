@@ -259,6 +259,28 @@ Public Class LeadConversionTests
     End Sub
 
     <Fact>
+    Public Sub PopulateAccountIdsSavesEveryLeadItUpdatesToTheRestoreFile()
+        Dim m = "LC" & Guid.NewGuid.ToString("N").Substring(0, 10)
+        Dim accts = Create("Account", {"Name=" & m & " One"}, {"Name=" & m & " Two"})
+        Dim leads = Create("Lead", {"LastName=A", "Company=" & m & " One"}, {"LastName=B", "Company=" & m & " Two"})
+        ' Both leads checked and matched to an account: the first by match step 1, the second by the final match (step 999).
+        Dim ds As New DataSet, t = ds.Tables.Add("Lead")
+        t.Columns.Add("Id") : t.Columns.Add("CRMfusion__Use", GetType(Boolean)) : t.Columns.Add("CRMfusion__StepNumber", GetType(Integer)) : t.Columns.Add("CRMfusion__MatchId")
+        t.Rows.Add(leads(0), True, 1, accts(0))
+        t.Rows.Add(leads(1), True, 999, accts(1))
+        ds.Tables.Add("Account")
+        Dim restoreDir = StartupGlobals.DTGlobalFiles.baseDirRestoreFilesFull
+        Dim before = IO.Directory.GetFiles(restoreDir, "LCRestore_*")
+        Dim populate As New AccountIdToLeadField With {.LeadConvertDataSet = ds, .SetLeadField = "Description"}
+        populate.Show()
+        populate.PopulateLeadFields()
+        Assert.Equal(accts(1), Field("Lead", leads(1), "Description"))
+        Dim restore = IO.File.ReadAllText(IO.Directory.GetFiles(restoreDir, "LCRestore_*").Except(before).Single)
+        Assert.Contains(leads(0), restore)
+        Assert.Contains(leads(1), restore)
+    End Sub
+
+    <Fact>
     Public Sub MistakesShowTheToolsOwnMessages()
         Dim tool = OpenTool()
         tool.UiRadioButtonLeadUseConditions.Checked = True
