@@ -1038,7 +1038,7 @@ Public Class FieldAnalyze
         _mFieldDataSet.Tables(_mSfdcObject + "_extra").Rows.Add(dr)
         tempOrder += 1
 
-        Dim recordtypeCounts() As SingleFoundRecordType = Nothing
+        Dim recordtypeCounts() As SingleFoundRecordType = recordTypeAnalysis.OwnerUsageAndCounts
 
         If Not (IsNothing(recordtypeCounts)) Then
             'go throw UsageCount array and add the rows

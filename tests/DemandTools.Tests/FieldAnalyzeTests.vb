@@ -80,6 +80,26 @@ Public Class FieldAnalyzeTests
     End Sub
 
     <Fact>
+    Public Sub CountsTheRecordsOfEachRecordType()
+        Dim m = T.Marker()
+        ProgramSession.EnsureLoggedIn()
+        Dim rts = StartupGlobals.globalSforce.query("SELECT Id, Name FROM RecordType WHERE SobjectType = 'Account'").records.ToDictionary(Function(r) r.Any.First(Function(e) e.LocalName = "Name").InnerText, Function(r) r.Id)
+        Dim doc As New Xml.XmlDocument
+        StartupGlobals.globalSforce.create({"Customer", "Customer", "Partner"}.Select(Function(rt, i)
+                                                                                       Dim n = doc.CreateElement("Name") : n.InnerText = m & i
+                                                                                       Dim r = doc.CreateElement("RecordTypeId") : r.InnerText = rts(rt)
+                                                                                       Return New salesforce.Sforce.sObject With {.type = "Account", .Any = {n, r}}
+                                                                                   End Function).ToArray)
+        Dim fa = OpenTool()
+        GetFieldData(fa, "RecordTypeId", m)
+        Dim rtField = fa.gridEXFieldData.GetRows().First(Function(r) r.DataRow("Field").ToString = "RecordTypeId")
+        rtField.Expanded = True
+        Dim counts = rtField.GetChildRecords().Where(Function(r) CBool(r.DataRow("GraphData"))).
+            ToDictionary(Function(r) r.DataRow("Description").ToString, Function(r) CInt(r.DataRow("NumberValue")))
+        Assert.Equal(New Dictionary(Of String, Integer) From {{"Customer", 2}, {"Partner", 1}}, counts)
+    End Sub
+
+    <Fact>
     Public Sub ScenarioSavesAndLoads()
         Dim m = T.Marker(), ids = T.NewAccounts(m, 2), file = T.OutFile(m & "scenario.FAxml")
         Dim fa = OpenTool()
