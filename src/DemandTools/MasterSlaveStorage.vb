@@ -116,7 +116,7 @@ Public Class MasterSlaveStorage
 
     ''' <summary>
     ''' Same grouping as SetMasterSlavesVista, over rows whose AlvoRix_Use is true. Keys are
-    ''' stored here with their original case.
+    ''' lowercased, as Add, Remove and Item use them.
     ''' </summary>
     Public Sub SetMasterSlaves(ByRef mainTable As DataTable, Optional ByVal setContactParentData As Boolean = False)
         Dim curDupeKey As String
@@ -132,7 +132,7 @@ Public Class MasterSlaveStorage
                 'New group
                 'Add previous set
                 If Not IsNothing(curMasterSlaveSet) AndAlso curMasterSlaveSet.SlaveCount > 0 Then
-                    Me.Dictionary.Add(curMasterSlaveSet.GroupKey, curMasterSlaveSet)
+                    Me.Dictionary.Add(curMasterSlaveSet.GroupKey.ToLower, curMasterSlaveSet)
                 End If
                 curMasterSlaveSet = New MasterSlaveSet
                 curMasterSlaveSet.GroupKey = curDupeKey
@@ -157,7 +157,7 @@ Public Class MasterSlaveStorage
 
         'Add the final master slave set
         If Not IsNothing(curMasterSlaveSet) AndAlso curMasterSlaveSet.SlaveCount > 0 Then
-            Me.Dictionary.Add(curMasterSlaveSet.GroupKey, curMasterSlaveSet)
+            Me.Dictionary.Add(curMasterSlaveSet.GroupKey.ToLower, curMasterSlaveSet)
         End If
 
     End Sub

@@ -441,6 +441,21 @@ Public Class SingleTableDedupeTests
     End Sub
 
     <Fact>
+    Public Sub MasterSlaveGroupsOfATableAreFoundAndRemovedByTheirKey()
+        Dim t As New DataTable
+        For Each c In {"Id", "AlvoRix_DupeKey", "OwnerId"} : t.Columns.Add(c) : Next
+        t.Columns.Add("AlvoRix_Use", GetType(Boolean)) : t.Columns.Add("AlvoRix_Icon", GetType(Integer)) : t.Columns.Add("AlvoRix_Score", GetType(Integer))
+        t.Rows.Add("a1", "Acme", "u1", True, DTConstants.ImageIdx.STD_Master, 10)
+        t.Rows.Add("a2", "Acme", "u1", True, DTConstants.ImageIdx.STD_Slave, 5)
+        Dim store As New MasterSlaveStorage
+        store.SetMasterSlaves(t)
+        Assert.NotNull(store.Item("Acme"))
+        Assert.Equal({"a2"}, store.Item("Acme").Slaves)
+        store.Remove("Acme")
+        Assert.Equal(0, store.Count)
+    End Sub
+
+    <Fact>
     Public Sub MatchKeysGroupRecordsByTheMatchTypesOfFentaLio()
         Dim store As New FoundDuplicates
         Dim tool = OpenTool()
