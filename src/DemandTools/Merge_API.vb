@@ -164,6 +164,7 @@ Public Class Merge_API
         While _requestEventProcessing
             Application.DoEvents()
         End While
+        Me.IsCancelled = True
         Me.IsDone = True
         ' MergeRecords adds these handlers on every call. Removing them here keeps a later run
         ' from receiving them twice.
@@ -180,7 +181,7 @@ Public Class Merge_API
         While _requestEventProcessing
             Application.DoEvents()
         End While
-        Me.IsCancelled = True
+        Me.IsCancelled = False
         Me.IsDone = True
         ' Removed so the next MergeRecords call adds them back exactly once.
         RemoveHandler _mMergeRequests.OnProcessComplete, AddressOf Me.Requests_OnProcessComplete

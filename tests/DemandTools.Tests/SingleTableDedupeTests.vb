@@ -456,6 +456,49 @@ Public Class SingleTableDedupeTests
     End Sub
 
     <Fact>
+    Public Sub DynamicsMergeTellsACompletedRunFromACancelledOne()
+        Session()
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
+        free.Stop()
+        Dim server As New Net.HttpListener
+        server.Prefixes.Add("http://localhost:" & port & "/")
+        server.Start()
+        ' Every merge call succeeds (204 No Content).
+        Dim answer As New Threading.Thread(Sub()
+                                               Try
+                                                   Do
+                                                       Dim ctx = server.GetContext()
+                                                       ctx.Response.StatusCode = 204
+                                                       ctx.Response.Close()
+                                                   Loop
+                                               Catch ex As Net.HttpListenerException
+                                               Catch ex As ObjectDisposedException
+                                               End Try
+                                           End Sub) With {.IsBackground = True}
+        answer.Start()
+        Dim crm = StartupGlobals.DTGlobalPrims.CrmApiWrapper, url = crm.BaseCompanyUrl
+        crm.BaseCompanyUrl = "http://localhost:" & port
+        Try
+            Dim runs As New List(Of Merge_API)
+            For i = 0 To 1
+                Dim api As New Merge_API With {.MeType = "account"}
+                api.Add("group", Guid.NewGuid.ToString, "", {Guid.NewGuid.ToString}, Nothing, Nothing, Nothing)
+                api.MergeRecords()
+                runs.Add(api)
+            Next
+            runs(1).Cancel()
+            Assert.True(Pump(Function() runs.All(Function(r) r.IsDone AndAlso r.LastProcessedIndex = 1), 20))
+            Assert.False(runs(0).IsCancelled)
+            Assert.True(runs(1).IsCancelled)
+        Finally
+            crm.BaseCompanyUrl = url
+            server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MatchKeysGroupRecordsByTheMatchTypesOfFentaLio()
         Dim store As New FoundDuplicates
         Dim tool = OpenTool()
