@@ -236,7 +236,7 @@ Partial Class SingleTableDedupe26
             _dtMergeObjs.ForceCloneReparent = _dedupeObject.ToLower.Equals("opportunity")
             _dtMergeObjs.StartProcess()
         Else
-            EndMergeGroup(False)
+            EndMergeGroup(True)
         End If
 
     End Sub

@@ -297,6 +297,21 @@ Public Class SingleTableDedupeTests
     End Sub
 
     <Fact>
+    Public Sub MergeWithoutSalesforceMergeSkipsAGroupWithoutAMaster()
+        Dim m = NewMarker()
+        Dim ids = Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha")
+        Dim tool = OpenTool()
+        Choose(tool, m)
+        tool.UiCheckBoxUseSalesforceMerge.Checked = False
+        Find(tool)
+        tool.UiButtonCheckAll.PerformClick() ' and no master rule applied
+        Merge(tool)
+        Assert.Contains("Deduplication Complete", Shown)
+        Assert.NotNull(Field("Account", ids(0), "Name"))
+        Assert.NotNull(Field("Account", ids(1), "Name"))
+    End Sub
+
+    <Fact>
     Public Sub MergesByUpdateAndDeleteWithoutSalesforceMerge()
         Dim m = NewMarker()
         Dim ids = Create("Account", "Name=" & m & "Alpha", "Name=" & m & "Alpha|Phone=555-0102")
