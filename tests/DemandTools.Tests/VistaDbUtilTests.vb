@@ -7,17 +7,13 @@ Public Class VistaDbUtilTests
     <Fact>
     Public Sub BuildsFillsIndexesAndQueriesAWorkTable()
         ProgramSession.EnsureLoggedIn()
-        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".vdb5")
+        Dim file = NewWorkFile()
         Dim err As String = ""
-        Assert.True(VistaDbUtil.BuildVistaDb(file, err), err)
         Assert.True(VistaDbUtil.BuildVistaTableFromColumns(file, "Account", {"Id", "Name", "NumberOfEmployees"}, err), err)
         Dim ids = StartupGlobals.globalSforce.query("SELECT Id FROM Account WHERE NumberOfEmployees != null").records.Select(Function(r) r.Id).ToArray
         Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_pullFields = {"Id", "Name", "NumberOfEmployees"}, .IDS_IDlist = ids}
         fill.SelectIntoDataSet()
-        Dim stopAt = Now.AddSeconds(30)
-        Do Until fill.IDS_Done OrElse Now > stopAt
-            Threading.Thread.Sleep(50)
-        Loop
+        Pump(Function() fill.IDS_Done, 30)
         Assert.False(fill.IDS_Error, fill.IDS_ErrorMsg)
         Assert.True(VistaDbUtil.BuildVistaIndex(file, "Account", "PK_Id", "Id", True, True))
         Assert.True(VistaDbUtil.VistaIndexExists(file, "Account", "PK_Id"))
@@ -34,13 +30,6 @@ Public Class VistaDbUtilTests
         Assert.True(VistaDbUtil.BuildVistaDb(file, err), err)
         Return file
     End Function
-
-    Private Shared Sub WaitFor(done As Func(Of Boolean))
-        Dim stopAt = Now.AddSeconds(30)
-        Do Until done() OrElse Now > stopAt
-            Threading.Thread.Sleep(50)
-        Loop
-    End Sub
 
     <Fact>
     Public Sub ReaderFromAFileStaysOpenUntilTheCallerClosesIt()
@@ -61,7 +50,7 @@ Public Class VistaDbUtilTests
         Assert.True(VistaDbUtil.BuildVistaTableFromColumns(file, "Account", {"Id", "Name"}, err), err)
         Dim bulk As New VistaDbUtil.SelectIntoVistaDbBulk With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_PullFields = {"Id", "Name"}, .IDS_SqlString = "SELECT Id, NoSuchField__c FROM Account"}
         bulk.SelectIntoVista()
-        WaitFor(Function() bulk.IDS_Done)
+        Pump(Function() bulk.IDS_Done, 30)
         Assert.Equal(DTConstants.BulkLoadTableStatus.Failed, bulk.IDS_BulkLoadStatus)
         Assert.True(bulk.IDS_Error)
     End Sub
@@ -74,7 +63,7 @@ Public Class VistaDbUtilTests
         Dim ids = StartupGlobals.globalSforce.query("SELECT Id FROM Account LIMIT 3").records.Select(Function(r) r.Id).ToArray
         Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_pullFields = {"Id", "Name"}, .IDS_IDlist = ids}
         fill.SelectIntoDataSet()
-        WaitFor(Function() fill.IDS_Done)
+        Pump(Function() fill.IDS_Done, 30)
         Assert.True(fill.IDS_Done)
     End Sub
 
@@ -86,7 +75,7 @@ Public Class VistaDbUtilTests
         Dim raised As Boolean = False
         AddHandler fill.Done, Sub() raised = True
         fill.SelectIntoDataSet()
-        WaitFor(Function() raised)
+        Pump(Function() raised, 30)
         Assert.True(raised)
         Assert.True(fill.IDS_Error)
     End Sub
