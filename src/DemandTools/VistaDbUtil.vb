@@ -924,7 +924,11 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
             If IsNothing(DTCulture) Then DTCulture = New CultureInfo("en-us")
             IDS_Done = False
             Try
-                If IDS_IDlist.Length = 0 Then IDS_Done = True
+                ' With no IDs there is nothing to fill, so the run ends here and raises Done.
+                If IDS_IDlist.Length = 0 Then
+                    fillData_Done()
+                    Exit Sub
+                End If
 
                 Dim vDDA As IVistaDBDDA = VistaDBEngine.Connections.OpenDDA     'Creates a new DDA
                 dbObj = vDDA.OpenDatabase(IDS_InVistaDb, VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)
@@ -989,7 +993,7 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
         ''' <summary>
         ''' Closes the table and database opened in RetrieveIntoDataSetSub, then raises Done. It
         ''' runs on the thread that raised the event: a fill thread, or the retrieve thread on
-        ''' error, when either may not have opened.
+        ''' error or an empty ID list, when either may not have opened.
         ''' </summary>
         Private Sub fillData_Done() Handles fillData.Done
             sfdcTable?.Close()
@@ -1275,6 +1279,7 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
                 IDS_totalCount = QResults.size
                 If Not IDS_totalCount > 0 Then
                     notDone = False
+                    fillData_Done()
                     IDS_Done = True
                     Exit Sub
                 End If

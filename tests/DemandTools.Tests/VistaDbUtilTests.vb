@@ -80,4 +80,22 @@ Public Class VistaDbUtilTests
         Assert.True(fill.IDS_Error)
     End Sub
 
+    <Fact>
+    Public Sub DownloadsWithNothingToFetchStillEnd()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = NewWorkFile()
+        Dim err As String = ""
+        Assert.True(VistaDbUtil.BuildVistaTableFromColumns(file, "Account", {"Id", "Name"}, err), err)
+        Dim sel As New VistaDbUtil.SelectIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_PullFields = {"Id", "Name"}, .IDS_SqlString = "SELECT Id, Name FROM Account WHERE Name = 'No such account'"}
+        Dim selected As Boolean = False
+        AddHandler sel.Done, Sub() selected = True
+        sel.SelectIntoDataSet()
+        Assert.True(Pump(Function() selected, 30))
+        Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_pullFields = {"Id", "Name"}, .IDS_IDlist = New String() {}}
+        Dim retrieved As Boolean = False
+        AddHandler fill.Done, Sub() retrieved = True
+        fill.SelectIntoDataSet()
+        Assert.True(Pump(Function() retrieved, 30))
+    End Sub
+
 End Class
