@@ -1045,8 +1045,9 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
                         bAny = sObj.Any
                         If UpdateMode Then
                             ' In update mode the row is located by Id through UpdateIndex and its
-                            ' columns are overwritten. Otherwise a new row is inserted.
-                            DatTable.Find("Id:'" & sObj.Id & "'", UpdateIndex, False, False)
+                            ' columns are overwritten; a record not in the table is skipped.
+                            ' Otherwise a new row is inserted.
+                            If Not DatTable.Find("Id:'" & sObj.Id & "'", UpdateIndex, False, False) Then Continue For
                         Else
                             DatTable.Insert()
                         End If

@@ -98,4 +98,22 @@ Public Class VistaDbUtilTests
         Assert.True(Pump(Function() retrieved, 30))
     End Sub
 
+    <Fact>
+    Public Sub UpdateRetrieveSkipsARecordMissingFromTheTable()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = NewWorkFile()
+        Dim err As String = ""
+        Assert.True(VistaDbUtil.BuildVistaTableFromColumns(file, "Account", {"Id", "Name"}, err), err)
+        Dim recs = StartupGlobals.globalSforce.query("SELECT Id, Name FROM Account LIMIT 2").records
+        Assert.True(VistaDbUtil.RunVistaSql(file, "INSERT INTO Account (Id, Name) VALUES ('" & recs(1).Id & "', 'Old')"))
+        Assert.True(VistaDbUtil.BuildVistaIndex(file, "Account", "PK_Id", "Id", True, True))
+        Dim fill As New VistaDbUtil.RetreiveIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_pullFields = {"Id", "Name"}, .IDS_IDlist = {recs(0).Id, recs(1).Id}, .IDS_UpdateMode = True, .IDS_UpdateIndex = "PK_Id"}
+        fill.SelectIntoDataSet()
+        Pump(Function() fill.IDS_Done, 30)
+        Assert.Equal(1L, VistaDbUtil.VistaTableRowCount(file, "Account"))
+        Using reader = VistaDbUtil.VistaReaderDataFromSql(file, "SELECT Name FROM Account")
+            Assert.Equal(recs(1).Any.First(Function(x) x.LocalName = "Name").InnerText, reader(0))
+        End Using
+    End Sub
+
 End Class
