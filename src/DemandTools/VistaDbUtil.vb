@@ -609,39 +609,46 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
             'Old method to download copy the table of duplicate IDs to the main database
             '***************************************************************************
             Dim _reader As New DataStreams.Csv.CsvReader(IDS_BulkCsvFile)
-            ' Headers match case-insensitively, so "Id" and the pull fields need not match the CSV
-            ' case.
-            _reader.Settings.CaseSensitive = False
-            _reader.ReadHeaders()
-            ' When no culture is set, numbers and dates are parsed as en-US.
-            If IsNothing(DTCulture) Then DTCulture = New CultureInfo("en-us")
-            IDS_TotalCount = IDS_DupeStorage.GetFoundDupesById.Count
+            Try
+                ' Headers match case-insensitively, so "Id" and the pull fields need not match the CSV
+                ' case.
+                _reader.Settings.CaseSensitive = False
+                _reader.ReadHeaders()
+                ' When no culture is set, numbers and dates are parsed as en-US.
+                If IsNothing(DTCulture) Then DTCulture = New CultureInfo("en-us")
+                IDS_TotalCount = IDS_DupeStorage.GetFoundDupesById.Count
 
-            ' Opened exclusive read-write, so no other connection may hold the file while rows are
-            ' imported.
-            Using dbObj As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(IDS_InVistaDb, VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)     'Creates a new DDA
-                Using sfdcTable As IVistaDBTable = dbObj.OpenTable(IDS_InTable, False, False)
-                    Dim curRow As IVistaDBRow
-                    Do While _reader.ReadRecord
-                        If IDS_DupeStorage(_reader("Id")) Then
-                            IDS_CurCount += 1
-                            sfdcTable.Insert()
-                            curRow = sfdcTable.CurrentRow
-                            For Each vField In IDS_PullFields
-                                ' Empty CSV values are not assigned, which leaves the column as
-                                ' Insert created it.
-                                If _reader(vField).Length > 0 Then
-                                    curRow(vField).Value = Convert.ChangeType(_reader(vField), _
-                                        curRow(vField).SystemType, DTCulture)
-                                End If
-                            Next
-                            sfdcTable.CurrentRow = curRow
-                            sfdcTable.Post()
-                        End If
-                    Loop
+                ' Opened exclusive read-write, so no other connection may hold the file while rows are
+                ' imported.
+                Using dbObj As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(IDS_InVistaDb, VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)     'Creates a new DDA
+                    Using sfdcTable As IVistaDBTable = dbObj.OpenTable(IDS_InTable, False, False)
+                        Dim curRow As IVistaDBRow
+                        Do While _reader.ReadRecord
+                            If IDS_DupeStorage(_reader("Id")) Then
+                                IDS_CurCount += 1
+                                sfdcTable.Insert()
+                                curRow = sfdcTable.CurrentRow
+                                For Each vField In IDS_PullFields
+                                    ' Empty CSV values are not assigned, which leaves the column as
+                                    ' Insert created it.
+                                    If _reader(vField).Length > 0 Then
+                                        curRow(vField).Value = Convert.ChangeType(_reader(vField), _
+                                            curRow(vField).SystemType, DTCulture)
+                                    End If
+                                Next
+                                sfdcTable.CurrentRow = curRow
+                                sfdcTable.Post()
+                            End If
+                        Loop
+                    End Using
                 End Using
-            End Using
-            _reader.Close()
+            Catch ex As Exception
+                ' A value that does not convert, or a database that cannot be opened, ends the
+                ' import. It is logged, and IDS_Done is still set so that the poller goes on.
+                DTGlobalLogFile.WriteException(ex, "Retrieve")
+            Finally
+                _reader.Close()
+            End Try
             IDS_Done = True
         End Sub
 
@@ -779,36 +786,44 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
             'Old method to download copy the table of duplicate IDs to the main database
             '***************************************************************************
             Dim _reader As New DataStreams.Csv.CsvReader(IDS_BulkCsvName)
-            _reader.Settings.CaseSensitive = False
-            _reader.ReadHeaders()
-            If IsNothing(DTCulture) Then DTCulture = New CultureInfo("en-us")
+            Try
+                _reader.Settings.CaseSensitive = False
+                _reader.ReadHeaders()
+                If IsNothing(DTCulture) Then DTCulture = New CultureInfo("en-us")
 
-            Using dbObj As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(IDS_InVistaDb, VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)     'Creates a new DDA
-                Using sfdcTable As IVistaDBTable = dbObj.OpenTable(IDS_inTable, False, False)
-                    Dim curRow As IVistaDBRow, nnfVal As Integer
-                    Do While _reader.ReadRecord
+                Using dbObj As IVistaDBDatabase = VistaDBEngine.Connections.OpenDDA().OpenDatabase(IDS_InVistaDb, VistaDBDatabaseOpenMode.ExclusiveReadWrite, Nothing)     'Creates a new DDA
+                    Using sfdcTable As IVistaDBTable = dbObj.OpenTable(IDS_inTable, False, False)
+                        Dim curRow As IVistaDBRow, nnfVal As Integer
+                        Do While _reader.ReadRecord
 
-                        sfdcTable.Insert()
-                        curRow = sfdcTable.CurrentRow
-                        nnfVal = 0
-                        For Each vField In IDS_PullFields
-                            If _reader(vField).Length > 0 Then
-                                ' Counts only pull fields that had text in the CSV. Example: 6
-                                ' pull fields with 4 non-empty give 4.
-                                If Not IDS_NonNullFieldSum.Length.Equals(0) Then nnfVal += 1
-                                curRow(vField).Value = Convert.ChangeType(_reader(vField), _
-                                    curRow(vField).SystemType, DTCulture)
-                                IDS_PopulatedDict.IncrmentFieldCount(vField)
-                            End If
-                        Next
-                        If Not IDS_NonNullFieldSum.Length.Equals(0) Then curRow(IDS_NonNullFieldSum).Value = nnfVal
-                        sfdcTable.CurrentRow = curRow
-                        sfdcTable.Post()
+                            sfdcTable.Insert()
+                            curRow = sfdcTable.CurrentRow
+                            nnfVal = 0
+                            For Each vField In IDS_PullFields
+                                If _reader(vField).Length > 0 Then
+                                    ' Counts only pull fields that had text in the CSV. Example: 6
+                                    ' pull fields with 4 non-empty give 4.
+                                    If Not IDS_NonNullFieldSum.Length.Equals(0) Then nnfVal += 1
+                                    curRow(vField).Value = Convert.ChangeType(_reader(vField), _
+                                        curRow(vField).SystemType, DTCulture)
+                                    IDS_PopulatedDict.IncrmentFieldCount(vField)
+                                End If
+                            Next
+                            If Not IDS_NonNullFieldSum.Length.Equals(0) Then curRow(IDS_NonNullFieldSum).Value = nnfVal
+                            sfdcTable.CurrentRow = curRow
+                            sfdcTable.Post()
 
-                    Loop
+                        Loop
+                    End Using
                 End Using
-            End Using
-            _reader.Close()
+            Catch ex As Exception
+                ' A value that does not convert ends the import as an error, as a failed job does.
+                IDS_Error = True
+                IDS_ErrorMsg = ex.Message
+                DTGlobalLogFile.WriteException(ex, "Retrieve")
+            Finally
+                _reader.Close()
+            End Try
         End Sub
 
     End Class
@@ -1361,6 +1376,10 @@ Module VistaDbUtil 'contians general access routines to the VistaDB system.  It 
                     datTable.Post()
                 Next
             Catch ex As Exception
+                ' The rest of the page is not written, so the run ends as an error.
+                IDS_Error = True
+                IDS_ErrorMsg = ex.Message
+                DTGlobalLogFile.WriteException(ex, "Select")
             End Try
         End Sub
 

@@ -116,4 +116,26 @@ Public Class VistaDbUtilTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DownloadsWhoseValuesDoNotFitTheirColumnsEndWithAnError()
+        ProgramSession.EnsureLoggedIn()
+        Dim file = NewWorkFile()
+        Assert.True(VistaDbUtil.RunVistaSql(file, "CREATE TABLE Account (Id NVARCHAR(18), Name INT)"))
+        Dim sel As New VistaDbUtil.SelectIntoVistaDb With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_PullFields = {"Id", "Name"}, .IDS_SqlString = "SELECT Id, Name FROM Account LIMIT 3"}
+        sel.SelectIntoDataSet()
+        Assert.True(Pump(Function() sel.IDS_Done, 30))
+        Assert.True(sel.IDS_Error)
+        Dim bulk As New VistaDbUtil.SelectIntoVistaDbBulk With {.IDS_InVistaDb = file, .IDS_inTable = "Account", .IDS_PullFields = {"Id", "Name"}, .IDS_SqlString = "SELECT Id, Name FROM Account LIMIT 3"}
+        bulk.SelectIntoVista()
+        Assert.True(Pump(Function() bulk.IDS_Done, 60))
+        Assert.True(bulk.IDS_Error)
+        Dim store As New FoundDuplicates
+        For Each r In StartupGlobals.globalSforce.query("SELECT Id FROM Account").records
+            store.Add(r.Id, New DupeSet(r.Id, r.Id))
+        Next
+        Dim csv As New VistaDbUtil.RetreiveIntoVistaDbFromBulkCsv With {.IDS_InVistaDb = file, .IDS_InTable = "Account", .IDS_PullFields = {"Name"}, .IDS_DupeStorage = store, .IDS_BulkCsvFile = bulk.IDS_BulkCsvName}
+        csv.SelectIntoDataSet()
+        Assert.True(Pump(Function() csv.IDS_Done, 30))
+    End Sub
+
 End Class
